@@ -1,0 +1,11 @@
+Public Class Ct
+    ''' <summary>
+    ''' A plain sum. Example: 0.0002 + 0.0024 + 0.0005 = 0.0031. Any form factor must already be in
+    ''' Cf.
+    ''' </summary>
+    Function l(ByVal Delcf, ByVal Cf, ByVal Cw) As Single
+        Dim Ct_Result As Single
+        Ct_Result = Delcf + Cf + Cw
+        l = Ct_Result
+    End Function
+End Class

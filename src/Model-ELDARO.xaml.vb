@@ -1,0 +1,47 @@
+Imports System.Math
+Partial Public Class Ship_Powering
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Each call adds another label to the Y axis panel and shows it. Values get five decimals, so
+    ''' 0.1234567 becomes 0.12346.
+    ''' </summary>
+    Private Sub PropYAxis(ByVal LocationX, ByVal LocationY, ByVal Text)
+        Dim TexBox As New TextBox With {.Text = Format(Text, "0.00000"), .Location = New Point(LocationX, LocationY), .Size = New Size(50, 20), .BackColor = Color.Black, .ForeColor = Color.White}
+        TexBox.Font = New Font("Times New Roman", 8, FontStyle.Bold, GraphicsUnit.Point, 0)
+        TexBox.BorderStyle = BorderStyle.None
+        Pnl_Y_axis.Controls.Add(TexBox): Pnl_Y_axis.Visible = True
+    End Sub
+
+    Sub Yaxes()
+        Dim fontfamily As New FontFamily("Times New Roman")
+        Dim font As New Font(fontfamily, 9, FontStyle.Bold, GraphicsUnit.Point)
+        Dim SF As New StringFormat()
+        Dim Point As New PointF(0, 10)
+        Dim bsh As New SolidBrush(Color.White)
+        SF.FormatFlags = StringFormatFlags.DirectionVertical
+        Dim g As Graphics
+        ' Text drawn through CreateGraphics is not kept by the control, so it must be drawn again
+        ' after the box repaints.
+        g = Pct_Y_Value.CreateGraphics()
+        g.DrawString("Pressure [N/m2]", font, bsh, Point, SF)
+        ' Centres the title vertically in GroupBox4: a height of 300 with a 100 high box gives Y =
+        ' 100.
+        Pct_Y_Value.Location = New Point(5, GroupBox4.Height / 2 - Pct_Y_Value.Height / 2)
+    End Sub
+
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Picture_Pressure.Visible = False
+        ' Dropping the image as well as hiding the box leaves no old plot to reappear.
+        Picture_Pressure.Image = Nothing
+        Lbl_Header.Visible = False
+        Pnl_X_Axis.Visible = False
+        Pnl_Y_axis.Visible = False
+        Pct_Y_Value.Visible = False
+        Pct_X_Value.Visible = False
+    End Sub
+
+    Private Sub Btn_Save_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    End Sub
+
+End Class

@@ -1,0 +1,313 @@
+Imports System
+Imports System.IO
+Imports System.Text
+Partial Public Class Ship_Powering
+    Inherits System.Windows.Forms.Form
+
+    Dim outfiles As String
+    Dim Adf As Single()
+    Dim Ktf As Single()
+    Dim Kqf As Single()
+    Dim FAJ As Single()
+    Dim FTP As Single()
+    Dim FQP As Single()
+    Dim FETA As Single()
+    Dim xij As Single()
+
+    Dim cppl(,) As Single
+    Dim cpmi(,) As Single
+    Dim sb As StringBuilder
+
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtMinAdj As System.Windows.Forms.TextBox
+    Friend WithEvents TxtMaxAdj As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+
+    Private Sub PropellerGeometry_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PropellerGeometry.MouseClick
+
+        Dim Profile_Position As Integer
+        If PropellerGeometry.SelectedItems.Count > 0 Then
+            ' The first column holds a 1-based profile number. The list row is Profile_Position -
+            ' 1, while the FOC.Prop offset arrays are indexed by Profile_Position itself.
+            Profile_Position = PropellerGeometry.SelectedItems(0).SubItems(0).Text
+        End If
+
+        ProfileTitle.Visible = True
+        ProfileTitle.Text = "Propeller Profile at radius " & PropellerGeometry.Items(Profile_Position - 1).SubItems(1).Text & " [mm]"
+        ProfileTitle.Location = New System.Drawing.Point(CInt(PropellerDesign.Width / 2 - ProfileTitle.Width / 2), ProfileTitle.Location.Y)
+
+        Dim g As Graphics = PropellerDesign.CreateGraphics
+        Dim pic As PictureBox
+        pic = PropellerDesign
+
+        Dim xoi(FOC.Prop.NC) As Single, yoi(FOC.Prop.NC) As Single, yui(FOC.Prop.NC) As Single
+        ' The chord in column 2 fills the full picture width. For example, a 400 px box and a 200
+        ' mm chord give 2 px per mm.
+        Dim Scaleboxx As Single = pic.Width / PropellerGeometry.Items(Profile_Position - 1).SubItems(2).Text
+        ' The column 8 value is doubled, so that span fills only half the height around the centre
+        ' line. For example, 300 px and 15 mm give 10 px per mm.
+        Dim Scaleboxy As Single = pic.Height / (2 * PropellerGeometry.Items(Profile_Position - 1).SubItems(8).Text)
+        Dim Xcentiy As Single = pic.Height / 2
+        Dim Ycentiy As Single = pic.Height / 2
+        Dim kk As Integer
+
+        ' Offsets are taken relative to point 0, so the section starts at the left edge on the
+        ' centre line.
+        For kk = 0 To FOC.Prop.NC
+            xoi(kk) = Scaleboxx * (FOC.Prop.Xo(Profile_Position, kk) - FOC.Prop.Xo(Profile_Position, 0))
+            ' Screen y grows downward, so the scaled offset is subtracted from the centre.
+            yoi(kk) = Xcentiy - Scaleboxy * (FOC.Prop.Yo(Profile_Position, kk) - FOC.Prop.Yo(Profile_Position, 0))
+            yui(kk) = Ycentiy - Scaleboxy * (FOC.Prop.Yu(Profile_Position, kk) - FOC.Prop.Yu(Profile_Position, 0))
+        Next
+
+        ' obj is typed Object, so DrawLine is bound at run time.
+        obj = New DrawLine
+
+        With obj
+            .DrawLine(g, pic, Color.LimeGreen, FOC.Prop.NC, xoi, yoi)
+            .DrawLine(g, pic, Color.YellowGreen, FOC.Prop.NC, xoi, yui)
+        End With
+
+        ''------------------------------------------------------------Adding texts to numeric scales ---------------------
+        Dim MyBrush As New SolidBrush(System.Drawing.Color.White)
+        Dim MyPen As New System.Drawing.Pen(MyBrush)
+        MyPen.Width = 0.05
+        MyPen.DashCap = Drawing2D.DashCap.Round
+        MyPen.DashStyle = Drawing.Drawing2D.DashStyle.DashDotDot
+        Dim nom As Integer = 9
+        Dim j As Integer
+        Dim boxwidhx As Single = pic.Width / (nom - 1)
+        Dim boxwidhy As Single = pic.Height / (nom - 1)
+        Dim x, y, text As Single
+
+        Remove_Prop()
+        For j = 0 To nom
+            x = boxwidhx * j
+            g.DrawLine(MyPen, x, 0, x, pic.Height)
+            ' Labels step in chord/8 units, so a 200 mm chord gives 25 mm steps.
+            text = PropellerGeometry.Items(Profile_Position - 1).SubItems(2).Text / (nom - 1) * j
+            PropDesignXBoxes(x, 0, text)
+            y = pic.Height - boxwidhy * j
+            g.DrawLine(MyPen, 0, y, pic.Width, y)
+            ' Labels are centred on zero and doubled on the next line. With column 8 = 16, j = 0
+            ' gives -16 and j = 8 gives +16.
+            text = PropellerGeometry.Items(Profile_Position - 1).SubItems(8).Text / (nom - 1) * j - PropellerGeometry.Items(Profile_Position - 1).SubItems(8).Text / 2
+            PropDesignYBoxes(3, y, 2 * text)
+        Next
+    End Sub
+    Private Sub Prop_Design_Y_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Prop_Design_Y.Resize
+        Prop_Design_Y.Height = GroupBox7.Height - 20
+    End Sub
+    Private Sub Prop_Design_X_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Prop_Design_X.Resize
+        Prop_Design_X.Width = GroupBox7.Width - 50
+    End Sub
+    Sub Remove_Prop_Design()
+        Dim ctr As Integer
+        ' Removal runs backwards because each Remove shifts the later indices down.
+        For ctr = Prop_Design_Y.Controls.Count - 1 To 0 Step -1
+            Prop_Design_Y.Controls.Remove(Prop_Design_Y.Controls(ctr))
+        Next
+        For ctr = Prop_Design_X.Controls.Count - 1 To 0 Step -1
+            Prop_Design_X.Controls.Remove(Prop_Design_X.Controls(ctr))
+        Next
+    End Sub
+    Private Sub PropDesignYBoxes(ByVal LocationX As Object, ByVal LocationY As Object, ByVal Text As Object)
+        Dim textbox As New TextBox
+        ' Format "0" rounds the label to a whole number.
+        textbox.Text = Format(Text, "0")
+        textbox.Location = New Point(LocationX, LocationY)
+        textbox.Size = New Size(30, 20)
+        textbox.BackColor = Color.Black
+        textbox.ForeColor = Color.White
+        textbox.Font = New Font("Times New Roman", 8, FontStyle.Bold, GraphicsUnit.Point, 0)
+        textbox.BorderStyle = BorderStyle.None
+        Prop_Design_Y.Controls.Add(textbox)
+        Prop_Design_Y.Visible = True
+    End Sub
+    Private Sub PropDesignXBoxes(ByVal LocationX As Object, ByVal LocationY As Object, ByVal Text As Object)
+        Dim textbox As New TextBox
+        textbox.Text = Format(Text, "0")
+        textbox.Location = New Point(LocationX, LocationY)
+        textbox.Size = New Size(30, 20)
+        textbox.BackColor = Color.Black
+        textbox.ForeColor = Color.White
+        textbox.Font = New Font("Times New Roman", 8, FontStyle.Bold, GraphicsUnit.Point, 0)
+        textbox.BorderStyle = BorderStyle.None
+        Prop_Design_X.Controls.Add(textbox)
+        Prop_Design_X.Visible = True
+    End Sub
+    Private Sub PropellerDesign_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PropellerDesign.DoubleClick
+        Remove_Prop_Design()
+        PropellerDesign.Image = Nothing
+        ProfileTitle.Visible = False
+    End Sub
+    Private Sub Btn_Read_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Read_Data.Click
+
+        Dim Open_Data As OpenFileDialog
+        Try
+
+            ' An empty path box opens a file dialog. If the dialog is cancelled, no file is read
+            ' and the drive check below uses whatever FOC already holds.
+            If Txt_Input_Address.Text = "" Then
+
+                Open_Data = New OpenFileDialog()
+                Open_Data.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+                Open_Data.Filter = "All Files  (*.*)|*.*"
+
+                If Open_Data.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    If File.Exists(Open_Data.FileName) Then
+                        obj = New Offset_Data
+                        obj.Read_Dimension_Data(Open_Data.FileName)
+                    End If
+
+                End If
+
+            Else
+
+                obj = New Offset_Data
+                obj.Read_Dimension_Data(Txt_Input_Address.Text)
+
+            End If
+
+            ' These panels are only made visible here and never hidden. A drive value other than
+            ' Rudder or Podded shows neither panel.
+            If FOC.Ship_Dimensions.Drive = "Rudder" Then
+                GBox_Resistance.Visible = True
+                PictureResistance.Visible = True
+            ElseIf FOC.Ship_Dimensions.Drive = "Podded" Then
+                GBox_Add_Resistance.Visible = True
+                PicturePod.Visible = True
+
+            End If
+
+        Catch ex As Exception
+
+            ' Any exception during reading, including a parse error inside the file, ends up at
+            ' this message.
+            MsgBox("Please check the input file name")
+        Finally
+        End Try
+    End Sub
+    Private Sub Btn_Back_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Back.Click
+        Me.Close()
+    End Sub
+    Private Sub Btn_Simulation_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Me.Cursor = Cursors.WaitCursor
+        Me.Text = Nothing
+        Try
+            Blade_Simulation()
+        Catch ex As Exception
+            MsgBox("Please check the input file name")
+        End Try
+        Me.Cursor = Cursors.Arrow
+        Me.Text = Nothing
+    End Sub
+    Private Sub Blade_Simulation()
+        Dim RemP As Single
+        Dim Splitblade As Integer
+        Dim Dr As Single
+        If TextBox8.Text = "" Then
+            Splitblade = CInt(TextBox3.Text)
+            ' When TextBox8 is empty the sweep splits the range into Splitblade steps starting at
+            ' the minimum, so the maximum itself is never run. For example, min 0.2, max 1.0 and 4
+            ' steps give Dr = 0.2 and J = 0.2, 0.4, 0.6, 0.8.
+            Dr = (CDbl(TxtMaxAdj.Text) - CDbl(TxtMinAdj.Text)) / Splitblade
+        Else
+            ' A value in TextBox8 means one run at exactly that advance coefficient, so the sweep
+            ' range boxes are ignored.
+            Splitblade = 1
+            Dr = 0
+        End If
+
+        Dim J As Single
+        Dim i, j1, k1 As Integer
+        Dim xx1 As Single
+        Dim Kti(), Kqi(), Vai() As Single
+
+        Dim RadScale(30), Scaler(30), Scaler1(30) As Single
+        Dim RadPosInfLIN(30, 30) As Single
+        Dim RadPosBladesNet(3, 30, 30), RadPosBladesNetSE(3, 30, 30) As Single
+        Dim RadPosBladesNetCntr(30, 30), RadPosBladesDevNetCntr(30, 30), RadPosNormBladesNetCntr(30, 30) As Single
+        Dim RadPosBladesDevNet(3, 30, 30) As Single
+        Dim CompNet(30), CompLLocalRadNet(30), CompLLocalRadNetN(30), CompLLocalRadNet1N(30), CompNetNLIN(30) As Single
+        Dim RadPosNormBladesDevNetCntr(30, 30) As Single
+        Dim RadPosBladesNLIN(3, 30, 30) As Single
+        Dim RadPosBladesNetNLINCntr(30, 30) As Single
+        Dim RadPosBladesDevNetNLIN(3, 30, 30) As Single
+
+        ' The blade is set up twice, on a 10 by 10 and a 5 by 5 grid, into separate array sets,
+        ' because KTKQPROP takes both sets on every call. All arrays are dimensioned 0 to 30, so
+        ' neither grid count can exceed 30.
+        PROPDOFFSET(10, 10, RadScale, Scaler, Scaler1, xij, RadPosInfLIN, RadPosBladesNet, RadPosBladesNetSE, RadPosBladesNetCntr, RadPosBladesDevNetCntr, RadPosNormBladesNetCntr, RadPosBladesDevNet, CompNet, CompLLocalRadNet, CompLLocalRadNetN, CompLLocalRadNet1N, CompNetNLIN, RadPosNormBladesDevNetCntr, RadPosBladesNLIN, RadPosBladesNetNLINCntr, RadPosBladesDevNetNLIN, RemP)
+
+        Dim RadScalea(30), Scalera(30), Scaler1a(30), Xija(30) As Single
+        Dim RadPosInfLINa(30, 30) As Single
+        Dim RadPosBladesNeta(3, 30, 30), RadPosBladesNetSEa(3, 30, 30) As Single
+        Dim RadPosBladesNetCntra(30, 30), RadPosBladesDevNetCntra(30, 30), RadPosNormBladesNetCntra(30, 30) As Single
+        Dim RadPosBladesDevNeta(3, 30, 30) As Single
+        Dim CompNeta(30), CompLLocalRadNeta(30), CompLLocalRadNetNa(30), CompLLocalRadNet1Na(30), CompNetNLINa(30) As Single
+        Dim RadPosNormBladesDevNetCntra(30, 30) As Single
+        Dim RadPosBladesNLINa(3, 30, 30) As Single
+        Dim RadPosBladesNetNLINCntra(30, 30) As Single
+        Dim RadPosBladesDevNetNLINa(3, 30, 30) As Single
+
+        PROPDOFFSET(5, 5, RadScalea, Scalera, Scaler1a, Xija, RadPosInfLINa, RadPosBladesNeta, RadPosBladesNetSEa, RadPosBladesNetCntra, RadPosBladesDevNetCntra, RadPosNormBladesNetCntra, RadPosBladesDevNeta, CompNeta, CompLLocalRadNeta, CompLLocalRadNetNa, CompLLocalRadNet1Na, CompNetNLINa, RadPosNormBladesDevNetCntra, RadPosBladesNLINa, RadPosBladesNetNLINCntra, RadPosBladesDevNetNLINa, RemP)
+
+        ReDim Vai(2), Kti(2), Kqi(2)
+        ' The report name is fixed, and StreamWriter(path) overwrites an existing file of that
+        ' name on each run.
+        outfiles = Txt_Output_Address.Text + "\OutPropPerf.txt"
+        Dim objWriter As New System.IO.StreamWriter(outfiles)
+        Try
+            sb.AppendLine(" Diameter    Adj       Kt Model    10 Kq Model      Eta Model       Kt FShip    10 Kq FShip      Eta FShip")
+
+            ' xx1 counts the runs 1, 2, 3 and is passed to KTKQPROP with each J.
+            xx1 = 1
+            For j1 = 1 To Splitblade
+                If TextBox8.Text = "" Then
+                    J = CDbl(TxtMinAdj.Text) + (j1 - 1) * Dr
+                Else
+                    J = CDbl(TextBox8.Text) + (j1 - 1) * Dr
+                End If
+
+                KTKQPROP(xx1, 10, 10, J, RadScale, Scaler, Scaler1, xij, RadPosInfLIN, RadPosBladesNet, RadPosBladesNetSE, RadPosBladesNetCntr, RadPosBladesDevNetCntr, RemP, RadPosNormBladesNetCntr, RadPosBladesDevNet, CompNet, CompLLocalRadNet, CompLLocalRadNetN, CompLLocalRadNet1N, CompNetNLIN, RadPosNormBladesDevNetCntr, RadPosBladesNLIN, RadPosBladesNetNLINCntr, RadPosBladesDevNetNLIN, RadScalea, Scalera, Scaler1a, Xija, RadPosInfLINa, RadPosBladesNeta, RadPosBladesNetSEa, RadPosBladesNetCntra, RadPosBladesDevNetCntra, RadPosNormBladesNetCntra, RadPosBladesDevNeta, CompNeta, CompLLocalRadNeta, CompLLocalRadNetNa, CompLLocalRadNet1Na, CompNetNLINa, RadPosNormBladesDevNetCntra, RadPosBladesNLINa, RadPosBladesNetNLINCntra, RadPosBladesDevNetNLINa, Kti, Kqi, Vai, cppl, cpmi)
+
+                ' The result arrays are filled from index 1 to Splitblade, so each one must
+                ' already hold index Splitblade.
+                Adf(j1) = J
+                Ktf(j1) = Kti(1)
+                Kqf(j1) = Kqi(1)
+                FAJ(j1) = J
+                FTP(j1) = Kti(1)
+                ' FQP stores 10 Kq to match the report header, while Kqf keeps the raw Kq.
+                FQP(j1) = 10 * Kqi(1)
+                FETA(j1) = Vai(1)
+                xx1 = xx1 + 1
+            Next
+            sb.AppendLine(" ----------------------------------------------------------------------------------------------------------------------")
+            sb.AppendLine("  Pressure distribution ")
+            sb.AppendLine(" ------------------------- ")
+            ' The pressure table is written once, after the sweep, for 10 radii by 10 chord
+            ' points.
+            For i = 1 To 10
+                sb.AppendLine(" r/R :        " + Format(RadScale(i), "0.0000") + "")
+                sb.AppendLine("  cj/Ci     Suction +  Pressure - ")
+                For k1 = 1 To 10
+                    ' Chord positions are read from xij(k1 + 1), one index ahead of the cppl and
+                    ' cpmi columns.
+                    sb.AppendLine(" " + Format(xij(k1 + 1), "0.0000") + "     " + Format(cppl(i, k1), "0.0000") + "     " + Format(cpmi(i, k1), "0.0000") + "")
+                Next
+            Next
+            ' The whole report is written in one call and also shown in TextBox2.
+            objWriter.Write(sb.ToString())
+            TextBox2.Text = sb.ToString()
+        Finally
+            ' Disposing the writer flushes it even when the sweep throws, so a partial report can
+            ' still reach disk.
+            If objWriter IsNot Nothing Then
+                objWriter.Dispose()
+            End If
+        End Try
+    End Sub
+
+End Class
