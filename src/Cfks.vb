@@ -1,6 +1,6 @@
 Public Class Cfks
 
-    Function h(ByVal Rn, ByVal K_Form) As Single
+    Function Cfks(ByVal Rn, ByVal K_Form) As Single
         Dim FK, X0, Ctfk, Xn1, Dif As Single
 
         Dim i As Integer
@@ -18,7 +18,7 @@ Public Class Cfks
             i = i + 1
         Loop
         ' Scales by the form factor. Example: K_Form = 0.2 and Cf = 0.002 give 0.0024.
-        h = (1.0 + K_Form) * X0
+        Cfks = (1.0 + K_Form) * X0
     End Function
 
 

@@ -3,9 +3,9 @@ Public Class Ct
     ''' A plain sum. Example: 0.0002 + 0.0024 + 0.0005 = 0.0031. Any form factor must already be in
     ''' Cf.
     ''' </summary>
-    Function l(ByVal Delcf, ByVal Cf, ByVal Cw) As Single
+    Function Ct(ByVal Delcf, ByVal Cf, ByVal Cw) As Single
         Dim Ct_Result As Single
         Ct_Result = Delcf + Cf + Cw
-        l = Ct_Result
+        Ct = Ct_Result
     End Function
 End Class

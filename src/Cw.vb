@@ -3,7 +3,7 @@
 ''' and the product goes into a quartic.
 ''' </summary>
 Public Class Cw
-    Public Function t(Par, Fn) As Single
+    Public Function Cw(Par, Fn) As Single
         ' ReDim discards whatever FOC.Tempo held before. Eta_R.EtaCorrection reloads the same
         ' array, so this table is only valid within one call. Row 1 holds the keys in ascending
         ' order, row 2 the factor, and row 3 is never read.
@@ -202,6 +202,6 @@ Public Class Cw
         End If
         i = Fn * Value
         ' With i = 0.1 the polynomial gives about 0.0000416.
-        t = -5.0048 * i ^ 4 + 3.2761 * i ^ 3 - 0.6484 * i ^ 2 + 0.0525 * i - 0.0015
+        Cw = -5.0048 * i ^ 4 + 3.2761 * i ^ 3 - 0.6484 * i ^ 2 + 0.0525 * i - 0.0015
     End Function
 End Class

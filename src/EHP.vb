@@ -2,8 +2,8 @@ Public Class EHP
     ''' <summary>
     ''' 0.51444 converts knots to m/s. RT = 500 at V0 = 15 gives 3858.3.
     ''' </summary>
-    Public Function u(RT, V0) As Single
-        u = RT * (V0 * 0.51444)
+    Public Function EHP(RT, V0) As Single
+        EHP = RT * (V0 * 0.51444)
     End Function
 
 End Class

@@ -4,7 +4,7 @@ Public Class KForm
     ''' Parameters are untyped, so they are late-bound Objects. The result is the hull form factor;
     ''' Par only selects Q, which the formula below never reads.
     ''' </summary>
-    Function w(ByVal Par, ByVal BM, ByVal Dm, ByVal LWL, ByVal CP, ByVal LCB) As Single
+    Function KForm(ByVal Par, ByVal BM, ByVal Dm, ByVal LWL, ByVal CP, ByVal LCB) As Single
 
         '-------DATOS PARA EXTRAPOLACIÓN-------'
         ReDim Tempo(3, 70)
@@ -120,9 +120,9 @@ Public Class KForm
         CV_Ho = CV_Henry * (b1 ^ 0.92497) * (CP ^ (-0.521448)) * ((1 - CP + 0.0225 * LCB) ^ 0.6906)
 
         ' w is the implicit return variable and is 0 on entry, so the result is CV_Ho.
-        If w = 0 Then
-            w = CV_Ho + w
-        Else : w = w
+        If KForm = 0 Then
+            KForm = CV_Ho + KForm
+        Else : KForm = KForm
         End If
 
     End Function

@@ -1,3 +1,4 @@
+Imports Ship_Performance_Pro.Numerics
 Imports System.Math
 
 Public Class Pod

@@ -12,11 +12,11 @@ Public Class Powering
     Private obj As Object
 
     ''' <summary>
-    ''' aa iterates service speed against resistance and propeller efficiency. It returns the chosen
+    ''' Powering iterates service speed against resistance and propeller efficiency. It returns the chosen
     ''' Dp, Pd and AE, the efficiencies, the cavitation number and the propeller weight and moment
     ''' through its ByRef arguments.
     ''' </summary>
-    Public Sub aa(ByVal Drive As Object, _
+    Public Sub Powering(ByVal Drive As Object, _
                   ByVal LPP As Object, ByVal LPPM As Object, ByVal LWL As Object, _
                   ByVal BM As Object, ByVal DM As Object, ByVal WSurf As Object, _
                   ByVal CB As Object, ByVal CP As Object, ByVal CWP As Object, ByVal LCB As Object, _

@@ -1,3 +1,4 @@
+Imports Ship_Performance_Pro.Numerics
 Imports Microsoft.VisualBasic.FileIO.FileSystem
 Imports System.Drawing.Drawing2D
 Imports System.Drawing

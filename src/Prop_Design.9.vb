@@ -1,3 +1,4 @@
+Imports Ship_Performance_Pro.Numerics
 Partial Public Class Prop_Design
     ''' <summary>
     ''' Draws all Z blades, spaced evenly around the shaft, as lines along each radius, optionally

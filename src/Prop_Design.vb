@@ -3,7 +3,7 @@ Partial Public Class Prop_Design
     Dim obj As Object
     Dim RotPoint As FOC.TDPoint
 
-    Public Sub ac(ByVal Tipe, ByVal IZ, ByVal Dprop, ByVal AE, ByVal PD)
+    Public Sub Prop_Design(ByVal Tipe, ByVal IZ, ByVal Dprop, ByVal AE, ByVal PD)
         Dim i As Integer
         Dim cdo(15), Cpo(15) As Single
         Dim f_r(15), Camb_r(15) As Single

@@ -1,3 +1,4 @@
+Imports Ship_Performance_Pro.Numerics
 Public Class Rudder
 
     Private obj As Object

@@ -28,6 +28,7 @@ Partial Public Class Ship_Powering
     Dim Eta_H As Single
     Dim Rt_Rud As Single
     Dim AE As Single
+    Dim PR As Single
 
     Private Sub Power_Estimation()
         ' obj is typed As Object, so Powering, EHP_BHP, Open_KtKq and NOR15MCR are bound late and

@@ -24,7 +24,7 @@ Partial Public Class Ship_Powering
     ''' Each list is cleared before its headers are built because Columns.Add appends. A second load
     ''' would otherwise double the columns, and old rows would not match the new layout.
     ''' </summary>
-    Private Sub Main_Frame_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Main_Frame_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PoweringView.Columns.Clear()
         PoweringView.Items.Clear()
         HeaderPowering(PoweringView)

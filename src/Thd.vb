@@ -12,7 +12,7 @@ Public Class Thd
     ''Fn= froud number
     ''Output variable 1
     ''thd= thrust deduction factor
-    Function ae(ByVal Bm, ByVal Dm, ByVal Cb, ByVal LWL, ByVal Cp, ByVal LCB, ByVal Dia, ByVal Fn) As Single
+    Function Thd(ByVal Bm, ByVal Dm, ByVal Cb, ByVal LWL, ByVal Cp, ByVal LCB, ByVal Dia, ByVal Fn) As Single
         Dim par, K, Td, B, Ct, Ten As Single
 
         par = Bm / Dm * Cb      ''average cross-seccional area
@@ -28,7 +28,7 @@ Public Class Thd
         Ct = ((Bm * Dm) ^ 0.5 / Dia) ^ 0.192
         ' A base of zero or below gives NaN or zero here, and that carries through to the result.
         Ten = (1 - Cp + 0.0225 * LCB) ^ 0.01762
-        ae = Td + (1 - B * Ct / Ten)
+        Thd = Td + (1 - B * Ct / Ten)
     End Function
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Private Sub TdCal(ByVal Par, ByVal Fn, ByRef TdFact)
