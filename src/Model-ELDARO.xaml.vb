@@ -41,7 +41,25 @@ Partial Public Class Ship_Powering
         Pct_X_Value.Visible = False
     End Sub
 
-    Private Sub Btn_Save_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ''' <summary>
+    ''' Writes the powering table, its column headers and then one line a speed, as text to
+    ''' OutPowering.txt in the output folder.
+    ''' </summary>
+    Private Sub Btn_Save_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Save_Data.Click
+        Dim table As New System.Text.StringBuilder
+        For Each column As ColumnHeader In PoweringView.Columns
+            table.Append(column.Text.PadRight(14))
+        Next
+        table.AppendLine()
+        For Each row As ListViewItem In PoweringView.Items
+            For Each cell As ListViewItem.ListViewSubItem In row.SubItems
+                table.Append(cell.Text.PadRight(14))
+            Next
+            table.AppendLine()
+        Next
+        Dim objWriter As New System.IO.StreamWriter(Txt_Output_Address.Text + "\OutPowering.txt")
+        objWriter.Write(table.ToString())
+        objWriter.Close()
     End Sub
 
 End Class
