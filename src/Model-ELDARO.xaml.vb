@@ -48,12 +48,12 @@ Partial Public Class Ship_Powering
     Private Sub Btn_Save_Data_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Save_Data.Click
         Dim table As New System.Text.StringBuilder
         For Each column As ColumnHeader In PoweringView.Columns
-            table.Append(column.Text.PadRight(14))
+            table.Append(String.Format("{0,-14}", column.Text))
         Next
         table.AppendLine()
         For Each row As ListViewItem In PoweringView.Items
             For Each cell As ListViewItem.ListViewSubItem In row.SubItems
-                table.Append(cell.Text.PadRight(14))
+                table.Append(String.Format("{0,-14}", cell.Text))
             Next
             table.AppendLine()
         Next

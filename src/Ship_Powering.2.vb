@@ -34,6 +34,11 @@ Partial Public Class Ship_Powering
         ' obj is typed As Object, so Powering, EHP_BHP, Open_KtKq and NOR15MCR are bound late and
         ' a wrong name or argument count only fails when this runs.
         obj = New Powering
+        ' Each estimate fills the result lists anew; rows of an earlier one would lengthen the
+        ' tables that NOR15MCR and the charts read.
+        PoweringView.Items.Clear()
+        Propeller_Performance.Items.Clear()
+        PropellerGeometry.Items.Clear()
 
         ' Everything displayed below is read from Ship_Dimensions and the Rt_ fields after this
         ' call, so it has to run before any of the formatting.
