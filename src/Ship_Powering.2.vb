@@ -164,7 +164,7 @@ Partial Public Class Ship_Powering
 
     End Sub
 
-    Private Sub Btn_Per_Resistances_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Btn_Per_Resistances_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Per_Resistances.Click
         ' Drawing done through CreateGraphics is not kept and is wiped the next time the picture
         ' box repaints, as on the Refresh calls in Power_Estimation.
         Dim g As Graphics = Me.PictureResistance.CreateGraphics

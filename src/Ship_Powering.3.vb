@@ -155,7 +155,7 @@ Partial Public Class Ship_Powering
     End Sub
 
 
-    Private Sub Btn_View_Characteristic_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Btn_View_Characteristic_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_View_Characteristic.Click
         Dim g As Graphics
         Dim p As PictureBox
         PowerTitle.Visible = True

@@ -121,7 +121,7 @@ Partial Public Class Ship_Powering
         Power_Y.Visible = True
     End Sub
 
-    Private Sub Btn_Clear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Btn_Clear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Clear.Click
         Remove_Power()
         Me.PicturePowering.Image = Nothing
         PowerTitle.Visible = False
