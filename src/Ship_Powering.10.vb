@@ -80,7 +80,7 @@ Partial Public Class Ship_Powering
         Dim boxwidhy As Single = pic.Height / (nom - 1)
         Dim x, y, text As Single
 
-        Remove_Prop()
+        Remove_Prop_Design()
         For j = 0 To nom
             x = boxwidhx * j
             g.DrawLine(MyPen, x, 0, x, pic.Height)
