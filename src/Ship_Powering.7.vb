@@ -25,7 +25,7 @@ Partial Public Class Ship_Powering
         ' Column e is also read as text; the subtraction converts both strings to numbers.
         Dim yaxis_factor_rpm! = p.Height / (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(e).Text - PoweringView.Items.Item(0).SubItems.Item(e).Text)
 
-        a_rpmtm = p.Height - (yaxis_factor_rpm * PoweringView.Items.Item(0).SubItems.Item(e).Text)
+        a_rpmtm = p.Height
 
         c_rpmac = xaxis_factor_rpm * (FOC.Ship_Dimensions.Fn - CDbl(PoweringView.Items.Item(0).SubItems.Item(2).Text))
         d_rpmac = p.Location.Y + a_rpmtm + (yaxis_factor_rpm * (PoweringView.Items.Item(0).SubItems.Item(e).Text - TxtRMCR.Text))
