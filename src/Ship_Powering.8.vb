@@ -17,7 +17,7 @@ Partial Public Class Ship_Powering
         ' Pixels per unit of column e. The subtraction turns the cell text into numbers using the
         ' current culture, so the cells must be in that number format.
         Dim Wsp As Single = p.Height / (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(e).Text - PoweringView.Items(0).SubItems(e).Text)
-        Dim Oy As Single = p.Height - Wsp * PoweringView.Items(0).SubItems(e).Text
+        Dim Oy As Single = p.Height
         Dim Ax As Single = Hsp * (Ship_Dimensions.Fn - CDbl(PoweringView.Items(0).SubItems(2).Text))
         Dim Ay As Single = p.Location.Y + Oy + Wsp * (PoweringView.Items(0).SubItems(e).Text - TxtMCR.Text)
         ' The marker's bottom edge sits at Ay, so the marker image rests on the rated-power point.
