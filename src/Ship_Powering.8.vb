@@ -67,12 +67,14 @@ Partial Public Class Ship_Powering
         Dim Fy As New FontFamily("Times New Roman")
         Dim Fs As New Font(Fy, 9, FontStyle.Bold, GraphicsUnit.Point)
         Dim StrF As New StringFormat()
-        Dim X = New PointF(0, 10)
+        Dim X = New PointF(10, 0)
         Dim SolidBrush As New SolidBrush(Color.White)
         PowerYaxe.BackColor = Color.Black
-        ' Draws the label rotated to run down the axis.
-        StrF.FormatFlags = StringFormatFlags.DirectionVertical
+        ' Draws the label rotated to run down the axis. Mono's libgdiplus draws no
+        ' DirectionVertical text at a point, so the graphics are turned instead.
         Dim ShipDetailGraphics = PowerYaxe.CreateGraphics()
+        ShipDetailGraphics.TranslateTransform(PowerYaxe.Width, 0)
+        ShipDetailGraphics.RotateTransform(90)
         If e = 4 Then
             ShipDetailGraphics.DrawString("Cf [e-3]", Fs, SolidBrush, X, StrF)
         ElseIf e = 5 Then
@@ -125,7 +127,9 @@ Partial Public Class Ship_Powering
         Remove_Power()
         Me.PicturePowering.Image = Nothing
         PowerTitle.Visible = False
-        PowerYaxe.Visible = False
+        ' Repainting wipes the axis text; hiding the box would make the next View Graphic's
+        ' Visible = True repaint it after the text is drawn.
+        PowerYaxe.Invalidate()
         PowerXaxe.Visible = False
         PictureBox1.Visible = False
     End Sub
