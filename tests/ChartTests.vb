@@ -1,0 +1,100 @@
+Public Class ChartTests
+
+    ''' <summary>
+    ''' Reads the example file and runs Ship Powering on a new default form, as a user does. A new
+    ''' form is taken because Ship Powering adds its rows to the lists each time it runs.
+    ''' </summary>
+    Private Shared Function Powered(ByVal file As String) As Ship_Powering
+        Ship_Performance_Pro.My.MyProject.Forms.Ship_Powering = Nothing
+        Dim form = Ship_Performance_Pro.My.MyProject.Forms.Ship_Powering
+        form.Show()
+        form.Txt_Input_Address.Text = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "examples", file)
+        form.Txt_Output_Address.Text = Path.GetTempPath()
+        form.Btn_Read_Data.PerformClick()
+        form.Btn_Powering.PerformClick()
+        Return form
+    End Function
+
+    ''' <summary>
+    ''' Raises a mouse event on a control through its protected On... method, so the handler the
+    ''' form joins to it runs.
+    ''' </summary>
+    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    Private Shared Function Sum(ByVal ParamArray labels() As Label) As Integer
+        Return labels.Sum(Function(l) CInt(l.Text))
+    End Function
+
+    <Fact>
+    Public Sub Resistances_RudderPieShowsFourPercentages()
+        Dim form = Powered("rudder_ship.txt")
+        form.TabControlResult.SelectedTab = form.Ship_Resistance_Powering
+        form.Btn_Per_Resistances.PerformClick()
+        Assert.InRange(Sum(form.LblDcf, form.LblCf, form.LblCw, form.LblAdd), 98, 102)
+    End Sub
+
+    <Fact>
+    Public Sub Resistances_PodPieShowsFivePercentages()
+        Dim form = Powered("podded_ship.txt")
+        form.TabControlResult.SelectedTab = form.Ship_Resistance_Powering
+        Raise(form.PicturePod, "OnClick", EventArgs.Empty)
+        Assert.InRange(Sum(form.LblStrut, form.LblBody, form.LblFin, form.LblInter, form.LblWhirl), 98, 102)
+        Raise(form.PicturePod, "OnDoubleClick", EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub ShipCharacteristic_EachItemDrawsItsCurveAndClearRemovesIt()
+        Dim form = Powered("podded_ship.txt")
+        form.TabControlResult.SelectedTab = form.Ship_Characteristic
+        Dim titles As New List(Of String)
+        For Each item In form.ComboBox1.Items
+            form.ComboBox1.Text = item
+            form.Btn_View_Characteristic.PerformClick()
+            Assert.Equal(form.PoweringView.Items.Count, form.Power_X.Controls.Count)
+            Assert.Equal(form.PoweringView.Items.Count, form.Power_Y.Controls.Count)
+            Assert.True(form.PowerTitle.Visible)
+            titles.Add(form.PowerTitle.Text)
+            ' The MCR marker rests on the curve inside the plot.
+            If item = "Engine speed" Or item = "Break horse power" Then Assert.InRange(form.PictureBox1.Bottom, form.PicturePowering.Top, form.PicturePowering.Bottom)
+            form.Btn_Clear.PerformClick()
+            Assert.Empty(form.Power_X.Controls)
+            Assert.Empty(form.Power_Y.Controls)
+            Assert.False(form.PowerTitle.Visible)
+        Next
+        Assert.Equal(8, titles.Distinct().Count())
+    End Sub
+
+    <Fact>
+    Public Sub PropellerCharts_DrawWithScaleLabelsAndClear()
+        Dim form = Powered("rudder_ship.txt")
+        form.TabControlResult.SelectedTab = form.Propeller_Characteristic
+        form.Button5.PerformClick()
+        Assert.Equal(10, form.Propeller_X.Controls.Count)
+        Assert.Equal("1.000", form.Propeller_Y.Controls(8).Text)
+        form.Button4.PerformClick()
+        Assert.False(form.Propeller_X.Visible Or form.Propeller_Y.Visible Or form.PropTitle.Visible)
+        form.Button5.PerformClick()
+        Raise(form.PicturePropeller, "OnDoubleClick", EventArgs.Empty)
+        Assert.Empty(form.Propeller_X.Controls)
+        form.Button5.PerformClick()
+        form.TabControlResult.SelectedTab = form.Propeller_Dimension
+
+        ' Two rows of the geometry list in turn: each section brings its own scale labels and
+        ' leaves the propeller characteristic labels alone.
+        For Each row In {0, 6}
+            form.PropellerGeometry.SelectedItems.Clear()
+            form.PropellerGeometry.Items(row).Selected = True
+            Raise(form.PropellerGeometry, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Assert.Contains(form.PropellerGeometry.Items(row).SubItems(1).Text, form.ProfileTitle.Text)
+            Assert.Equal(10, form.Prop_Design_X.Controls.Count)
+            Assert.Equal(Format(CDbl(form.PropellerGeometry.Items(row).SubItems(2).Text), "0"), form.Prop_Design_X.Controls(8).Text)
+            Assert.Equal(10, form.Propeller_X.Controls.Count)
+        Next
+        Raise(form.PropellerDesign, "OnDoubleClick", EventArgs.Empty)
+        Assert.Empty(form.Prop_Design_X.Controls)
+        Assert.Empty(form.Prop_Design_Y.Controls)
+        Assert.False(form.ProfileTitle.Visible)
+    End Sub
+End Class
