@@ -17,7 +17,7 @@ Partial Public Class Ship_Powering
         ' Pixels per unit of column e. The subtraction turns the cell text into numbers using the
         ' current culture, so the cells must be in that number format.
         Dim Wsp As Single = p.Height / (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(e).Text - PoweringView.Items(0).SubItems(e).Text)
-        Dim Oy As Single = p.Height - Wsp * PoweringView.Items(0).SubItems(e).Text
+        Dim Oy As Single = p.Height
         Dim Ax As Single = Hsp * (Ship_Dimensions.Fn - CDbl(PoweringView.Items(0).SubItems(2).Text))
         Dim Ay As Single = p.Location.Y + Oy + Wsp * (PoweringView.Items(0).SubItems(e).Text - TxtMCR.Text)
         ' The marker's bottom edge sits at Ay, so the marker image rests on the rated-power point.
@@ -67,12 +67,14 @@ Partial Public Class Ship_Powering
         Dim Fy As New FontFamily("Times New Roman")
         Dim Fs As New Font(Fy, 9, FontStyle.Bold, GraphicsUnit.Point)
         Dim StrF As New StringFormat()
-        Dim X = New PointF(0, 10)
+        Dim X = New PointF(10, 0)
         Dim SolidBrush As New SolidBrush(Color.White)
         PowerYaxe.BackColor = Color.Black
-        ' Draws the label rotated to run down the axis.
-        StrF.FormatFlags = StringFormatFlags.DirectionVertical
+        ' Draws the label rotated to run down the axis. Mono's libgdiplus draws no
+        ' DirectionVertical text at a point, so the graphics are turned instead.
         Dim ShipDetailGraphics = PowerYaxe.CreateGraphics()
+        ShipDetailGraphics.TranslateTransform(PowerYaxe.Width, 0)
+        ShipDetailGraphics.RotateTransform(90)
         If e = 4 Then
             ShipDetailGraphics.DrawString("Cf [e-3]", Fs, SolidBrush, X, StrF)
         ElseIf e = 5 Then
@@ -121,11 +123,13 @@ Partial Public Class Ship_Powering
         Power_Y.Visible = True
     End Sub
 
-    Private Sub Btn_Clear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Btn_Clear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Clear.Click
         Remove_Power()
         Me.PicturePowering.Image = Nothing
         PowerTitle.Visible = False
-        PowerYaxe.Visible = False
+        ' Repainting wipes the axis text; hiding the box would make the next View Graphic's
+        ' Visible = True repaint it after the text is drawn.
+        PowerYaxe.Invalidate()
         PowerXaxe.Visible = False
         PictureBox1.Visible = False
     End Sub
