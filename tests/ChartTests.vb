@@ -1,21 +1,6 @@
 Public Class ChartTests
 
     ''' <summary>
-    ''' Reads the example file and runs Ship Powering on a new default form, as a user does. A new
-    ''' form is taken because Ship Powering adds its rows to the lists each time it runs.
-    ''' </summary>
-    Private Shared Function Powered(ByVal file As String) As Ship_Powering
-        Ship_Performance_Pro.My.MyProject.Forms.Ship_Powering = Nothing
-        Dim form = Ship_Performance_Pro.My.MyProject.Forms.Ship_Powering
-        form.Show()
-        form.Txt_Input_Address.Text = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "examples", file)
-        form.Txt_Output_Address.Text = Path.GetTempPath()
-        form.Btn_Read_Data.PerformClick()
-        form.Btn_Powering.PerformClick()
-        Return form
-    End Function
-
-    ''' <summary>
     ''' Raises a mouse event on a control through its protected On... method, so the handler the
     ''' form joins to it runs.
     ''' </summary>
@@ -29,7 +14,7 @@ Public Class ChartTests
 
     <Fact>
     Public Sub Resistances_RudderPieShowsFourPercentages()
-        Dim form = Powered("rudder_ship.txt")
+        Dim form = PoweringTests.Powered("rudder_ship.txt")
         form.TabControlResult.SelectedTab = form.Ship_Resistance_Powering
         form.Btn_Per_Resistances.PerformClick()
         Assert.InRange(Sum(form.LblDcf, form.LblCf, form.LblCw, form.LblAdd), 98, 102)
@@ -37,7 +22,7 @@ Public Class ChartTests
 
     <Fact>
     Public Sub Resistances_PodPieShowsFivePercentages()
-        Dim form = Powered("podded_ship.txt")
+        Dim form = PoweringTests.Powered("podded_ship.txt")
         form.TabControlResult.SelectedTab = form.Ship_Resistance_Powering
         Raise(form.PicturePod, "OnClick", EventArgs.Empty)
         Assert.InRange(Sum(form.LblStrut, form.LblBody, form.LblFin, form.LblInter, form.LblWhirl), 98, 102)
@@ -46,7 +31,7 @@ Public Class ChartTests
 
     <Fact>
     Public Sub ShipCharacteristic_EachItemDrawsItsCurveAndClearRemovesIt()
-        Dim form = Powered("podded_ship.txt")
+        Dim form = PoweringTests.Powered("podded_ship.txt")
         form.TabControlResult.SelectedTab = form.Ship_Characteristic
         Dim titles As New List(Of String)
         For Each item In form.ComboBox1.Items
@@ -68,7 +53,7 @@ Public Class ChartTests
 
     <Fact>
     Public Sub PropellerCharts_DrawWithScaleLabelsAndClear()
-        Dim form = Powered("rudder_ship.txt")
+        Dim form = PoweringTests.Powered("rudder_ship.txt")
         form.TabControlResult.SelectedTab = form.Propeller_Characteristic
         form.Button5.PerformClick()
         Assert.Equal(10, form.Propeller_X.Controls.Count)
