@@ -30,7 +30,7 @@ Partial Public Class Ship_Powering
         Pct_Y_Value.Location = New Point(5, GroupBox4.Height / 2 - Pct_Y_Value.Height / 2)
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Picture_Pressure.Visible = False
         ' Dropping the image as well as hiding the box leaves no old plot to reappear.
         Picture_Pressure.Image = Nothing

@@ -191,7 +191,7 @@ Partial Public Class Ship_Powering
     Private Sub Btn_Back_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Back.Click
         Me.Close()
     End Sub
-    Private Sub Btn_Simulation_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Btn_Simulation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Simulation.Click
         Me.Cursor = Cursors.WaitCursor
         Me.Text = Nothing
         Try

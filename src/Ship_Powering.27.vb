@@ -217,7 +217,7 @@ Partial Public Class Ship_Powering
         'scalar of teo vctor A and B =ab
         ab = A(1) * B(1) + A(2) * B(2) + A(3) * B(3)
     End Function
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Picture_Pressure.Visible = True
         Lbl_Header.Visible = True
         ' The text is converted implicitly and also indexes cppl and cpmi, so a non-numeric entry
