@@ -143,8 +143,9 @@ Partial Public Class Ship_Powering
         ReDim rk(50), wl(100), v(30, 30), ysij1(50), awij(50), b(50, 50)
 
         For j = 1 To lskli
-            For i = 1 To i0
-                rk(i) = WCHAM(1, j)
+            ' WCHAM holds chord points down its first index and radii along its second.
+            For i = 1 To lrad2
+                rk(i) = WCHAM(j, i)
             Next i
             Linin(rij, ysij1, radi2, rk, i0, lrad2)
             For l = 1 To i0
@@ -156,7 +157,7 @@ Partial Public Class Ship_Powering
             ' 11..20.
             lskj = 1 + ((k - 1) * j0)
             For i = 1 To lskli
-                wl(i) = b(1, i)
+                wl(i) = b(k, i)
             Next i
             Linin(xij, awij, X, wl, j0, lskli)
             For j = 1 To j0
