@@ -218,6 +218,7 @@ Partial Public Class Ship_Powering
             Splitblade = 1
             Dr = 0
         End If
+        ReDim Adf(Splitblade), Ktf(Splitblade), Kqf(Splitblade), FAJ(Splitblade), FTP(Splitblade), FQP(Splitblade), FETA(Splitblade), xij(30), cppl(10, 10), cpmi(10, 10)
 
         Dim J As Single
         Dim i, j1, k1 As Integer
@@ -259,6 +260,8 @@ Partial Public Class Ship_Powering
         outfiles = Txt_Output_Address.Text + "\OutPropPerf.txt"
         Dim objWriter As New System.IO.StreamWriter(outfiles)
         Try
+            ' The report starts afresh after the propeller tables that PROPDIMENSION wrote.
+            sb = New StringBuilder
             sb.AppendLine(" Diameter    Adj       Kt Model    10 Kq Model      Eta Model       Kt FShip    10 Kq FShip      Eta FShip")
 
             ' xx1 counts the runs 1, 2, 3 and is passed to KTKQPROP with each J.
@@ -279,10 +282,11 @@ Partial Public Class Ship_Powering
                 Kqf(j1) = Kqi(1)
                 FAJ(j1) = J
                 FTP(j1) = Kti(1)
-                ' FQP stores 10 Kq to match the report header, while Kqf keeps the raw Kq.
-                FQP(j1) = 10 * Kqi(1)
+                ' KTKQPROP returns 10 Kq already, as the report header has it.
+                FQP(j1) = Kqi(1)
                 FETA(j1) = Vai(1)
                 xx1 = xx1 + 1
+                sb.AppendLine(Format(2 * RemP, "0.000").PadLeft(9) + Format(Adf(j1), "0.000").PadLeft(7) + Format(Ktf(j1), "0.0000").PadLeft(15) + Format(Kqf(j1), "0.0000").PadLeft(15) + Format(FETA(j1), "0.0000").PadLeft(15) + Format(FTP(j1), "0.0000").PadLeft(15) + Format(FQP(j1), "0.0000").PadLeft(15) + Format(FETA(j1), "0.0000").PadLeft(15))
             Next
             sb.AppendLine(" ----------------------------------------------------------------------------------------------------------------------")
             sb.AppendLine("  Pressure distribution ")
