@@ -264,8 +264,8 @@ Partial Public Class Ship_Powering
             sb = New StringBuilder
             sb.AppendLine(" Diameter    Adj       Kt Model    10 Kq Model      Eta Model       Kt FShip    10 Kq FShip      Eta FShip")
 
-            ' xx1 counts the runs 1, 2, 3 and is passed to KTKQPROP with each J.
-            xx1 = 1
+            ' xx1 holds the number of blades, which KTKQPROP takes as k0 with each J.
+            xx1 = FOC.Ship_Dimensions.Z
             For j1 = 1 To Splitblade
                 If TextBox8.Text = "" Then
                     J = CDbl(TxtMinAdj.Text) + (j1 - 1) * Dr
@@ -285,7 +285,6 @@ Partial Public Class Ship_Powering
                 ' KTKQPROP returns 10 Kq already, as the report header has it.
                 FQP(j1) = Kqi(1)
                 FETA(j1) = Vai(1)
-                xx1 = xx1 + 1
                 sb.AppendLine(Format(2 * RemP, "0.000").PadLeft(9) + Format(Adf(j1), "0.000").PadLeft(7) + Format(Ktf(j1), "0.0000").PadLeft(15) + Format(Kqf(j1), "0.0000").PadLeft(15) + Format(FETA(j1), "0.0000").PadLeft(15) + Format(FTP(j1), "0.0000").PadLeft(15) + Format(FQP(j1), "0.0000").PadLeft(15) + Format(FETA(j1), "0.0000").PadLeft(15))
             Next
             sb.AppendLine(" ----------------------------------------------------------------------------------------------------------------------")
