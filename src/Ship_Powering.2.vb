@@ -34,6 +34,11 @@ Partial Public Class Ship_Powering
         ' obj is typed As Object, so Powering, EHP_BHP, Open_KtKq and NOR15MCR are bound late and
         ' a wrong name or argument count only fails when this runs.
         obj = New Powering
+        ' Each estimate fills the result lists anew; rows of an earlier one would lengthen the
+        ' tables that NOR15MCR and the charts read.
+        PoweringView.Items.Clear()
+        Propeller_Performance.Items.Clear()
+        PropellerGeometry.Items.Clear()
 
         ' Everything displayed below is read from Ship_Dimensions and the Rt_ fields after this
         ' call, so it has to run before any of the formatting.
@@ -164,7 +169,7 @@ Partial Public Class Ship_Powering
 
     End Sub
 
-    Private Sub Btn_Per_Resistances_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Btn_Per_Resistances_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Per_Resistances.Click
         ' Drawing done through CreateGraphics is not kept and is wiped the next time the picture
         ' box repaints, as on the Refresh calls in Power_Estimation.
         Dim g As Graphics = Me.PictureResistance.CreateGraphics
