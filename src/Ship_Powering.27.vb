@@ -220,6 +220,10 @@ Partial Public Class Ship_Powering
     End Function
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Picture_Pressure.Visible = True
+        ' A new radius is drawn on a clean picture with its own scale labels.
+        Picture_Pressure.Refresh()
+        Pnl_X_Axis.Controls.Clear()
+        Pnl_Y_axis.Controls.Clear()
         Lbl_Header.Visible = True
         ' The text is converted implicitly and also indexes cppl and cpmi, so a non-numeric entry
         ' throws.
@@ -245,16 +249,21 @@ Partial Public Class Ship_Powering
         j0 = 10
         x = j0
         Dim Wx As Single = objPictureBox.Width / (xij(x) - xij(1))
-        ' The plot spans cp from 0.1 at the top to -0.1 at the bottom. With Height 200, Wy is 1000
-        ' and cp=0.05 lands at y=50.
-        Dim Wy As Single = objPictureBox.Height / (0.2)
+        ' The plot spans cp from cpx at the top to -cpx at the bottom, cpx being the largest size
+        ' of cp on either side at this radius, and at least 0.1. With Height 200 and cpx = 0.1, Wy
+        ' is 1000 and cp=0.05 lands at y=50.
+        Dim cpx As Single = 0.1
+        For cThick = 1 To x
+            cpx = Math.Max(cpx, Math.Max(Math.Abs(cppl(TextBox4.Text, cThick)), Math.Abs(cpmi(TextBox4.Text, cThick))))
+        Next cThick
+        Dim Wy As Single = objPictureBox.Height / (2 * cpx)
         ReDim XPosi(x)
         For cThick = 1 To x
 
             ' This reduces to Width*(cThick-1)/(x-1): the points are evenly spaced edge to edge.
             XPosi(cThick) = Wx * ((cThick - 1) * (xij(x) - xij(1)) / (x - 1))
-            yj(cThick) = Wy * (0.1 - cppl(TextBox4.Text, cThick))
-            yjm(cThick) = Wy * (0.1 - cpmi(TextBox4.Text, cThick))
+            yj(cThick) = Wy * (cpx - cppl(TextBox4.Text, cThick))
+            yjm(cThick) = Wy * (cpx - cpmi(TextBox4.Text, cThick))
 
         Next cThick
         Dim SBrush As New SolidBrush(Color.LimeGreen)  ''''suc lin
@@ -284,7 +293,7 @@ Partial Public Class Ship_Powering
             PropXaxis(xPosition, 5, xij(i + 1))
             Dim yPosition As Single = (objPictureBox.Height / (j0 - 1)) * (i - 1)
             g.DrawLine(p10, 0, yPosition, objPictureBox.Width, yPosition)
-            Dim yLabel As Single = 0.1 - (0.2 / (j0 - 1)) * (i - 1)
+            Dim yLabel As Single = cpx - (2 * cpx / (j0 - 1)) * (i - 1)
             PropYAxis(3, yPosition, yLabel)
         Next
         Call Yaxes()
