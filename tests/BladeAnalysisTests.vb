@@ -1,0 +1,100 @@
+Public Class BladeAnalysisTests
+
+    ' Read Data and Ship Powering on the rudder ship, then Run Simulation at the working J into a
+    ' fresh output folder.
+    Shared Function Simulated() As Ship_Powering
+        Dim form = PoweringTests.Powered("rudder_ship.txt")
+        form.Txt_Output_Address.Text = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        form.TabControlResult.SelectedTab = form.Propeller_Blade_Analysis
+        form.Btn_Simulation.PerformClick()
+        Return form
+    End Function
+
+    Shared Function Rows(text As String) As Single()()
+        Dim lines = text.Split({vbCrLf, vbLf}, StringSplitOptions.None)
+        Dim first = Array.FindIndex(lines, Function(s) s.StartsWith(" Diameter"))
+        Return lines.Skip(first + 1).TakeWhile(Function(s) Not s.StartsWith(" ---")).Select(Function(s) s.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(v) CSng(Val(v))).ToArray()).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub RunSimulation_ReportsKtKqEtaPerJAndThePressureTable()
+        Dim form = Simulated()
+        Dim report = File.ReadAllText(Path.Combine(form.Txt_Output_Address.Text, "OutPropPerf.txt"))
+        Assert.Equal(report, form.TextBox2.Text)
+        Assert.True(File.Exists(Path.Combine("Propeller", "OutProptbl.txt")) And File.Exists(Path.Combine("Propeller", "OutPropCamb.txt")))
+        Dim row = Rows(report).Single()
+        Dim J = CSng(form.TextBox8.Text)
+        Assert.Equal(J, row(1), 3)
+        ' The open-water table of Ship Powering, at the nearest J.
+        Dim table = form.Propeller_Performance.Items.Cast(Of ListViewItem).OrderBy(Function(it) Math.Abs(CSng(it.SubItems(0).Text) - J)).First()
+        Dim kt = CSng(table.SubItems(1).Text), kq10 = CSng(table.SubItems(2).Text)
+        Assert.InRange(row(2), kt / 2, kt * 2)
+        Assert.InRange(row(3), kq10 / 2, kq10 * 2)
+        Assert.False(Single.IsNaN(row(4)) Or Single.IsInfinity(row(4)))
+        Assert.Equal(10, report.Split({"r/R :"}, StringSplitOptions.None).Length - 1)
+        Assert.Equal(100, report.Split({vbLf}, StringSplitOptions.None).Count(Function(s) s.Trim().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Length = 3 And Not s.Contains("/")))
+
+        ' A sweep from Min in No.steps steps: each J on a line of its own, Kt falling as J rises.
+        form.TextBox8.Text = "" : form.TxtMinAdj.Text = "0.3" : form.TxtMaxAdj.Text = "0.9" : form.TextBox3.Text = "3"
+        form.Btn_Simulation.PerformClick()
+        Dim sweep = Rows(form.TextBox2.Text)
+        Assert.Equal({0.3F, 0.5F, 0.7F}, sweep.Select(Function(r) r(1)).ToArray())
+        Assert.True(sweep(0)(2) > sweep(1)(2) And sweep(1)(2) > sweep(2)(2) And sweep(2)(2) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub ViewGraphics_DrawsBothSidesWithAxisLabels_ClearViewHidesThem()
+        Dim form = Simulated()
+        For Each radius In {"1", "5"}
+            form.TextBox4.Text = radius
+            form.Button2.PerformClick()
+            Application.DoEvents()
+            Assert.True(form.Picture_Pressure.Visible And form.Pnl_X_Axis.Visible And form.Pnl_Y_axis.Visible)
+            Assert.Equal({10, 10}, {form.Pnl_X_Axis.Controls.Count, form.Pnl_Y_axis.Controls.Count})
+        Next
+        form.Button6.PerformClick()
+        Assert.False(form.Picture_Pressure.Visible Or form.Pnl_X_Axis.Visible Or form.Pnl_Y_axis.Visible Or form.Lbl_Header.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub PROPDOFFSET_LaysInterleavedRadiiPointsOnTheirRadiiAndUnitNormals()
+        Dim form = PoweringTests.Powered("rudder_ship.txt")
+        Dim rij(30), cij(30), pdij(30), xij(30), rmn(30), cmn(30), tgmn(30), hmn(30), xmn(30) As Single
+        Dim rtetij(30, 30), notet(30, 30), nor(30, 30), tmn(30, 30), rtmn(30, 30), tmn2(30, 30) As Single
+        Dim pij(3, 30, 30), noij(3, 30, 30), lij(3, 30, 30), qmn(3, 30, 30), nomn(3, 30, 30) As Single
+        Dim r0 As Single
+        form.PROPDOFFSET(10, 10, rij, cij, pdij, xij, rtetij, pij, noij, notet, nor, tmn, lij, rmn, cmn, tgmn, hmn, xmn, rtmn, qmn, tmn2, nomn, r0)
+        Assert.Equal(FOC.Ship_Dimensions.Dp / 2, r0, 4)
+        Assert.Equal(FOC.Prop.r_R(1), rmn(1), 4)
+        Assert.Equal(1.0F, rmn(11), 4)
+        For i = 1 To 10
+            Assert.True(rmn(i) < rij(i) And rij(i) < rmn(i + 1))
+            Assert.True(xij(i) < xmn(i) And xmn(i) < xij(i + 1))
+        Next
+        For i = 1 To 11
+            For j = 1 To 10
+                Assert.Equal(rmn(i), CSng(Math.Sqrt(qmn(2, j, i) ^ 2 + qmn(3, j, i) ^ 2)), 4)
+            Next
+        Next
+        For i = 1 To 10
+            For j = 1 To 11
+                Assert.InRange(CSng(Math.Sqrt(pij(2, j, i) ^ 2 + pij(3, j, i) ^ 2)), rij(i) * 0.99F, rij(i) * 1.001F)
+                Assert.Equal(1.0F, CSng(Math.Sqrt(noij(1, j, i) ^ 2 + noij(2, j, i) ^ 2 + noij(3, j, i) ^ 2)), 4)
+                If j <= 10 Then Assert.Equal(1.0F, CSng(Math.Sqrt(nomn(1, j, i) ^ 2 + nomn(2, j, i) ^ 2 + nomn(3, j, i) ^ 2)), 4)
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Ludcmp_Solvlu_SolveASystemThatNeedsPivoting()
+        ' A is held (column, row): rows 0 2 1 | 1 1 1 | 2 1 3 with x = (1, 2, 3) give b = (7, 6, 13).
+        Dim A(3, 3) As Single, order(3) As Single, x(1, 3) As Single
+        A(1, 1) = 0 : A(2, 1) = 2 : A(3, 1) = 1
+        A(1, 2) = 1 : A(2, 2) = 1 : A(3, 2) = 1
+        A(1, 3) = 2 : A(2, 3) = 1 : A(3, 3) = 3
+        Dim form = Ship_Performance_Pro.My.MyProject.Forms.Ship_Powering
+        form.ludcmp(A, 3, 3, order)
+        form.solvlu(A, New Single() {0, 7, 6, 13}, x, 3, order)
+        Assert.Equal({1.0F, 2.0F, 3.0F}, {x(1, 1), x(1, 2), x(1, 3)}.Select(Function(v) CSng(Math.Round(v, 4))).ToArray())
+    End Sub
+End Class
