@@ -6,6 +6,7 @@ Public Class BladeAnalysisTests
         Dim form = PoweringTests.Powered("rudder_ship.txt")
         form.Txt_Output_Address.Text = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         form.TabControlResult.SelectedTab = form.Propeller_Blade_Analysis
+        If Directory.Exists("Propeller") Then Directory.Delete("Propeller", True)
         form.Btn_Simulation.PerformClick()
         Return form
     End Function
