@@ -62,9 +62,9 @@ Partial Public Class Ship_Powering
         ' By not including an expression for RETA, that in effect is what
         ' is being accomplished.
         '
-        eta(1) = fjm * rkt(1) * 0.5 / 3.141592654 / rkq(1)
-        ' eta = J*KT/(2*pi*KQ); e.g. J=0.8, rkt=0.2, rkq=0.3 gives 0.0849.
-        eta(2) = fjm * rkt(2) * 0.5 / 3.141592654 / rkq(2)
+        eta(1) = fjm * rkt(1) * 0.5 / 3.141592654 / (rkq(1) / 10)
+        ' rkq holds 10 KQ, so eta = J*KT/(2*pi*rkq/10); e.g. J=0.8, rkt=0.2, rkq=0.3 gives 0.849.
+        eta(2) = fjm * rkt(2) * 0.5 / 3.141592654 / (rkq(2) / 10)
 
         '
         ' Thus, we are now done with our estimates of thrust and torque coefficients and 

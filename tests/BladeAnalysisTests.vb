@@ -31,7 +31,7 @@ Public Class BladeAnalysisTests
         Dim kt = CSng(table.SubItems(1).Text), kq10 = CSng(table.SubItems(2).Text)
         Assert.InRange(row(2), kt / 2, kt * 2)
         Assert.InRange(row(3), kq10 / 2, kq10 * 2)
-        Assert.False(Single.IsNaN(row(4)) Or Single.IsInfinity(row(4)))
+        Assert.Equal(J * row(2) / (2 * Math.PI * row(3) / 10), row(4), 3)
         Assert.Equal(10, report.Split({"r/R :"}, StringSplitOptions.None).Length - 1)
         Assert.Equal(100, report.Split({vbLf}, StringSplitOptions.None).Count(Function(s) s.Trim().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Length = 3 And Not s.Contains("/")))
 
