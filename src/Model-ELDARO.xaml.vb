@@ -17,17 +17,19 @@ Partial Public Class Ship_Powering
         Dim fontfamily As New FontFamily("Times New Roman")
         Dim font As New Font(fontfamily, 9, FontStyle.Bold, GraphicsUnit.Point)
         Dim SF As New StringFormat()
-        Dim Point As New PointF(0, 10)
+        Dim Point As New PointF(10, 0)
         Dim bsh As New SolidBrush(Color.White)
-        SF.FormatFlags = StringFormatFlags.DirectionVertical
-        Dim g As Graphics
-        ' Text drawn through CreateGraphics is not kept by the control, so it must be drawn again
-        ' after the box repaints.
-        g = Pct_Y_Value.CreateGraphics()
-        g.DrawString("Pressure [N/m2]", font, bsh, Point, SF)
         ' Centres the title vertically in GroupBox4: a height of 300 with a 100 high box gives Y =
         ' 100.
         Pct_Y_Value.Location = New Point(5, GroupBox4.Height / 2 - Pct_Y_Value.Height / 2)
+        Dim g As Graphics
+        ' Text drawn through CreateGraphics is not kept by the control, so it must be drawn again
+        ' after the box repaints. Mono's libgdiplus draws no DirectionVertical text at a point, so
+        ' the graphics are turned to run the title down the box.
+        g = Pct_Y_Value.CreateGraphics()
+        g.TranslateTransform(Pct_Y_Value.Width, 0)
+        g.RotateTransform(90)
+        g.DrawString("Pressure [N/m2]", font, bsh, Point, SF)
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click

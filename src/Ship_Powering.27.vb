@@ -237,6 +237,8 @@ Partial Public Class Ship_Powering
         Pnl_X_Axis.Visible = True
         Pnl_Y_axis.Visible = True
         Pct_Y_Value.Visible = True
+        ' The boxes just shown paint first, so that their first paint does not wipe the curves.
+        Application.DoEvents()
         Dim g As Graphics = Picture_Pressure.CreateGraphics
 
         Dim objPictureBox As PictureBox = Picture_Pressure

@@ -2162,7 +2162,7 @@ Partial Class Ship_Powering
         Me.GroupBox1.Controls.Add(Me.TxtMaxAdj)
         Me.GroupBox1.Controls.Add(Me.TxtMinAdj)
         Me.GroupBox1.Controls.Add(Me.Btn_Simulation)
-        Me.GroupBox1.Location = New System.Drawing.Point(11, 893)
+        Me.GroupBox1.Location = New System.Drawing.Point(11, 623)
         Me.GroupBox1.Margin = New System.Windows.Forms.Padding(4)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Padding = New System.Windows.Forms.Padding(4)
@@ -2277,7 +2277,7 @@ Partial Class Ship_Powering
         Me.TextBox1.Multiline = True
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        Me.TextBox1.Size = New System.Drawing.Size(665, 678)
+        Me.TextBox1.Size = New System.Drawing.Size(665, 604)
         Me.TextBox1.TabIndex = 247
         '
         'Propeller_Characteristic

@@ -6,6 +6,8 @@ Public Class BladeAnalysisTests
         Dim form = PoweringTests.Powered("rudder_ship.txt")
         form.Txt_Output_Address.Text = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         form.TabControlResult.SelectedTab = form.Propeller_Blade_Analysis
+        ' Run Simulation and its J boxes lie inside the tab, where a user can reach them.
+        Assert.True(form.Propeller_Blade_Analysis.ClientRectangle.Contains(form.GroupBox1.Bounds))
         If Directory.Exists("Propeller") Then Directory.Delete("Propeller", True)
         form.Btn_Simulation.PerformClick()
         Return form
