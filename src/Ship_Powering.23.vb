@@ -15,9 +15,8 @@ Partial Public Class Ship_Powering
         cdc(2) = C(2) / cab
         cdc(3) = C(3) / cab
     End Sub
-    Public Sub h0dphi(ByVal r, ByVal tgmn, ByVal phi0, ByVal dcmn, ByVal hmn, ByVal h0, ByRef dphi)
+    Public Sub h0dphi(ByVal r, ByVal tgmn, ByVal phi0, ByVal dcmn, ByVal hmn, ByRef h0, ByRef dphi)
         Dim cq, cphi As Single
-        ' h0 is passed ByVal, so this value feeds cq only and never reaches the caller.
         h0 = r * tgmn
         cq = 1.0# / (r ^ 2 + h0 ^ 2) ^ 0.5
         cphi = 0.25 * dcmn * cq

@@ -60,7 +60,7 @@ Public Class BladeAnalysisTests
     End Sub
 
     <Fact>
-    Public Sub PROPDOFFSET_LaysInterleavedRadiiPointsOnTheirRadiiAndUnitNormals()
+    Public Sub PROPDOFFSET_LaysInterleavedRadiiPointsOnTheirRadiiAndUnitNormals_h0dphiHandsOnThePitch()
         Dim form = PoweringTests.Powered("rudder_ship.txt")
         Dim rij(30), cij(30), pdij(30), xij(30), rmn(30), cmn(30), tgmn(30), hmn(30), xmn(30) As Single
         Dim rtetij(30, 30), notet(30, 30), nor(30, 30), tmn(30, 30), rtmn(30, 30), tmn2(30, 30) As Single
@@ -86,6 +86,10 @@ Public Class BladeAnalysisTests
                 If j <= 10 Then Assert.Equal(1.0F, CSng(Math.Sqrt(nomn(1, j, i) ^ 2 + nomn(2, j, i) ^ 2 + nomn(3, j, i) ^ 2)), 4)
             Next
         Next
+        ' h0dphi hands the trailing-edge pitch r * tgmn back to its caller, where Wake starts from it.
+        Dim h0, dphi As Single
+        form.h0dphi(rmn(5), tgmn(5), 0, cmn(5) / 10, hmn(5), h0, dphi)
+        Assert.Equal(rmn(5) * tgmn(5), h0, 4)
     End Sub
 
     <Fact>
