@@ -12,7 +12,7 @@ Partial Public Class Ship_Powering
         ' Pixels per speed unit; cell texts are converted to numbers implicitly.
         XSpacing = p.Width / (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(2).Text - PoweringView.Items.Item(0).SubItems.Item(2).Text)
         YSpacing = p.Height / (PoweringView.Items.Item(0).SubItems.Item(e).Text - PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(e).Text)
-        X1 = XSpacing * (FOC.Ship_Dimensions.Fn - PoweringView.Items.Item(0).SubItems.Item(2).Text)
+        X1 = p.Location.X + XSpacing * (FOC.Ship_Dimensions.Fn - PoweringView.Items.Item(0).SubItems.Item(2).Text)
         ' Measured down from the first row's value, so the largest coefficient sits at the top
         ' edge.
         Y1 = p.Location.Y + YSpacing * (PoweringView.Items.Item(0).SubItems.Item(e).Text - TxtCf.Text)
@@ -49,6 +49,7 @@ Partial Public Class Ship_Powering
             Y2 = PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(e).Text + YSpacing2 * (ithe)
             PowerYBoxes(3, RowSpacing, Y2, e)
         Next
+        TopSpacing.Dispose() : Pen1.Dispose()
     End Sub
 
     Sub Cw_Curve(ByVal e, ByVal g, ByVal p)
@@ -58,7 +59,7 @@ Partial Public Class Ship_Powering
         ' Here the last row must hold the largest wave coefficient; the vertical axis is flipped
         ' relative to Cf_Curve.
         YSpacing = p.Height / (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(5).Text - PoweringView.Items.Item(0).SubItems.Item(5).Text)
-        X1 = XSpacing * (FOC.Ship_Dimensions.Fn - PoweringView.Items.Item(0).SubItems.Item(2).Text)
+        X1 = p.Location.X + XSpacing * (FOC.Ship_Dimensions.Fn - PoweringView.Items.Item(0).SubItems.Item(2).Text)
         Y1 = p.Location.Y + YSpacing * (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(5).Text - TxtCw.Text)
         PictureBox1.Location = New Point(X1 + PictureBox1.Width / 2, Y1 - PictureBox1.Height)
         Dim ArrayY(PoweringView.Items.Count) As Single
@@ -88,6 +89,7 @@ Partial Public Class Ship_Powering
             Y2 = PoweringView.Items.Item(0).SubItems.Item(5).Text + YSpacing2 * (ithe)
             PowerYBoxes(3, RowSpacing, Y2, e)
         Next
+        TopSpacing.Dispose() : Pen1.Dispose()
     End Sub
 
 End Class

@@ -55,6 +55,7 @@ Partial Public Class Ship_Powering
             i1 = PoweringView.Items(0).SubItems(e).Text + f1 * i
             Call PowerYBoxes(3, h1, i1, e)
         Next
+        Pn.Dispose() : Br.Dispose()
 
     End Sub
 
@@ -65,7 +66,7 @@ Partial Public Class Ship_Powering
         ' The efficiency axis is fixed at 0 to 1 over the full height.
         Dim a1 As Single = p.Height / 1
         Dim b As Single = p.Height - (a1 * PoweringView.Items(0).SubItems(e).Text)
-        Dim bb As Single = a * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
+        Dim bb As Single = p.Location.X + a * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
         ' Adding p.Location.Y converts to form coordinates, because the marker is placed on the
         ' form rather than in p.
         Dim c As Single = p.Location.Y + b + a1 * (PoweringView.Items(0).SubItems(e).Text - TxtEta_O.Text)
@@ -108,6 +109,7 @@ Partial Public Class Ship_Powering
             i1 = (1 / (PoweringView.Items.Count - 1)) * i
             Call PowerYBoxes(3, h1, i1, e)
         Next
+        Pn.Dispose() : Br.Dispose()
 
     End Sub
 

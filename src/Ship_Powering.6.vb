@@ -17,7 +17,7 @@ Partial Public Class Ship_Powering
         ' Example: height 240 gives 200 px per unit, so a first value of 0.9 gives Add1 = 240 -
         ' 180 = 60.
         Dim Add1 As Single = p.Height - (SecondRes_2 * PoweringView.Items(0).SubItems(e).Text)
-        Dim Xpos As Single = SecondRes_1 * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
+        Dim Xpos As Single = p.Location.X + SecondRes_1 * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
         ' Adds p.Location.Y because the marker is placed on the form, while the curve points are
         ' relative to p.
         Dim Ypos As Single = p.Location.Y + Add1 + SecondRes_2 * (PoweringView.Items(0).SubItems(e).Text - TxtEta_R.Text)
@@ -61,6 +61,7 @@ Partial Public Class Ship_Powering
 
             PowerYBoxes(3, YPosition2, Hor_Label_Pos2, e)
         Next
+        WhitePen.Dispose() : whitebrush.Dispose()
 
     End Sub
 
@@ -74,7 +75,7 @@ Partial Public Class Ship_Powering
         Dim SecondRes_1 As Single = (p.Width / (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text))
         Dim SecondRes_2 As Single = p.Height / 2
         Dim Add1 As Single = p.Height - (SecondRes_2 * PoweringView.Items(0).SubItems(e).Text)
-        Dim Xpos As Single = SecondRes_1 * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
+        Dim Xpos As Single = p.Location.X + SecondRes_1 * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
         Dim Ypos As Single = p.Location.Y + Add1 + SecondRes_2 * (PoweringView.Items(0).SubItems(e).Text - TxtHull.Text)
         PictureBox1.Location = New Point(Xpos + (PictureBox1.Size.Width / 2), (Ypos - PictureBox1.Size.Height))
 
@@ -112,6 +113,7 @@ Partial Public Class Ship_Powering
 
             PowerYBoxes(3, YPosition2, Hor_Label_Pos2, e)
         Next
+        WhitePen.Dispose() : whitebrush.Dispose()
 
     End Sub
 

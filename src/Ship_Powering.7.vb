@@ -27,7 +27,7 @@ Partial Public Class Ship_Powering
 
         a_rpmtm = p.Height
 
-        c_rpmac = xaxis_factor_rpm * (FOC.Ship_Dimensions.Fn - CDbl(PoweringView.Items.Item(0).SubItems.Item(2).Text))
+        c_rpmac = p.Location.X + xaxis_factor_rpm * (FOC.Ship_Dimensions.Fn - CDbl(PoweringView.Items.Item(0).SubItems.Item(2).Text))
         d_rpmac = p.Location.Y + a_rpmtm + (yaxis_factor_rpm * (PoweringView.Items.Item(0).SubItems.Item(e).Text - TxtRMCR.Text))
 
         PictureBox1.Location = New Point(c_rpmac + PictureBox1.Size.Width / 2, d_rpmac - PictureBox1.Size.Height)
@@ -75,6 +75,7 @@ Partial Public Class Ship_Powering
 
 
         Next
+        pen.Dispose() : w_pen.Dispose()
 
 
 

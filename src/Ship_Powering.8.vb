@@ -18,7 +18,7 @@ Partial Public Class Ship_Powering
         ' current culture, so the cells must be in that number format.
         Dim Wsp As Single = p.Height / (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(e).Text - PoweringView.Items(0).SubItems(e).Text)
         Dim Oy As Single = p.Height
-        Dim Ax As Single = Hsp * (Ship_Dimensions.Fn - CDbl(PoweringView.Items(0).SubItems(2).Text))
+        Dim Ax As Single = p.Location.X + Hsp * (Ship_Dimensions.Fn - CDbl(PoweringView.Items(0).SubItems(2).Text))
         Dim Ay As Single = p.Location.Y + Oy + Wsp * (PoweringView.Items(0).SubItems(e).Text - TxtMCR.Text)
         ' The marker's bottom edge sits at Ay, so the marker image rests on the rated-power point.
         PictureBox1.Location = New Point((Ax + PictureBox1.Size.Width / 2), Ay - PictureBox1.Size.Height)
@@ -57,6 +57,7 @@ Partial Public Class Ship_Powering
             Dim Py2 As Single = (PoweringView.Items(0).SubItems(e).Text + Advance * (counter))
             PowerYBoxes(3, Py, Py2, e)
         Next
+        pp.Dispose() : CR.Dispose()
     End Sub
 
     ''' <summary>
@@ -92,6 +93,7 @@ Partial Public Class Ship_Powering
         ElseIf e = 24 Then
             ShipDetailGraphics.DrawString("BHP [kW]", Fs, SolidBrush, X, StrF)
         End If
+        ShipDetailGraphics.Dispose() : Fs.Dispose() : Fy.Dispose() : SolidBrush.Dispose() : StrF.Dispose()
     End Sub
 
     Private Sub PowerXBoxes(ByVal LocationX, ByVal LocationY, ByVal [Text])
@@ -138,10 +140,12 @@ Partial Public Class Ship_Powering
         Dim counter As Integer
         ' Runs from the end because each removal shifts the indices of the controls after it.
         For counter = Power_Y.Controls.Count - 1 To 0 Step -1
-            Power_Y.Controls.Remove(Power_Y.Controls(counter))
+            Dim box As Control = Power_Y.Controls(counter), boxFont As Font = box.Font
+            box.Dispose() : boxFont.Dispose()
         Next
         For counter = Power_X.Controls.Count - 1 To 0 Step -1
-            Power_X.Controls.Remove(Power_X.Controls(counter))
+            Dim box As Control = Power_X.Controls(counter), boxFont As Font = box.Font
+            box.Dispose() : boxFont.Dispose()
         Next
     End Sub
 
@@ -181,7 +185,7 @@ Partial Public Class Ship_Powering
 
         With View0
             .View = View.Details
-            For counter = 0 To Ndata
+            For counter = 0 To Ndata - 1
                 .Columns.Add(Headers(counter), TagWidth(counter), TagPosition(counter))
                 .Columns(counter).Tag = TagName(counter)
             Next

@@ -15,6 +15,7 @@ Partial Public Class Ship_Powering
         PropTitle.Location = New Point(CInt(PicturePropeller.Width / 2 - PropTitle.Width / 2), PropTitle.Location.Y)
         PropXaxe.Location = New Point(CInt(PicturePropeller.Width / 2), PicturePropeller.Location.Y + PicturePropeller.Height + PropXaxe.Height)
         PropellerKtKq_Curve(g, PicturePropeller)
+        g.Dispose()
     End Sub
     Public Sub PropellerKtKq_Curve(ByVal g, ByVal p)
         'RH title
@@ -63,7 +64,7 @@ Partial Public Class Ship_Powering
         ' Old labels go first, otherwise each redraw stacks another set of text boxes on the
         ' panels.
         Remove_Prop()
-        For T = 0 To (m)
+        For T = 0 To (m - 1)
 
             Dim pX As Single = Ppi * T
             g.DrawLine(pn, pX, 0, pX, p.Height)
@@ -73,6 +74,7 @@ Partial Public Class Ship_Powering
             g.DrawLine(pn, 0, pY, p.Width, pY)
             PropYBoxes(3, pY, CSng(1 / (m - 1) * T))
         Next T
+        pn.Dispose() : cc.Dispose()
     End Sub
 
     Private Sub PropYBoxes(ByVal LocationX, ByVal LocationY, ByVal Text)
@@ -123,10 +125,12 @@ Partial Public Class Ship_Powering
     Sub Remove_Prop()
         ' Removing from the end keeps the remaining indexes valid while the collection shrinks.
         For j = Propeller_Y.Controls.Count - 1 To 0 Step -1
-            Propeller_Y.Controls.Remove(Propeller_Y.Controls.Item(j))
+            Dim box As Control = Propeller_Y.Controls.Item(j), boxFont As Font = box.Font
+            box.Dispose() : boxFont.Dispose()
         Next
         For j = Propeller_X.Controls.Count - 1 To 0 Step -1
-            Propeller_X.Controls.Remove(Propeller_X.Controls.Item(j))
+            Dim box As Control = Propeller_X.Controls.Item(j), boxFont As Font = box.Font
+            box.Dispose() : boxFont.Dispose()
         Next
     End Sub
 
@@ -168,7 +172,7 @@ Partial Public Class Ship_Powering
 
         With View0
             .View() = View.Details
-            For p = 0 To Ndata
+            For p = 0 To Ndata - 1
                 .Columns.Add(Headers(p), TagWidth(p), TagPosition(p))
                 .Columns(p).Tag = TagName(p)
             Next p

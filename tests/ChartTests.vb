@@ -41,6 +41,9 @@ Public Class ChartTests
             Assert.Equal(form.PoweringView.Items.Count, form.Power_Y.Controls.Count)
             Assert.True(form.PowerTitle.Visible)
             titles.Add(form.PowerTitle.Text)
+            ' The MCR marker stands half its width right of the ship's Froude number on the plot.
+            Dim fn0 = CDbl(form.PoweringView.Items(0).SubItems(2).Text), fn6 = CDbl(form.PoweringView.Items(6).SubItems(2).Text)
+            If item <> "Effective horse power" Then Assert.InRange(form.PictureBox1.Left - form.PictureBox1.Width / 2 - form.PicturePowering.Left - form.PicturePowering.Width * (FOC.Ship_Dimensions.Fn - fn0) / (fn6 - fn0), -1, 1)
             ' The MCR marker rests on the curve inside the plot.
             If item = "Engine speed" Or item = "Break horse power" Then Assert.InRange(form.PictureBox1.Bottom, form.PicturePowering.Top, form.PicturePowering.Bottom)
             form.Btn_Clear.PerformClick()
@@ -56,7 +59,7 @@ Public Class ChartTests
         Dim form = PoweringTests.Powered("rudder_ship.txt")
         form.TabControlResult.SelectedTab = form.Propeller_Characteristic
         form.Button5.PerformClick()
-        Assert.Equal(10, form.Propeller_X.Controls.Count)
+        Assert.Equal(9, form.Propeller_X.Controls.Count)
         Assert.Equal("1.000", form.Propeller_Y.Controls(8).Text)
         form.Button4.PerformClick()
         Assert.False(form.Propeller_X.Visible Or form.Propeller_Y.Visible Or form.PropTitle.Visible)
@@ -75,7 +78,7 @@ Public Class ChartTests
             Assert.Contains(form.PropellerGeometry.Items(row).SubItems(1).Text, form.ProfileTitle.Text)
             Assert.Equal(10, form.Prop_Design_X.Controls.Count)
             Assert.Equal(Format(CDbl(form.PropellerGeometry.Items(row).SubItems(2).Text), "0"), form.Prop_Design_X.Controls(8).Text)
-            Assert.Equal(10, form.Propeller_X.Controls.Count)
+            Assert.Equal(9, form.Propeller_X.Controls.Count)
         Next
         Raise(form.PropellerDesign, "OnDoubleClick", EventArgs.Empty)
         Assert.Empty(form.Prop_Design_X.Controls)
