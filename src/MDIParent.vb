@@ -1,15 +1,15 @@
 Public Class MDIParent
 
     ''' <summary>
-    ''' MousePosition is in screen coordinates, and the label is AutoSize, so the two-line text sets
-    ''' its size. The hand cursor here is reset in MouseLeave.
+    ''' MousePosition is in screen coordinates, so it is turned into the form's own. The label is
+    ''' AutoSize, so the two-line text sets its size. The hand cursor here is reset in MouseLeave.
     ''' </summary>
     Private Sub PictureBox4_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picture_Earth.MouseHover
         Label6.Visible = True
         Label6.Show()
         Dim cr, nx As Integer
-        cr = Windows.Forms.Control.MousePosition.X
-        nx = Windows.Forms.Control.MousePosition.Y
+        cr = PointToClient(Windows.Forms.Control.MousePosition).X
+        nx = PointToClient(Windows.Forms.Control.MousePosition).Y
         Label6.Location = New Point(cr, nx)
         Label6.Text = "This software is applied to determine resistance and propulsion of a ship in open water." + Chr(13) + Chr(10) + "Northwind Marine Engineering Lab"
         Label6.BringToFront()

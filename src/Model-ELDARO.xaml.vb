@@ -30,6 +30,7 @@ Partial Public Class Ship_Powering
         g.TranslateTransform(Pct_Y_Value.Width, 0)
         g.RotateTransform(90)
         g.DrawString("Pressure [N/m2]", font, bsh, Point, SF)
+        g.Dispose() : font.Dispose() : fontfamily.Dispose() : bsh.Dispose() : SF.Dispose()
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click

@@ -174,6 +174,7 @@ Partial Public Class Ship_Powering
         ' box repaints, as on the Refresh calls in Power_Estimation.
         Dim g As Graphics = Me.PictureResistance.CreateGraphics
         Call Component_Resistance(g, PictureResistance)
+        g.Dispose()
 
     End Sub
 End Class

@@ -47,6 +47,7 @@ Partial Public Class Ship_Powering
         g = PicturePod.CreateGraphics
         p = PicturePod
         Additional_Resistance(g, p)
+        g.Dispose()
     End Sub
     Private Sub PicturePod_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicturePod.DoubleClick
         PicturePod.Image = Nothing
@@ -145,7 +146,7 @@ Partial Public Class Ship_Powering
 
         ' A ListView shows its column headers only in Details view.
         View0.View = View.Details
-        For i As Integer = 0 To Ndata
+        For i As Integer = 0 To Ndata - 1
             View0.Columns.Add(Headers(i), TagWidth(i), _
                                     TagPosition(i))
             ' Each column carries its TagName in Tag, so the value type stays with the column.
@@ -210,6 +211,7 @@ Partial Public Class Ship_Powering
                 BHP_Curve(24, g, p)
                 Yaxes(24)
         End Select
+        g.Dispose()
     End Sub
 
 End Class

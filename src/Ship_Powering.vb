@@ -125,9 +125,9 @@ Partial Public Class Ship_Powering
 
         With View0
             .View = Windows.Forms.View.Details
-            ' The loop runs to Ndata inclusive, so it visits every slot that ReDim created. Column
-            ' Z is looked up right after it is added, so the Add order must match the index.
-            For Z As Integer = 0 To Ndata
+            ' The loop stops before the last slot, which no header fills. Column Z is looked up
+            ' right after it is added, so the Add order must match the index.
+            For Z As Integer = 0 To Ndata - 1
                 With .Columns
                     .Add(Headers(Z), TagWidth(Z), TagPosition(Z))
                 End With
@@ -190,7 +190,7 @@ Partial Public Class Ship_Powering
 
         With View0
             .View = Windows.Forms.View.Details
-            For Z As Integer = 0 To Ndata
+            For Z As Integer = 0 To Ndata - 1
                 With .Columns
                     .Add(Headers(Z), TagWidth(Z), TagPosition(Z))
                 End With
@@ -251,7 +251,7 @@ Partial Public Class Ship_Powering
 
         With View0
             .View = Windows.Forms.View.Details
-            For Z As Integer = 0 To Ndata
+            For Z As Integer = 0 To Ndata - 1
                 With .Columns
                     .Add(Headers(Z), TagWidth(Z), TagPosition(Z))
                 End With
@@ -291,7 +291,7 @@ Partial Public Class Ship_Powering
 
         With View0
             .View = Windows.Forms.View.Details
-            For Z As Integer = 0 To Ndata
+            For Z As Integer = 0 To Ndata - 1
                 With .Columns
                     .Add(Headers(Z), TagWidth(Z), TagPosition(Z))
                 End With
@@ -316,14 +316,14 @@ Partial Public Class Ship_Powering
             End If
 
             Call Power_Estimation()
+            Me.Text = "Ship Powering Computation Completed"
         Catch ex As Exception
-            MsgBox("Please check the input file name")
+            MsgBox("Please check the input file name" & vbCrLf & ex.Message)
+            Me.Text = "Ship Powering Computation Failed"
         Finally
         End Try
-        ' These lines run after the Try block whether the estimate succeeded or was caught. The
-        ' title reads "Completed" in both cases.
+        ' The cursor is reset after the Try block whether the estimate succeeded or was caught.
         Me.Cursor = Cursors.Arrow
-        Me.Text = "Ship Powering Computation Completed"
     End Sub
 
 #End Region
