@@ -85,8 +85,8 @@ L40:        Call PARA(0.4, 0.55, 0.7, TC2, TC3, TC4, AE, KTE(II), 1)
             Call PARA(0.4, 0.55, 0.7, QTE2, QTE3, QTE4, AE, KQE(II), 1)
             GoTo L38
             '************************************AE<.4
-L37:        Call PARA(0.3, 0.4, 0.5, TC1, TC2, TC3, AE, KTE(II), 1)
-            Call PARA(0.3, 0.4, 0.5, QTE1, QTE2, QTE3, AE, KQE(II), 1)
+L37:        Call PARA(0.3, 0.4, 0.55, TC1, TC2, TC3, AE, KTE(II), 1)
+            Call PARA(0.3, 0.4, 0.55, QTE1, QTE2, QTE3, AE, KQE(II), 1)
 ' J steps by 0.1 from zero: row 1 is J = 0, row 11 is J = 1.0.
 L38:        AJ(II) = (II - 1) / 10
             ' 6.283 stands for 2π, so this is J·KT/(2π·KQ). At J = 0 the efficiency is zero.

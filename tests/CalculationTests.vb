@@ -25,4 +25,21 @@ Public Class CalculationTests
         Call New B_Spline().BSpline2(3, table, 1, 300, found)
         Assert.Equal({300.0!, 11.5!, 115.0!}, {found(1, 1), found(2, 1), found(3, 1)})
     End Sub
+
+    <Fact>
+    Public Sub PropDesign_ReadsTheSeriesBetweenItsAreaSlots()
+        ' The four-blade set holds AE 0.3, 0.4, 0.55 and 0.7; at a tabled P/D of 0.8 the fit
+        ' through the lower three slots gives the series' own Kt and Kq at AE 0.35.
+        Dim design As New Prop_Design
+        Dim POD(11, 8, 8), QOD(11, 8, 8), TIND(8), J(15), Kt(15), Kq(15), Eta(15) As Single
+        Dim n As Integer
+        design.Expdata(POD, QOD, TIND)
+        design.JKTKQ(4, POD, QOD, TIND, 0.8, 0.35, n, J, Kt, Kq, Eta)
+        Dim series As New KtKq
+        Assert.Equal(8, n)
+        For i = 1 To n
+            Assert.Equal(series.Kt(J(i), 0.35, 0.8, 4), Kt(i), 0.0001)
+            Assert.Equal(series.Kq(J(i), 0.35, 0.8, 4) / 10, Kq(i), 0.00001)
+        Next
+    End Sub
 End Class
