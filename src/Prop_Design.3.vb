@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Partial Public Class Prop_Design
 
-    Sub PARA(ByVal A1 As Object, ByVal A2 As Object, ByVal A3 As Object, ByVal B1 As Object, ByVal b2 As Object, ByVal b3 As Object, ByVal X As Object, ByRef Y As Object, ByVal k As Object)
+    Sub PARA(ByVal A1 As Object, ByVal A2 As Object, ByVal A3 As Object, ByVal B1 As Object, ByVal b2 As Object, ByVal b3 As Object, ByRef X As Object, ByRef Y As Object, ByVal k As Object)
         '========================================================================================================================================
         ' Purpose:          CURVE FITTING
         '    A SECOND ORDER CURVE IS FITTED THROUGH THE THREE POINTS

@@ -27,7 +27,7 @@ Public Class CalculationTests
     End Sub
 
     <Fact>
-    Public Sub PropDesign_ReadsTheSeriesBetweenItsAreaSlots()
+    Public Sub PropDesign_ReadsTheSeriesBetweenItsAreaSlotsAndSolvesTheCurveForX()
         ' The four-blade set holds AE 0.3, 0.4, 0.55 and 0.7; at a tabled P/D of 0.8 the fit
         ' through the lower three slots gives the series' own Kt and Kq at AE 0.35.
         Dim design As New Prop_Design
@@ -41,5 +41,9 @@ Public Class CalculationTests
             Assert.Equal(series.Kt(J(i), 0.35, 0.8, 4), Kt(i), 0.0001)
             Assert.Equal(series.Kq(J(i), 0.35, 0.8, 4) / 10, Kq(i), 0.00001)
         Next
+        ' Any mode but 1 solves Y = -X*X for X at Y = -4 and hands X back.
+        Dim x As Object = 0
+        design.PARA(0, 1, 2, 0, -1, -4, x, -4, 2)
+        Assert.Equal(2.0, CDbl(x), 0.0001)
     End Sub
 End Class
