@@ -64,7 +64,7 @@ Partial Public Class Prop_Design
                 FOC.Prop.Thick(I) = Dprop * (0.0619 * FOC.Prop.r_R(I) ^ 3 - 0.0881 * FOC.Prop.r_R(I) ^ 2 - 0.0152 * FOC.Prop.r_R(I) + 0.0462)
             End If
 
-            FOC.Prop.PAngle(I) = Math.Atan(FOC.Prop.Pitch(I) / FOC.Prop.r_R(I)) * 180.0# / 3.141592654
+            FOC.Prop.PAngle(I) = Math.Atan(FOC.Prop.Pitch(I) / (3.141592654 * FOC.Prop.r_R(I))) * 180.0# / 3.141592654
             ' This is the leading-edge offset less half the chord, which is the midchord position.
             FOC.Prop.Skew(I) = FOC.Prop.GlLe(I) - FOC.Prop.Chord(I) / 2.0#
             OFS.AppendLine(Format(FOC.Prop.rad(I), "0.000") + "                  ! Radius at r/R :  " + Format(FOC.Prop.r_R(I), "0.000") + "")

@@ -72,6 +72,11 @@ Public Class PoweringTests
         Assert.Equal(0.0, Cell(form.Propeller_Performance, 0, 0))
         Assert.Equal(12, form.PropellerGeometry.Items.Count)
         Assert.NotEqual("", form.TextBox1.Text)
+        ' Each radius's pitch angle is atan(P/D / (pi r/R)) in degrees.
+        For i = 0 To 11
+            Assert.Equal(System.Math.Atan(Cell(form.PropellerGeometry, i, 10) / (System.Math.PI * Cell(form.PropellerGeometry, i, 11))) * 180 / System.Math.PI,
+                         Cell(form.PropellerGeometry, i, 12), 0.1)
+        Next
 
         ' The speed Powering converged on takes the engine's MCR on the table's power curve.
         Dim row = CInt(vmcr) - CInt(Cell(form.PoweringView, 0, 0))
