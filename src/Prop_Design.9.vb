@@ -117,7 +117,7 @@ Partial Public Class Prop_Design
                     kZB = System.Math.Sin(Arcsin_K)
                     X(i, R, CR) = kYB * kOS
                     Y(i, R, CR) = kYB * kRad
-                    Z(i, R, CR) = Prop.Yo(R, CR)
+                    Z(i, R, CR) = Prop.Yo(R, CR) / 1000
                     Prop.BldAng(i) = (i - 1) * (360 / IZ)
 
                     obj = New Math

@@ -82,4 +82,17 @@ Public Class ChartTests
         Assert.Empty(form.Prop_Design_Y.Controls)
         Assert.False(form.ProfileTitle.Visible)
     End Sub
+
+    <Fact>
+    Public Sub PlotPropeller_DrawsTheBladeInMetresAboutTheCentre()
+        PoweringTests.Powered("rudder_ship.txt")
+        Using bmp As New Bitmap(400, 400), g = Graphics.FromImage(bmp)
+            Call New Prop_Design().Plot_Propeller(g, bmp, Color.Red, Color.Blue, 4, 0, 0, 0)
+            ' Unscaled, a blade of a few metres with sections a few centimetres thick stays
+            ' within a few pixels of the centre row.
+            Dim rows = Enumerable.Range(0, 400).Where(Function(y) Enumerable.Range(0, 400).Any(Function(x) bmp.GetPixel(x, y).A > 0)).ToList()
+            Assert.NotEmpty(rows)
+            Assert.InRange(rows.Max() - rows.Min(), 0, 4)
+        End Using
+    End Sub
 End Class
