@@ -104,5 +104,6 @@ Partial Public Class Prop_Design
             Next
 
         End If
+        penface.Dispose()
     End Sub
 End Class

@@ -92,6 +92,7 @@ Partial Public Class Prop_Design
                 Next
             Next
         End If
+        Pen.Dispose()
     End Sub
     Public Sub Plot_Propeller(ByVal g, ByVal p, ByVal Collormax, ByVal Collormin, ByVal IZ, ByVal XRotate, ByVal YRotate, ByVal ZRotate)
         XRotate = (XRotate * 3.141592654) / 180
@@ -141,6 +142,7 @@ Partial Public Class Prop_Design
             Next
         Next
 
+        Pen.Dispose()
     End Sub
     Private Function RotatePoint(ByVal X As Double, ByVal Y As Double, ByVal Z As Double) As TDPoint
         ' This is a 3x4 affine transform with rows as outputs; column 3 is the translation.
