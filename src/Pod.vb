@@ -127,7 +127,7 @@ Public Class Pod
         Rstrut = (Fc + Fn) / 1000
 
         'Hole Form drag of Streamlined body
-        AA = 3 * (Lp / Bp) + 4.5 * (1 / (Lp / Bp)) ^ 0.5 + 21 * (1 / (Lp / Bp)) * 2
+        AA = 3 * (Lp / Bp) + 4.5 * (1 / (Lp / Bp)) ^ 0.5 + 21 * (1 / (Lp / Bp)) ^ 2
         A = 3.141592654 / 4 * (Bp) ^ 2
         RnI = Va * Lp / (1.13902 * 10 ^ -6)
         Cfric = 0.075 / (Log(RnI) / Log(10) - 2) ^ 2

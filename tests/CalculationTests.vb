@@ -25,4 +25,16 @@ Public Class CalculationTests
         Call New B_Spline().BSpline2(3, table, 1, 300, found)
         Assert.Equal({300.0!, 11.5!, 115.0!}, {found(1, 1), found(2, 1), found(3, 1)})
     End Sub
+
+    <Fact>
+    Public Sub PodResistance_BodyFormFactorAndFinAreaScale()
+        Dim rPod, rStrut, rFin, rInt, rWhirl, rTotal As Object
+        Dim pod As New Pod
+        ' Same 8 m length (same Rn), widths 4 and 2 m: the body drag goes as
+        ' (3 L/B + 4.5 (B/L)^0.5 + 21 (B/L)^2) B^2.
+        pod.R_Pod(1, 4, 5, 3.5, 0.7, 5.5, 16, 8, 4, 30, 1.6, 2, 3, rPod, rStrut, rFin, rInt, rWhirl, rTotal)
+        Dim wide = CDbl(rPod)
+        pod.R_Pod(1, 4, 5, 3.5, 0.7, 5.5, 16, 8, 2, 30, 1.6, 2, 3, rPod, rStrut, rFin, rInt, rWhirl, rTotal)
+        Assert.Equal((6 + 4.5 * 0.5 ^ 0.5 + 21 * 0.25) * 16 / ((12 + 4.5 * 0.5 + 21 / 16) * 4), wide / CDbl(rPod), 4)
+    End Sub
 End Class
