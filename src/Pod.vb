@@ -145,7 +145,7 @@ Public Class Pod
         RWhirm = (14.655 * (RPod + Rstrut)) / 1000 'inner
         Rn = Va * Cf / (1.13902 * 10 ^ -6)
         Cfric = (0.075 / ((Log(Rn) / Log(10)) - 2) ^ 2)
-        Rfin = ((500.0 * Cfric * Va ^ 2) * Area_Fin) / 1000
+        Rfin = ((500.0 * Cfric * Va ^ 2) * Area_Fin * Skala ^ 2) / 1000
         Rtotalm = RPod + Rstrut + RWhirm + Rintm + Rfin
     End Sub
 End Class

@@ -36,5 +36,13 @@ Public Class CalculationTests
         Dim wide = CDbl(rPod)
         pod.R_Pod(1, 4, 5, 3.5, 0.7, 5.5, 16, 8, 2, 30, 1.6, 2, 3, rPod, rStrut, rFin, rInt, rWhirl, rTotal)
         Assert.Equal((6 + 4.5 * 0.5 ^ 0.5 + 21 * 0.25) * 16 / ((12 + 4.5 * 0.5 + 21 / 16) * 4), wide / CDbl(rPod), 4)
+
+        ' Scale 2 gives what the doubled lengths and fourfold areas give at scale 1, the fin's too.
+        Dim unscaled = {CDbl(rPod), CDbl(rStrut), CDbl(rFin)}
+        pod.R_Pod(2, 2, 5, 1.75, 0.35, 2.75, 4, 4, 1, 7.5, 0.8, 1, 0.75, rPod, rStrut, rFin, rInt, rWhirl, rTotal)
+        Dim scaled = {CDbl(rPod), CDbl(rStrut), CDbl(rFin)}
+        For n = 0 To 2
+            Assert.Equal(unscaled(n), scaled(n), 3)
+        Next
     End Sub
 End Class
