@@ -7,10 +7,10 @@ Public Class Pod
     Public Sub ReadData(Rudder, Pod, ByRef Chord_Strut, ByRef Thick_Struct, ByRef Span_Strut, ByRef Area_Strut, ByRef Chord_Pod, ByRef Span_Pod, ByRef Area_Pod)
 
         Dim i As Integer, j As Integer
-        Dim XP(3, Rudder.Items.Count) As Single
-        Dim YP(3, Rudder.Items.Count) As Single
-        Dim ZP(3, Rudder.Items.Count) As Single
-        Dim Thick(30) As Single
+        Dim XP(3, Max(Rudder.Items.Count, Pod.Items.Count)) As Single
+        Dim YP(3, Max(Rudder.Items.Count, Pod.Items.Count)) As Single
+        Dim ZP(3, Max(Rudder.Items.Count, Pod.Items.Count)) As Single
+        Dim Thick(Rudder.Items.Count) As Single
         i = Rudder.Items.Count - 1
         j = 2
         ' Row 0 of the list is skipped, and index 0 of each array stays unused.
@@ -31,9 +31,9 @@ Public Class Pod
         Span_Strut = YP(1, i) - YP(j, i)
         Area_Strut = Wsurface(j, i, XP, YP, ZP)
 
-        Dim X(30) As Single
-        Dim Y(30) As Single
-        Dim Z(30) As Single
+        Dim X(Pod.Items.Count) As Single
+        Dim Y(Pod.Items.Count) As Single
+        Dim Z(Pod.Items.Count) As Single
         i = Pod.Items.Count - 1
         j = 3
         For P = 1 To i

@@ -30,11 +30,11 @@ Public Class Rudder
     Public Sub ReadData(ByVal Rudder, ByVal Pod, ByRef Chord_Strut, ByRef Thick_Struct, ByRef Span_Strut, ByRef Area_Strut, ByRef Chord_Pod, ByRef Span_Pod, ByRef Area_Pod)
 
         '======Define Variables
-        Dim XHydroo(3, Rudder.Items.Count) As Single
-        Dim YHydroo(3, Rudder.Items.Count) As Single
-        Dim ZHydroo(3, Rudder.Items.Count) As Single
-        ' Row 0 is skipped, so at most 31 rows fit these 0 To 30 arrays.
-        Dim YCl(0 To 30) As Single
+        Dim XHydroo(3, System.Math.Max(Rudder.Items.Count, Pod.Items.Count)) As Single
+        Dim YHydroo(3, System.Math.Max(Rudder.Items.Count, Pod.Items.Count)) As Single
+        Dim ZHydroo(3, System.Math.Max(Rudder.Items.Count, Pod.Items.Count)) As Single
+        ' Row 0 is skipped, so index 0 of these arrays stays unused.
+        Dim YCl(0 To Rudder.Items.Count) As Single
         'End Variables
         Dim Rad, RadY, RadZ As Single
 
@@ -58,9 +58,9 @@ Public Class Rudder
         Area_Strut = Wsurface(WL, Cl, XHydroo, ZHydroo, YHydroo)
 
         'Transverese Strut Area Calculation
-        Dim XCl(0 To 30) As Single
-        Dim YCl1(0 To 30) As Single
-        Dim ZCL(0 To 30) As Single
+        Dim XCl(0 To Pod.Items.Count) As Single
+        Dim YCl1(0 To Pod.Items.Count) As Single
+        Dim ZCL(0 To Pod.Items.Count) As Single
         'Total Span Calculation--------------
         Cl = Pod.Items.Count - 1 'No of columns
         WL = 3
@@ -83,8 +83,7 @@ Public Class Rudder
 
                 RotPoint = RotatePoint(XCl(c), YCl1(c), ZCL(c))
 
-                ' Overwrites the strut values, and c runs up to Pod.Items.Count - 1, so Pod must
-                ' not have more rows than Rudder.
+                ' Overwrites the strut values; the arrays are sized for the longer of the two lists.
                 XHydroo(i, c) = RotPoint.X
                 YHydroo(i, c) = RotPoint.Y + Pod.Items(Cl).SubItems(3).Text
                 ZHydroo(i, c) = RotPoint.Z

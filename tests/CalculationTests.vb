@@ -45,4 +45,26 @@ Public Class CalculationTests
             Assert.Equal(unscaled(n), scaled(n), 3)
         Next
     End Sub
+
+    <Fact>
+    Public Sub StrutAndPodLists_ReadEveryRowWhateverTheirLengths()
+        ' Row 0 of each list is a header. 32 strut rows (a 31 m by 5 m side) and 40 pod rows: more
+        ' than 31 rows, and more pod rows than strut rows.
+        Dim strut As New ListView, podRows As New ListView
+        For k = 0 To 32
+            strut.Items.Add(New ListViewItem(New String() {k, 32 - k, 0.01 * k, 5, 32 - k, 0.01 * k, 0}))
+        Next
+        For k = 0 To 40
+            podRows.Items.Add(New ListViewItem(New String() {k, 40 - k, 0, If(k < 40, 1, 0), 0, 0, 0}))
+        Next
+        For Each reader In New Object() {New Pod, New Rudder}
+            Dim chord, thick, span, area, podChord, podSpan, podArea As Object
+            reader.ReadData(strut, podRows, chord, thick, span, area, podChord, podSpan, podArea)
+            Dim found = {chord, thick, span, area, podChord, podSpan}
+            Dim expected = {31, 0.64, 5, 155, 39, 2}
+            For n = 0 To 5
+                Assert.Equal(expected(n), CDbl(found(n)), 3)
+            Next
+        Next
+    End Sub
 End Class
