@@ -119,11 +119,11 @@ Public Class Eta_R
         FOC.Tempo(1, 34) = 2.415
         FOC.Tempo(2, 34) = 2.0
         FOC.Tempo(3, 34) = 0
-        FOC.Tempo(1, 35) = 2.428
-        FOC.Tempo(2, 35) = 0.8
+        FOC.Tempo(1, 35) = 2.423
+        FOC.Tempo(2, 35) = 0.82
         FOC.Tempo(3, 35) = 0
-        FOC.Tempo(1, 36) = 2.423
-        FOC.Tempo(2, 36) = 0.82
+        FOC.Tempo(1, 36) = 2.428
+        FOC.Tempo(2, 36) = 0.8
         FOC.Tempo(3, 36) = 0
         FOC.Tempo(1, 37) = 2.43
         FOC.Tempo(2, 37) = 1.0
@@ -171,11 +171,10 @@ Public Class Eta_R
                 MYSP = MYSP + 1
             End If
         Next
-        ' Par from 1.473 up to below 1.717 takes 0.65 directly. Par >= 2.918 makes every key count
-        ' and takes 0.5.
-        y = MYSP = 1
+        ' Par below 1.473 takes 0.65 directly. Par >= 2.918 makes every key count and takes 0.5.
+        y = MYSP = 0
         If y Then
-            Value = FOC.Tempo(2, MYSP)
+            Value = FOC.Tempo(2, 1)
         Else
             y = MYSP = 46
             If y Then
