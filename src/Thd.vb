@@ -185,9 +185,9 @@ Public Class Thd
             End If
         Next I
 
-        ' A single matching key returns the first table value as is, without moving toward row 2.
-        If H = 1 Then
-            We = Tempo(2, H)
+        ' Par below the first key takes the first table value.
+        If H = 0 Then
+            We = Tempo(2, 1)
         ElseIf H = 46 Then
             We = Tempo(2, H)
         Else

@@ -65,8 +65,8 @@ Public Class Wake
                 count = count + 1
             End If
         Next
-        If count = 1 Then
-            tableValue = FOC.Tempo(2, count)
+        If count = 0 Then
+            tableValue = FOC.Tempo(2, 1)
         ElseIf count = 41 Then
             tableValue = FOC.Tempo(2, count)
         Else

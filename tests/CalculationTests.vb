@@ -67,4 +67,21 @@ Public Class CalculationTests
             Next
         Next
     End Sub
+
+    <Fact>
+    Public Sub PropulsionFactorTables_TakeTheNearerOrInterpolatedRow()
+        ' Wake and Eta_R take the row whose B/T Cb key is nearer: 1.71 and 1.72 both lie nearer
+        ' 1.7167 (1.717) than the keys beside it. In Eta_R B enters only that key; in Wake it also
+        ' moves a few terms a little.
+        Dim w = Function(bm As Double) New Wake().Wm(bm, 7, 2500, 110, 0.6, 0.62, -1, 0.2, 4.5)
+        Dim r = Function(bm As Double) New Eta_R().Eta_R(0.6, 0.62, -1, bm, 7, 0.9, 0.2)
+        Assert.Equal(w(1.71 * 7 / 0.6), w(1.72 * 7 / 0.6), 0.005)
+        Assert.Equal(r(1.71 * 7 / 0.6), r(1.72 * 7 / 0.6), 5)
+
+        ' Thd: Cb only moves the Td key (B/T Cb), and Td shifts 1 - t by -0.3117 Fn We. Below the
+        ' first key (1.47348) We stays 1.15; between the first two keys it is interpolated.
+        Dim t = Function(cb As Double) New Thd().Thd(20, 8, cb, 120, 0.65, -1, 5, 0.2)
+        Assert.Equal(t(1.4 / 2.5), t(1.45 / 2.5), 5)
+        Assert.Equal(-0.3117 * 0.2 * 0.3 * (1.6 - 1.47348) / (1.71672 - 1.47348), t(1.6 / 2.5) - t(1.4 / 2.5), 4)
+    End Sub
 End Class
