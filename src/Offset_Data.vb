@@ -75,13 +75,13 @@ Public Class Offset_Data
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
                         ' Format returns text rounded to the pattern, so 123.4567 is stored as
                         ' "123.457".
-                        If i = 0 Then FOC.Ship_Dimensions.LOA = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 1 Then FOC.Ship_Dimensions.LWL = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 2 Then FOC.Ship_Dimensions.LPP = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 3 Then FOC.Ship_Dimensions.LPPM = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 4 Then FOC.Ship_Dimensions.Beam = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 5 Then FOC.Ship_Dimensions.Depth = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 6 Then FOC.Ship_Dimensions.CorHull = Format(Single.Parse(fields(u)), "0.000")
+                        If i = 0 Then FOC.Ship_Dimensions.LOA = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 1 Then FOC.Ship_Dimensions.LWL = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 2 Then FOC.Ship_Dimensions.LPP = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 3 Then FOC.Ship_Dimensions.LPPM = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 4 Then FOC.Ship_Dimensions.Beam = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 5 Then FOC.Ship_Dimensions.Depth = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 6 Then FOC.Ship_Dimensions.CorHull = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
                         ' i counts values found, not lines read. If a line has no numeric token, i
                         ' does not advance, and every later field in the block takes the value
                         ' from the line below its own.
@@ -99,13 +99,13 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 20).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.CB = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 1 Then FOC.Ship_Dimensions.CP = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 2 Then FOC.Ship_Dimensions.CPA = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 3 Then FOC.Ship_Dimensions.CPF = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 4 Then FOC.Ship_Dimensions.CM = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 5 Then FOC.Ship_Dimensions.CWP = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 6 Then FOC.Ship_Dimensions.LCB = Format(Single.Parse(fields(u)), "0.0000")
+                        If i = 0 Then FOC.Ship_Dimensions.CB = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 1 Then FOC.Ship_Dimensions.CP = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 2 Then FOC.Ship_Dimensions.CPA = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 3 Then FOC.Ship_Dimensions.CPF = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 4 Then FOC.Ship_Dimensions.CM = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 5 Then FOC.Ship_Dimensions.CWP = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 6 Then FOC.Ship_Dimensions.LCB = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
                         i = i + 1
                         Exit For
                     End If
@@ -118,14 +118,14 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 29).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.Dm = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 1 Then FOC.Ship_Dimensions.WSurf = Format(Single.Parse(fields(u)), "0.00")
-                        If i = 2 Then FOC.Ship_Dimensions.DISV = Format(Single.Parse(fields(u)), "0.00")
-                        If i = 3 Then FOC.Ship_Dimensions.WDepth = Format(Single.Parse(fields(u)), "0.00")
-                        If i = 4 Then FOC.Ship_Dimensions.DWT = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 5 Then FOC.Ship_Dimensions.GT = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 6 Then FOC.Ship_Dimensions.NT = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 7 Then FOC.Ship_Dimensions.Payload = Format(Single.Parse(fields(u)), "0.000")
+                        If i = 0 Then FOC.Ship_Dimensions.Dm = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 1 Then FOC.Ship_Dimensions.WSurf = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.00")
+                        If i = 2 Then FOC.Ship_Dimensions.DISV = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.00")
+                        If i = 3 Then FOC.Ship_Dimensions.WDepth = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.00")
+                        If i = 4 Then FOC.Ship_Dimensions.DWT = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 5 Then FOC.Ship_Dimensions.GT = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 6 Then FOC.Ship_Dimensions.NT = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 7 Then FOC.Ship_Dimensions.Payload = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
                         i = i + 1
                         Exit For
                     End If
@@ -138,24 +138,24 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 39).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.R_Span = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 1 Then FOC.Ship_Dimensions.R_Area = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 2 Then FOC.Ship_Dimensions.R_Chord = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 3 Then FOC.Ship_Dimensions.R_Thickness = Format(Single.Parse(fields(u)), "0.000")
+                        If i = 0 Then FOC.Ship_Dimensions.R_Span = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 1 Then FOC.Ship_Dimensions.R_Area = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 2 Then FOC.Ship_Dimensions.R_Chord = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 3 Then FOC.Ship_Dimensions.R_Thickness = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
                         ' Span values use "0" and are rounded to whole numbers, so 2.6 becomes
                         ' "3".
-                        If i = 4 Then FOC.Ship_Dimensions.B_Span = Format(Single.Parse(fields(u)), "0")
-                        If i = 5 Then FOC.Ship_Dimensions.B_Area = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 6 Then FOC.Ship_Dimensions.B_Chord = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 7 Then FOC.Ship_Dimensions.B_Thickness = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 8 Then FOC.Ship_Dimensions.F_Span = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 9 Then FOC.Ship_Dimensions.F_Area = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 10 Then FOC.Ship_Dimensions.F_Chord = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 11 Then FOC.Ship_Dimensions.F_Thickness = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 12 Then FOC.Ship_Dimensions.W_Span = Format(Single.Parse(fields(u)), "0")
-                        If i = 13 Then FOC.Ship_Dimensions.W_Area = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 14 Then FOC.Ship_Dimensions.W_Chord = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 15 Then FOC.Ship_Dimensions.W_Thickness = Format(Single.Parse(fields(u)), "0.000")
+                        If i = 4 Then FOC.Ship_Dimensions.B_Span = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0")
+                        If i = 5 Then FOC.Ship_Dimensions.B_Area = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 6 Then FOC.Ship_Dimensions.B_Chord = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 7 Then FOC.Ship_Dimensions.B_Thickness = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 8 Then FOC.Ship_Dimensions.F_Span = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 9 Then FOC.Ship_Dimensions.F_Area = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 10 Then FOC.Ship_Dimensions.F_Chord = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 11 Then FOC.Ship_Dimensions.F_Thickness = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 12 Then FOC.Ship_Dimensions.W_Span = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0")
+                        If i = 13 Then FOC.Ship_Dimensions.W_Area = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 14 Then FOC.Ship_Dimensions.W_Chord = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 15 Then FOC.Ship_Dimensions.W_Thickness = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
                         i = i + 1
                         Exit For
                     End If
@@ -168,9 +168,9 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 57).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.Kzz = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 1 Then FOC.Ship_Dimensions.Kxx = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 2 Then FOC.Ship_Dimensions.Kyy = Format(Single.Parse(fields(u)), "0.000")
+                        If i = 0 Then FOC.Ship_Dimensions.Kzz = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 1 Then FOC.Ship_Dimensions.Kxx = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 2 Then FOC.Ship_Dimensions.Kyy = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
                         i = i + 1
                         Exit For
                     End If
@@ -183,10 +183,10 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 62).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.WTAH = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 1 Then FOC.Ship_Dimensions.STAH = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 2 Then FOC.Ship_Dimensions.WTAA = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 3 Then FOC.Ship_Dimensions.STAA = Format(Single.Parse(fields(u)), "0.000")
+                        If i = 0 Then FOC.Ship_Dimensions.WTAH = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 1 Then FOC.Ship_Dimensions.STAH = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 2 Then FOC.Ship_Dimensions.WTAA = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 3 Then FOC.Ship_Dimensions.STAA = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
                         i = i + 1
                         Exit For
                     End If
@@ -199,15 +199,15 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 68).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.KForm = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 1 Then FOC.Ship_Dimensions.DCf = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 2 Then FOC.Ship_Dimensions.Cf = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 3 Then FOC.Ship_Dimensions.Cw = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 4 Then FOC.Ship_Dimensions.Thd = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 5 Then FOC.Ship_Dimensions.Wm = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 6 Then FOC.Ship_Dimensions.Ei = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 7 Then FOC.Ship_Dimensions.Eta_R = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 8 Then FOC.Ship_Dimensions.Eta_O = Format(Single.Parse(fields(u)), "0.000")
+                        If i = 0 Then FOC.Ship_Dimensions.KForm = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 1 Then FOC.Ship_Dimensions.DCf = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 2 Then FOC.Ship_Dimensions.Cf = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 3 Then FOC.Ship_Dimensions.Cw = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 4 Then FOC.Ship_Dimensions.Thd = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 5 Then FOC.Ship_Dimensions.Wm = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 6 Then FOC.Ship_Dimensions.Ei = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 7 Then FOC.Ship_Dimensions.Eta_R = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 8 Then FOC.Ship_Dimensions.Eta_O = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
                         i = i + 1
                         Exit For
                     End If
@@ -220,7 +220,7 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 80).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.Eta_T = Format(Single.Parse(fields(u)), "0.000")
+                        If i = 0 Then FOC.Ship_Dimensions.Eta_T = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
                         i = i + 1
                         Exit For
                     End If
@@ -233,8 +233,8 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 88).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.BHP = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 1 Then FOC.Ship_Dimensions.rpm = Format(Single.Parse(fields(u)), "0.000")
+                        If i = 0 Then FOC.Ship_Dimensions.BHP = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 1 Then FOC.Ship_Dimensions.rpm = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
                         i = i + 1
                         Exit For
                     End If
@@ -247,7 +247,7 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 104).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.Vs = Format(Single.Parse(fields(u)), "0.000")
+                        If i = 0 Then FOC.Ship_Dimensions.Vs = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
                         i = i + 1
                         Exit For
                     End If
@@ -259,10 +259,10 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 109).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.Z = Format(Single.Parse(fields(u)), "0.000")
-                        If i = 1 Then FOC.Ship_Dimensions.Dp = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 2 Then FOC.Ship_Dimensions.Pd = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 3 Then FOC.Ship_Dimensions.AE = Format(Single.Parse(fields(u)), "0.0000")
+                        If i = 0 Then FOC.Ship_Dimensions.Z = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.000")
+                        If i = 1 Then FOC.Ship_Dimensions.Dp = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 2 Then FOC.Ship_Dimensions.Pd = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 3 Then FOC.Ship_Dimensions.AE = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
                         i = i + 1
                         Exit For
                     End If
@@ -274,9 +274,9 @@ Public Class Offset_Data
                 fields = fstringArray1(j + 115).Split()
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.PropW = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 1 Then FOC.Ship_Dimensions.PropM = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 2 Then FOC.Ship_Dimensions.Cav = Format(Single.Parse(fields(u)), "0.0000")
+                        If i = 0 Then FOC.Ship_Dimensions.PropW = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 1 Then FOC.Ship_Dimensions.PropM = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 2 Then FOC.Ship_Dimensions.Cav = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
                         i = i + 1
                         Exit For
                     End If
@@ -303,9 +303,9 @@ Public Class Offset_Data
                 i = 0
                 For u = 0 To fields.Length() - 1
                     If Char.IsNumber(fields(u)) Or Char.IsPunctuation(fields(u)) Then
-                        If i = 0 Then FOC.Ship_Dimensions.Cpcurves(i, CurvesS) = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 1 Then FOC.Ship_Dimensions.Cpcurves(i, CurvesS) = Format(Single.Parse(fields(u)), "0.0000")
-                        If i = 2 Then FOC.Ship_Dimensions.Cpcurves(i, CurvesS) = Format(Single.Parse(fields(u)), "0.0000")
+                        If i = 0 Then FOC.Ship_Dimensions.Cpcurves(i, CurvesS) = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 1 Then FOC.Ship_Dimensions.Cpcurves(i, CurvesS) = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
+                        If i = 2 Then FOC.Ship_Dimensions.Cpcurves(i, CurvesS) = Format(Single.Parse(fields(u), Globalization.CultureInfo.InvariantCulture), "0.0000")
                         i = i + 1
                     Else
                     End If

@@ -54,6 +54,18 @@ Public Class PoweringTests
         Assert.Equal("Podded", FOC.Ship_Dimensions.Drive)
         form.TabControlResult.SelectedTab = form.Ship_Resistance_Powering
         Assert.True(form.GBox_Add_Resistance.Visible)
+
+        ' A machine whose locale writes decimals with a comma reads the file's dot decimals as they stand.
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            ReadShip("rudder_ship.txt")
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        With FOC.Ship_Dimensions
+            Assert.Equal({100.0!, 18.0!, 0.7!, 6.5!, 0.98!}, {.LPP, .Beam, .CB, .Dm, .Eta_T})
+        End With
     End Sub
 
     <Fact>
