@@ -62,10 +62,9 @@ Module Ships
         Dim No As Integer
         Dim Name_Ship() As String
         ''' <summary>
-        ''' MMSI is a Single here but a String in Detail_Ship, so moving it between the two needs a
-        ''' conversion.
+        ''' MMSI is a String, as in Detail_Ship, so a nine-digit identifier keeps every digit.
         ''' </summary>
-        Dim MMSI() As Single
+        Dim MMSI() As String
         Dim IMO() As String
         Dim Call_Sign() As String
         Dim Type_Ship() As String
