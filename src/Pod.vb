@@ -7,10 +7,10 @@ Public Class Pod
     Public Sub ReadData(Rudder, Pod, ByRef Chord_Strut, ByRef Thick_Struct, ByRef Span_Strut, ByRef Area_Strut, ByRef Chord_Pod, ByRef Span_Pod, ByRef Area_Pod)
 
         Dim i As Integer, j As Integer
-        Dim XP(3, Rudder.Items.Count) As Single
-        Dim YP(3, Rudder.Items.Count) As Single
-        Dim ZP(3, Rudder.Items.Count) As Single
-        Dim Thick(30) As Single
+        Dim XP(3, Max(Rudder.Items.Count, Pod.Items.Count)) As Single
+        Dim YP(3, Max(Rudder.Items.Count, Pod.Items.Count)) As Single
+        Dim ZP(3, Max(Rudder.Items.Count, Pod.Items.Count)) As Single
+        Dim Thick(Rudder.Items.Count) As Single
         i = Rudder.Items.Count - 1
         j = 2
         ' Row 0 of the list is skipped, and index 0 of each array stays unused.
@@ -31,9 +31,9 @@ Public Class Pod
         Span_Strut = YP(1, i) - YP(j, i)
         Area_Strut = Wsurface(j, i, XP, YP, ZP)
 
-        Dim X(30) As Single
-        Dim Y(30) As Single
-        Dim Z(30) As Single
+        Dim X(Pod.Items.Count) As Single
+        Dim Y(Pod.Items.Count) As Single
+        Dim Z(Pod.Items.Count) As Single
         i = Pod.Items.Count - 1
         j = 3
         For P = 1 To i
@@ -127,7 +127,7 @@ Public Class Pod
         Rstrut = (Fc + Fn) / 1000
 
         'Hole Form drag of Streamlined body
-        AA = 3 * (Lp / Bp) + 4.5 * (1 / (Lp / Bp)) ^ 0.5 + 21 * (1 / (Lp / Bp)) * 2
+        AA = 3 * (Lp / Bp) + 4.5 * (1 / (Lp / Bp)) ^ 0.5 + 21 * (1 / (Lp / Bp)) ^ 2
         A = 3.141592654 / 4 * (Bp) ^ 2
         RnI = Va * Lp / (1.13902 * 10 ^ -6)
         Cfric = 0.075 / (Log(RnI) / Log(10) - 2) ^ 2
@@ -145,7 +145,7 @@ Public Class Pod
         RWhirm = (14.655 * (RPod + Rstrut)) / 1000 'inner
         Rn = Va * Cf / (1.13902 * 10 ^ -6)
         Cfric = (0.075 / ((Log(Rn) / Log(10)) - 2) ^ 2)
-        Rfin = ((500.0 * Cfric * Va ^ 2) * Area_Fin) / 1000
+        Rfin = ((500.0 * Cfric * Va ^ 2) * Area_Fin * Skala ^ 2) / 1000
         Rtotalm = RPod + Rstrut + RWhirm + Rintm + Rfin
     End Sub
 End Class
