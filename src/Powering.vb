@@ -88,7 +88,7 @@ Public Class Powering
                     Rts = obj.RT(Cts, VsKnot, WSurf, Rt_Rud)
                 Case "Podded"
                     obj = New Pod
-                    Call obj.R_Pod(1, Dp, VsMS, Chord_Strut, Thick_Strut, Span_Strut, Area_Strut, Chord_Body, Span_Body, Area_Body, Chord_Fin, Span_Fin, Area_Fin, Rt_Strut, Rt_Body, Rt_Fin, Rt_Interaction, Rt_Whirling, Rt_Pod)
+                    Call obj.R_Pod(1, Dp, VsMS, Chord_Strut, Thick_Strut, Span_Strut, Area_Strut, Chord_Body, Span_Body, Area_Body, Chord_Fin, Span_Fin, Area_Fin, Rt_Body, Rt_Strut, Rt_Fin, Rt_Interaction, Rt_Whirling, Rt_Pod)
                     obj = New RT
                     Rts = obj.RT(Cts, VsKnot, WSurf, Rt_Pod)
             End Select
@@ -408,7 +408,7 @@ FFF1:
                     Rts = obj.RT(Cts, VM_knot, WSurf, Rt_Prop)
                 Case "Podded"
                     obj = New Pod
-                    Call obj.R_Pod(1, Dp, VM_MS, Chord_Strut, Thick_Strut, Span_Strut, Area_Strut, Chord_Body, Span_Body, Area_Body, Chord_Fin, Span_Fin, Area_Fin, Rt_Strut, Rt_Body, Rt_Fin, Rt_Interaction, Rt_Whirling, Rt_Pod)
+                    Call obj.R_Pod(1, Dp, VM_MS, Chord_Strut, Thick_Strut, Span_Strut, Area_Strut, Chord_Body, Span_Body, Area_Body, Chord_Fin, Span_Fin, Area_Fin, Rt_Body, Rt_Strut, Rt_Fin, Rt_Interaction, Rt_Whirling, Rt_Pod)
                     obj = New RT
                     Rts = obj.RT(Cts, VM_knot, WSurf, Rt_Pod)
             End Select
