@@ -34,6 +34,9 @@ Partial Public Class Ship_Powering
 
             Next kgaus2
 
+            ' The section's bound circulation is the sum of its j0 vortices.
+            gaml0(i1) = gaus2n
+
         Next i1
 
     End Sub
