@@ -61,6 +61,9 @@ Partial Public Class Ship_Powering
                     ' This segment lies on the i=1 row, and its sh value is the first one
                     ' subtracted below.
                     biot(x, y, z, umi, umf, umk, pnt(1), pnt(2), pnt(3), sh)
+                    ' Row 1 has no trailing segment before it, so the last l pass's skm is not
+                    ' subtracted there.
+                    skm(1) = 0 : skm(2) = 0 : skm(3) = 0
                     For i = 1 To i0
                         xs = pnt(1)
                         ys = pnt(2)
