@@ -107,20 +107,21 @@ Partial Public Class Ship_Powering
                 g(2) = q(2, a, i, k)
                 g(3) = q(3, a, i, k)
             End If
-            Call quadri(c, e, f, g, p, g3, n, i, j)
+            Call quadri(c, e, f, g, p, g3, s, i, j)
 
             If k = 0 Then 'we are dealing with the stenSection
-                ' Adds entry a to entry n. For n = 1, a equals n0, the wake-side ring.
-                g3(1, n) = g3(1, n) + g3(1, a)
-                g3(2, n) = g3(2, n) + g3(2, a)
-                g3(3, n) = g3(3, n) + g3(3, a)
+                ' Adds entry a, the ring just behind, to entry s. For n = 1, a equals n0, the
+                ' wake-side ring.
+                g3(1, s) = g3(1, s) + g3(1, a)
+                g3(2, s) = g3(2, s) + g3(2, a)
+                g3(3, s) = g3(3, s) + g3(3, a)
             End If
 
 
             If k > 0 Then 'we are dealing with the boat
-                g3(1, n, k) = g3(1, n, k) + g3(1, a, k)
-                g3(2, n, k) = g3(2, n, k) + g3(2, a, k)
-                g3(3, n, k) = g3(3, n, k) + g3(3, a, k)
+                g3(1, s, k) = g3(1, s, k) + g3(1, a, k)
+                g3(2, s, k) = g3(2, s, k) + g3(2, a, k)
+                g3(3, s, k) = g3(3, s, k) + g3(3, a, k)
             End If
 
 
