@@ -52,8 +52,9 @@ Partial Public Class Ship_Powering
         Call quadri(c, e, f, g, p, g3, n0, i, j)
 
         If ista = 1 Then
-            ' The parentheses pass each coordinate as a copy, so biot cannot change qw or p.
-            Call biot((qw(1, i + 1)), (qw(2, i + 1)), (qw(3, i + 1)), (qw(1, i)), (qw(2, i)), (qw(3, i)), (p(1, j, i)), (p(2, j, i)), (p(3, j, i)), dis)
+            ' f and g hold qw at i + 1 and i for either k. The parentheses pass each coordinate as a
+            ' copy, so biot cannot change f, g or p.
+            Call biot((f(1)), (f(2)), (f(3)), (g(1)), (g(2)), (g(3)), (p(1, j, i)), (p(2, j, i)), (p(3, j, i)), dis)
 
             If k = 0 Then 'we are dealing with the stenSection
                 g3(1, n0) = g3(1, n0) - dis(1)
