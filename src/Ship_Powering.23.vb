@@ -30,7 +30,7 @@ Partial Public Class Ship_Powering
         Dim i, n, m As Integer
         pie = 3.141592654 / j0 : cp = 2.0# / j0
         ' con0(n, m+1) is read, so n0 is capped at j0-1 to stay inside j0 columns.
-        Dim n0 As Integer = 6 : If j0 - 1 < 5 Then n0 = j0 - 1
+        Dim n0 As Integer = 6 : If j0 - 1 < 6 Then n0 = j0 - 1
         For i = 1 To i0
             es = (rij(i) * rij(i) + hm * hm) ^ 0.5 '--panel strip area
             For n = 1 To j0
