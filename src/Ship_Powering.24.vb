@@ -86,7 +86,7 @@ Partial Public Class Ship_Powering
             x0 = X(i)
             ' The equality tests avoid dividing by the zero square root at an end of the range.
             If ((dtpm(i) - 1.0) = 0.0) Then
-                dxpsim(i) = 3.1415927
+                dxpsim(i) = 0.0
             Else
                 ' For x/r0 inside -1..1 this is acos(-x/r0): -r0 maps to 0, 0 to pi/2 and r0 to
                 ' pi. Interpolation is therefore linear in this angle, not in x.
@@ -102,7 +102,7 @@ Partial Public Class Ship_Powering
                 bsp(i) = 3.1415927
             Else
                 If ((bsm(i)) = 1) Then
-                    bsp(i) = 3.1415927
+                    bsp(i) = 0.0
                 Else
                     bsp(i) = Math.Atan((-bsm(i)) / (-bsm(i) * bsm(i) + 1) ^ (0.5)) + 2.0 * Math.Atan(1)
                 End If
