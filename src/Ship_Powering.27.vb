@@ -36,7 +36,7 @@ Partial Public Class Ship_Powering
             f = X(j)
             ' Guards the value where the square root in the denominator below becomes zero.
             If zf1(j) - 1 = 0 Then
-                zf(j) = 3.1415927
+                zf(j) = 0.0#
 
 
             Else
@@ -60,7 +60,7 @@ Partial Public Class Ship_Powering
             Else
                 If cl(j) = 1 Then
 
-                    m(j) = 3.1415927
+                    m(j) = 0.0#
                 Else
 
                     m(j) = System.Math.Atan(-cl(j) / ((-cl(j) * cl(j) + 1) ^ 0.5)) + 2.0# * System.Math.Atan(1.0#)
@@ -78,7 +78,7 @@ Partial Public Class Ship_Powering
             ' between breakpoints lsk-1 and lsk.
             df = (yval(lsk) - yval(lsk - 1)) / (vk(j) - zf(j))
             Y(j) = yval(lsk - 1) + df * (m(j) - zf(j))
-            ' Chain rule: d(arccos(-x/r0))/dx = 1/(r0*sin m). At m = pi the divisor is zero.
+            ' Chain rule: d(arccos(-x/r0))/dx = 1/(r0*sin m). At m = 0 or pi the divisor is zero.
             ddy(j) = df / r0 / Math.Sin(m(j))
         Next j
         Exit Sub
