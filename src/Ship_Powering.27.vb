@@ -83,7 +83,7 @@ Partial Public Class Ship_Powering
         Next j
         Exit Sub
     End Sub
-    Sub calh0m(ByVal rmn, ByVal zr, ByVal Pd, ByVal CC, ByVal H0M, ByVal i0, ByVal iradz)
+    Sub calh0m(ByVal rmn, ByVal zr, ByVal Pd, ByVal CC, ByRef H0M, ByVal i0, ByVal iradz)
         Dim HO(30), th(30), h0JK(30) As Single
         Dim JK As Integer
         Dim thm, tht, sum2 As Single
