@@ -298,6 +298,7 @@ Partial Public Class Ship_Powering
             Dim yLabel As Single = cpx - (2 * cpx / (j0 - 1)) * (i - 1)
             PropYAxis(3, yPosition, yLabel)
         Next
+        g.Dispose() : p4.Dispose() : p5.Dispose() : p10.Dispose() : SBrush.Dispose() : SBrush2.Dispose() : SBrush3.Dispose()
         Call Yaxes()
     End Sub
     Private Sub PropXaxis(ByVal LocationX, ByVal LocationY, ByVal Text)
