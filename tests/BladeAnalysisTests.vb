@@ -104,4 +104,69 @@ Public Class BladeAnalysisTests
         form.solvlu(A, New Single() {0, 7, 6, 13}, x, 3, order)
         Assert.Equal({1.0F, 2.0F, 3.0F}, {x(1, 1), x(1, 2), x(1, 3)}.Select(Function(v) CSng(Math.Round(v, 4))).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub Linin2_Lidif2_TakeTheLeadingEdgeAtAngleZero_calh0mHandsBackItsMean()
+        ' Linear in the angle acos(-x): over -1, 0, 1 with values 0, 1, 2, x = -0.5 (pi/3) gets 2/3.
+        Dim form = Ship_Performance_Pro.My.MyProject.Forms.Ship_Powering
+        Dim xval = New Single() {0, -1, 0, 1}, yval = New Single() {0, 0, 1, 2}, x = New Single() {0, -0.5F}
+        Dim y(1), ddy(1), y2(1) As Single
+        form.Linin2(x, y, xval, yval, 1, 3, 1.0F)
+        form.Lidif2(x, y2, ddy, xval, yval, 1, 3, 1.0F)
+        Assert.Equal({0.6667F, 0.6667F}, {CSng(Math.Round(y(1), 4)), CSng(Math.Round(y2(1), 4))})
+        ' A constant Pd is its own mean, whatever the weights.
+        Dim h0m As Single
+        form.calh0m(New Single() {0, 0.2F, 1}, New Single() {0, 0.2F, 0.6F, 1}, New Single() {0, 0.8F, 0.8F, 0.8F}, New Single() {0, 1, 1, 1}, h0m, 1, 3)
+        Assert.Equal(0.8F, h0m, 4)
+    End Sub
+
+    <Fact>
+    Public Sub LatticeRoutines_SectionCirculation_WakeSteps_RingsBehind_SixChordPoints()
+        Dim form = Ship_Performance_Pro.My.MyProject.Forms.Ship_Powering
+        ' calgal: each section's circulation is the sum of its j0 vortices.
+        Dim gamn(1, 6), ga(2) As Single
+        For n = 1 To 6 : gamn(1, n) = n : Next
+        form.calgal(gamn, ga, New Single(3) {}, New Single() {0, 1, 1}, 3, 2)
+        Assert.Equal({6.0F, 15.0F}, {ga(1), ga(2)})
+
+        ' A flat lattice x = l, z = i seen from p: two wake steps at once induce what the two do apart.
+        Dim q(3, 3, 3), q2(3, 3, 3), p(3, 1, 1), w(3, 2, 1), w1(3, 2, 1), w2(3, 2, 1) As Single
+        For l = 1 To 3
+            For i = 1 To 3
+                q(1, l, i) = l : q(3, l, i) = i : q2(1, l, i) = l + 1 : q2(3, l, i) = i
+            Next
+        Next
+        p(1, 1, 1) = 1.5F : p(2, 1, 1) = 1 : p(3, 1, 1) = 1.5F
+        form.calcw(q, p, w, 1, 1, 0, 2, 2, 0)
+        form.calcw(q, p, w1, 1, 1, 0, 2, 1, 0)
+        form.calcw(q2, p, w2, 1, 1, 0, 2, 1, 0)
+        For c = 1 To 3
+            For i = 1 To 2
+                Assert.Equal(w1(c, i, 1) + w2(c, i, 1), w(c, i, 1), 5)
+            Next
+        Next
+
+        ' mustrip: rings on rows 1..4 and the wake ring to x = 5; entry 1 holds every ring behind it,
+        ' which is the one ring from row 1 to the wake.
+        Dim qm(3, 4, 2), qw(3, 2), g3(3, 4), ring(3, 1) As Single
+        For s = 1 To 4
+            For i = 1 To 2
+                qm(1, s, i) = s : qm(3, s, i) = i : qw(1, i) = 5 : qw(3, i) = i
+            Next
+        Next
+        form.mustrip(qm, qw, p, g3, 4, 1, 1, 0, 0)
+        form.quadri(New Single() {0, 1, 0, 1}, New Single() {0, 1, 0, 2}, New Single() {0, 5, 0, 2}, New Single() {0, 5, 0, 1}, p, ring, 1, 1, 1)
+        For c = 1 To 3
+            Assert.Equal(ring(c, 1), g3(c, 1), 5)
+        Next
+
+        ' calsmn with six chord points: c1 = 2 for each, summed with weights 1..5 over pi/6 of chord.
+        Dim tmn(6, 1), sin0(6, 6), con0(6, 6), tet(6, 1), qmn(3, 6, 2), sig(6) As Single
+        For m = 1 To 6
+            tmn(m, 1) = 1 : qmn(3, m, 2) = 1
+            For n = 1 To 6 : sin0(m, n) = 1 : con0(m, n) = 1 : Next
+        Next
+        form.calsmn(sig, tmn, qmn, tet, 6, 1, sin0, con0, New Single() {0, 1}, 0)
+        Assert.Equal(CSng(5 * Math.PI), sig(1), 4)
+    End Sub
 End Class
