@@ -36,7 +36,7 @@ Partial Public Class Ship_Powering
             f = X(j)
             ' Guards the value where the square root in the denominator below becomes zero.
             If zf1(j) - 1 = 0 Then
-                zf(j) = 3.1415927
+                zf(j) = 0.0#
 
 
             Else
@@ -60,7 +60,7 @@ Partial Public Class Ship_Powering
             Else
                 If cl(j) = 1 Then
 
-                    m(j) = 3.1415927
+                    m(j) = 0.0#
                 Else
 
                     m(j) = System.Math.Atan(-cl(j) / ((-cl(j) * cl(j) + 1) ^ 0.5)) + 2.0# * System.Math.Atan(1.0#)
@@ -78,12 +78,12 @@ Partial Public Class Ship_Powering
             ' between breakpoints lsk-1 and lsk.
             df = (yval(lsk) - yval(lsk - 1)) / (vk(j) - zf(j))
             Y(j) = yval(lsk - 1) + df * (m(j) - zf(j))
-            ' Chain rule: d(arccos(-x/r0))/dx = 1/(r0*sin m). At m = pi the divisor is zero.
+            ' Chain rule: d(arccos(-x/r0))/dx = 1/(r0*sin m). At m = 0 or pi the divisor is zero.
             ddy(j) = df / r0 / Math.Sin(m(j))
         Next j
         Exit Sub
     End Sub
-    Sub calh0m(ByVal rmn, ByVal zr, ByVal Pd, ByVal CC, ByVal H0M, ByVal i0, ByVal iradz)
+    Sub calh0m(ByVal rmn, ByVal zr, ByVal Pd, ByVal CC, ByRef H0M, ByVal i0, ByVal iradz)
         Dim HO(30), th(30), h0JK(30) As Single
         Dim JK As Integer
         Dim thm, tht, sum2 As Single
@@ -298,6 +298,7 @@ Partial Public Class Ship_Powering
             Dim yLabel As Single = cpx - (2 * cpx / (j0 - 1)) * (i - 1)
             PropYAxis(3, yPosition, yLabel)
         Next
+        g.Dispose() : p4.Dispose() : p5.Dispose() : p10.Dispose() : SBrush.Dispose() : SBrush2.Dispose() : SBrush3.Dispose()
         Call Yaxes()
     End Sub
     Private Sub PropXaxis(ByVal LocationX, ByVal LocationY, ByVal Text)
