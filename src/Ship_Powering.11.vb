@@ -249,13 +249,14 @@ Partial Public Class Ship_Powering
 
             End If
             fileout.Write(sb.ToString())
+            sb.Clear()
         End Using
 
         'For Camber Formula
 
         outfiles = System.Environment.CurrentDirectory & "\Propeller\OutPropCamb.txt"
         Using fileout2 As New System.IO.StreamWriter(outfiles)
-            sb.AppendLine("Thickness distrib. according contents of" & Format((Now.Date), "0.00") & "")
+            sb.AppendLine("Thickness distrib. according contents of" & Format((Now.Date), "") & "")
             sb.AppendLine(Format(NRAD, "0") & "")
             sb.AppendLine(Format(NCHO, "0") & "")
 

@@ -25,6 +25,8 @@ Public Class BladeAnalysisTests
         Dim report = File.ReadAllText(Path.Combine(form.Txt_Output_Address.Text, "OutPropPerf.txt"))
         Assert.Equal(report, form.TextBox2.Text)
         Assert.True(File.Exists(Path.Combine("Propeller", "OutProptbl.txt")) And File.Exists(Path.Combine("Propeller", "OutPropCamb.txt")))
+        ' The camber file holds its own table, not the thickness file's text again.
+        Assert.DoesNotContain(File.ReadAllText(Path.Combine("Propeller", "OutProptbl.txt")), File.ReadAllText(Path.Combine("Propeller", "OutPropCamb.txt")))
         Dim row = Rows(report).Single()
         Dim J = CSng(form.TextBox8.Text)
         Assert.Equal(J, row(1), 3)
