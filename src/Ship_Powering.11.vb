@@ -100,9 +100,9 @@ Partial Public Class Ship_Powering
             TEQM(NRAD1) = RADPIT(NRAD1)
             RKMM(NRAD1) = RAKEM(NRAD1)
             RMM(NRAD1) = RRELM(NRAD1)
-            ' This is twice r/R, that is 2r/D. Multiplied by pi, it turns a pitch ratio into the
+            ' This is r/R, that is 2r/D. Multiplied by pi, it turns a pitch ratio into the
             ' tangent of the pitch angle.
-            PDYMM(NRAD1) = 2.0 * RMM(NRAD1)
+            PDYMM(NRAD1) = RMM(NRAD1)
 
             ' NCHO arrives as Object, so it is converted before use as a loop bound.
             For NCHO1 = 1 To CInt(NCHO)
@@ -118,7 +118,7 @@ Partial Public Class Ship_Powering
             RP = (0.5 * (YO(1) + YU(1))) - YOA
             ' VB divides left to right, so this is (pitch / Dia) / (pi * 2r/D), which is atan(P /
             ' (2 pi r)). For example, pitch 4200 with Dia 6000 gives 0.7; at r/R 0.7 that is
-            ' atan(0.7 / 4.398), about 0.158 rad.
+            ' atan(0.7 / 2.199), about 0.308 rad.
             PHI = Math.Atan(TEQM(NRAD1) / Dia / (3.141592654 * PDYMM(NRAD1)))
             PSI = Math.Atan(RP / CMM(NRAD1))
             ' The chord-line angle PSI is added to the pitch angle, and the sum is turned back

@@ -62,7 +62,7 @@ Public Class BladeAnalysisTests
     End Sub
 
     <Fact>
-    Public Sub PROPDOFFSET_LaysInterleavedRadiiPointsOnTheirRadiiAndUnitNormals_h0dphiHandsOnThePitch()
+    Public Sub PROPDOFFSET_LaysInterleavedRadiiPointsOnTheirRadiiAndUnitNormals_h0dphiHandsOnThePitch_PROPDIMENSIONTurnsThePitchByTheChordLineAngle()
         Dim form = PoweringTests.Powered("rudder_ship.txt")
         Dim rij(30), cij(30), pdij(30), xij(30), rmn(30), cmn(30), tgmn(30), hmn(30), xmn(30) As Single
         Dim rtetij(30, 30), notet(30, 30), nor(30, 30), tmn(30, 30), rtmn(30, 30), tmn2(30, 30) As Single
@@ -92,6 +92,15 @@ Public Class BladeAnalysisTests
         Dim h0, dphi As Single
         form.h0dphi(rmn(5), tgmn(5), 0, cmn(5) / 10, hmn(5), h0, dphi)
         Assert.Equal(rmn(5) * tgmn(5), h0, 4)
+        ' PROPDIMENSION adds the chord-line angle to the pitch angle atan(P / (2 pi r)); the
+        ' rudder ship's hub section has one.
+        Dim rmm(20), x(40), cmm(20), cemm(20), dmmm(20), rkmm(20), pdcor(20), wmmm(20), dthick(40, 20), wcham(40, 20), dwstac(40, 20) As Single
+        form.PROPDIMENSION(Nothing, Nothing, Nothing, Nothing, rmm, x, cmm, cemm, dmmm, rkmm, pdcor, wmmm, dthick, wcham, dwstac)
+        With FOC.Prop
+            Dim rp = (.Yo(1, 1) + .Yu(1, 1) - .Yo(1, .NC) - .Yu(1, .NC)) / 2
+            Assert.NotEqual(0.0F, rp)
+            Assert.Equal(Math.Tan(Math.Atan(.Pitchm(1) / (2 * Math.PI * .rad(1))) + Math.Atan(rp / .Chord(1))) * Math.PI * rmm(1), CDbl(pdcor(1)), 0.0001)
+        End With
     End Sub
 
     <Fact>
