@@ -186,8 +186,8 @@ Partial Public Class Ship_Powering
             phmn = qmnk(1, icl, i)
             phit = rtmrk(icl, i)
             dchord = cmnk(i) / icl
-            dtnk = tgmn(i)
-            dtak = hmn(i)
+            dtnk = tgmnk(i)
+            dtak = hmnk(i)
             h0dphi(rad, dtnk, phit, dchord, dtak, y2, dphi)
             ' There is one pass per other blade, offset by 2 pi t / k0, which gives pi/2, pi and
             ' 3pi/2 for k0 = 4. With k0 = 1 the loop is skipped and wkall and xyzk stay zero.
