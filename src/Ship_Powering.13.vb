@@ -80,7 +80,7 @@ Partial Public Class Ship_Powering
 						vm = v2ij(ii, nn + 1)
 						vm1 = v2ij(ii, nn)
 						If m = i0 Then vm1 = vm
-						xhi = xs(n + 1)
+						xhi = xij(n + 2)
 						xlo = xs(n)
 					End If
 					' Linear interpolation of the induced velocity to xmn(n). At n = 1 it uses

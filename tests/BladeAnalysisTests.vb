@@ -104,6 +104,19 @@ Public Class BladeAnalysisTests
     End Sub
 
     <Fact>
+    Public Sub CalKtKq_TakesTheFirstStripsFirstVelocityBetweenItsOwnStations()
+        ' Two strips of four elements and one blade. Only element 1 of strip 1 carries circulation,
+        ' on a unit segment along z with its chordwise direction along -y, so Kt is 2.467401 times
+        ' the velocity there: 1 and 2 at x = 0.1 and 0.3 give 1.5 at x = 0.2.
+        Dim v2ij(2, 8), gam(1, 8), xij(6), xmn(4), cij(2), cs(2), rkt(2), rkq(2), eta(2), qmn(3, 4, 3), taumn(3, 4, 2, 2), tmn(5, 2), noij(3, 4, 2) As Single
+        v2ij(1, 1) = 1 : v2ij(1, 2) = 2 : gam(1, 1) = 1 : taumn(2, 1, 1, 1) = -1 : qmn(3, 1, 2) = 1 : qmn(3, 1, 3) = 2
+        xij = {0, 0, 0.1F, 0.3F, 0.5F, 0.7F, 0.9F} : xmn(1) = 0.2F : cij = {0, 1, 1}
+        Dim form = Ship_Performance_Pro.My.MyProject.Forms.Ship_Powering
+        form.CalKtKq(v2ij, taumn, gam, qmn, New Single() {0, 0.5F, 0.75F, 1}, Nothing, tmn, xmn, cij, xij, 1, 4, 2, 1, noij, cs, 0.5, rkt, rkq, eta)
+        Assert.Equal(2.467401F * 1.5F, rkt(1), 4)
+    End Sub
+
+    <Fact>
     Public Sub Ludcmp_Solvlu_SolveASystemThatNeedsPivoting()
         ' A is held (column, row): rows 0 2 1 | 1 1 1 | 2 1 3 with x = (1, 2, 3) give b = (7, 6, 13).
         Dim A(3, 3) As Single, order(3) As Single, x(1, 3) As Single
