@@ -276,16 +276,17 @@ Partial Public Class Ship_Powering
                 KTKQPROP(xx1, 10, 10, J, RadScale, Scaler, Scaler1, xij, RadPosInfLIN, RadPosBladesNet, RadPosBladesNetSE, RadPosBladesNetCntr, RadPosBladesDevNetCntr, RemP, RadPosNormBladesNetCntr, RadPosBladesDevNet, CompNet, CompLLocalRadNet, CompLLocalRadNetN, CompLLocalRadNet1N, CompNetNLIN, RadPosNormBladesDevNetCntr, RadPosBladesNLIN, RadPosBladesNetNLINCntr, RadPosBladesDevNetNLIN, RadScalea, Scalera, Scaler1a, Xija, RadPosInfLINa, RadPosBladesNeta, RadPosBladesNetSEa, RadPosBladesNetCntra, RadPosBladesDevNetCntra, RadPosNormBladesNetCntra, RadPosBladesDevNeta, CompNeta, CompLLocalRadNeta, CompLLocalRadNetNa, CompLLocalRadNet1Na, CompNetNLINa, RadPosNormBladesDevNetCntra, RadPosBladesNLINa, RadPosBladesNetNLINCntra, RadPosBladesDevNetNLINa, Kti, Kqi, Vai, cppl, cpmi)
 
                 ' The result arrays are filled from index 1 to Splitblade, so each one must
-                ' already hold index Splitblade.
+                ' already hold index Splitblade. Index 1 of KTKQPROP's results is the full-size
+                ' propeller and index 2 the model.
                 Adf(j1) = J
-                Ktf(j1) = Kti(1)
-                Kqf(j1) = Kqi(1)
+                Ktf(j1) = Kti(2)
+                Kqf(j1) = Kqi(2)
                 FAJ(j1) = J
                 FTP(j1) = Kti(1)
                 ' KTKQPROP returns 10 Kq already, as the report header has it.
                 FQP(j1) = Kqi(1)
                 FETA(j1) = Vai(1)
-                sb.AppendLine(Format(2 * RemP, "0.000").PadLeft(9) + Format(Adf(j1), "0.000").PadLeft(7) + Format(Ktf(j1), "0.0000").PadLeft(15) + Format(Kqf(j1), "0.0000").PadLeft(15) + Format(FETA(j1), "0.0000").PadLeft(15) + Format(FTP(j1), "0.0000").PadLeft(15) + Format(FQP(j1), "0.0000").PadLeft(15) + Format(FETA(j1), "0.0000").PadLeft(15))
+                sb.AppendLine(Format(2 * RemP, "0.000").PadLeft(9) + Format(Adf(j1), "0.000").PadLeft(7) + Format(Ktf(j1), "0.0000").PadLeft(15) + Format(Kqf(j1), "0.0000").PadLeft(15) + Format(Vai(2), "0.0000").PadLeft(15) + Format(FTP(j1), "0.0000").PadLeft(15) + Format(FQP(j1), "0.0000").PadLeft(15) + Format(FETA(j1), "0.0000").PadLeft(15))
             Next
             sb.AppendLine(" ----------------------------------------------------------------------------------------------------------------------")
             sb.AppendLine("  Pressure distribution ")

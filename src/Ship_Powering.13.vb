@@ -47,9 +47,12 @@ Partial Public Class Ship_Powering
 		scale = 100
 		nout = 11
 		' Two scales are evaluated side by side. For r0 = 1, dpr(1) = 2 and dpr(2) = 0.02. Only
-		' indices 1 and 2 of xn and dn are used.
+		' indices 1 and 2 of xn and dn are used. The ship's propeller turns at its rpm; the model,
+		' at the same J, turns sqrt(scale) times faster.
 		dpr(1) = r0 * 2
 		dpr(2) = dpr(1) / scale
+		rps(1) = FOC.Ship_Dimensions.rpm / 60
+		rps(2) = rps(1) * scale ^ 0.5
 		For i = 1 To 2
 			xn(i) = 0
 			dn(i) = 0
@@ -137,7 +140,7 @@ Partial Public Class Ship_Powering
 			For k = 1 To 2
 				' Reynolds number is floored at 2,000,000. At that floor log10(Rn) = 6.301, so cf
 				' = 0.066 / (6.301 - 2.03)^2 = 0.066 / 18.24 ≈ 0.00362.
-				rns = vx * rps(k) * 2.0 * 3.141592654 * dpr(k) ^ 2 * cij(m) / 1.1882
+				rns = vx * rps(k) * 2.0 * 3.141592654 * dpr(k) ^ 2 * cij(m) / 1.1882E-06
 				If rns < 2000000.0 Then rns = 2000000.0
 				cf = 0.066 / (Math.Log(rns) / Math.Log(10) - 2.03) ^ 2
 				chjlu = 2.0 * cf

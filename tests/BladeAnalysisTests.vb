@@ -36,6 +36,9 @@ Public Class BladeAnalysisTests
         Assert.InRange(row(2), kt / 2, kt * 2)
         Assert.InRange(row(3), kq10 / 2, kq10 * 2)
         Assert.Equal(J * row(2) / (2 * Math.PI * row(3) / 10), row(4), 3)
+        ' The full-size propeller turns at the ship's rpm, at a far larger Reynolds number than the
+        ' model, so less skin friction: more Kt, less 10 Kq and a higher eta.
+        Assert.True(row(5) > row(2) And row(6) < row(3) And row(7) > row(4))
         Assert.Equal(10, report.Split({"r/R :"}, StringSplitOptions.None).Length - 1)
         Assert.Equal(100, report.Split({vbLf}, StringSplitOptions.None).Count(Function(s) s.Trim().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Length = 3 And Not s.Contains("/")))
 
