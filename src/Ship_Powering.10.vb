@@ -81,7 +81,7 @@ Partial Public Class Ship_Powering
         Dim x, y, text As Single
 
         Remove_Prop_Design()
-        For j = 0 To nom
+        For j = 0 To nom - 1
             x = boxwidhx * j
             g.DrawLine(MyPen, x, 0, x, pic.Height)
             ' Labels step in chord/8 units, so a 200 mm chord gives 25 mm steps.
@@ -94,6 +94,9 @@ Partial Public Class Ship_Powering
             text = PropellerGeometry.Items(Profile_Position - 1).SubItems(8).Text / (nom - 1) * j - PropellerGeometry.Items(Profile_Position - 1).SubItems(8).Text / 2
             PropDesignYBoxes(3, y, 2 * text)
         Next
+        MyPen.Dispose()
+        MyBrush.Dispose()
+        g.Dispose()
     End Sub
     Private Sub Prop_Design_Y_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Prop_Design_Y.Resize
         Prop_Design_Y.Height = GroupBox7.Height - 20

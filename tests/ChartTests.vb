@@ -73,7 +73,7 @@ Public Class ChartTests
             form.PropellerGeometry.Items(row).Selected = True
             Raise(form.PropellerGeometry, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
             Assert.Contains(form.PropellerGeometry.Items(row).SubItems(1).Text, form.ProfileTitle.Text)
-            Assert.Equal(10, form.Prop_Design_X.Controls.Count)
+            Assert.Equal(9, form.Prop_Design_X.Controls.Count)
             Assert.Equal(Format(CDbl(form.PropellerGeometry.Items(row).SubItems(2).Text), "0"), form.Prop_Design_X.Controls(8).Text)
             Assert.Equal(10, form.Propeller_X.Controls.Count)
         Next
