@@ -25,6 +25,8 @@ Public Class BladeAnalysisTests
         Dim report = File.ReadAllText(Path.Combine(form.Txt_Output_Address.Text, "OutPropPerf.txt"))
         Assert.Equal(report, form.TextBox2.Text)
         Assert.True(File.Exists(Path.Combine("Propeller", "OutProptbl.txt")) And File.Exists(Path.Combine("Propeller", "OutPropCamb.txt")))
+        ' The camber file holds its own table, not the thickness file's text again.
+        Assert.DoesNotContain(File.ReadAllText(Path.Combine("Propeller", "OutProptbl.txt")), File.ReadAllText(Path.Combine("Propeller", "OutPropCamb.txt")))
         Dim row = Rows(report).Single()
         Dim J = CSng(form.TextBox8.Text)
         Assert.Equal(J, row(1), 3)
@@ -34,6 +36,9 @@ Public Class BladeAnalysisTests
         Assert.InRange(row(2), kt / 2, kt * 2)
         Assert.InRange(row(3), kq10 / 2, kq10 * 2)
         Assert.Equal(J * row(2) / (2 * Math.PI * row(3) / 10), row(4), 3)
+        ' The full-size propeller turns at the ship's rpm, at a far larger Reynolds number than the
+        ' model, so less skin friction: more Kt, less 10 Kq and a higher eta.
+        Assert.True(row(5) > row(2) And row(6) < row(3) And row(7) > row(4))
         Assert.Equal(10, report.Split({"r/R :"}, StringSplitOptions.None).Length - 1)
         Assert.Equal(100, report.Split({vbLf}, StringSplitOptions.None).Count(Function(s) s.Trim().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Length = 3 And Not s.Contains("/")))
 
@@ -60,7 +65,7 @@ Public Class BladeAnalysisTests
     End Sub
 
     <Fact>
-    Public Sub PROPDOFFSET_LaysInterleavedRadiiPointsOnTheirRadiiAndUnitNormals_h0dphiHandsOnThePitch()
+    Public Sub PROPDOFFSET_LaysInterleavedRadiiPointsOnTheirRadiiAndUnitNormals_h0dphiHandsOnThePitch_PROPDIMENSIONTurnsThePitchByTheChordLineAngle()
         Dim form = PoweringTests.Powered("rudder_ship.txt")
         Dim rij(30), cij(30), pdij(30), xij(30), rmn(30), cmn(30), tgmn(30), hmn(30), xmn(30) As Single
         Dim rtetij(30, 30), notet(30, 30), nor(30, 30), tmn(30, 30), rtmn(30, 30), tmn2(30, 30) As Single
@@ -90,6 +95,28 @@ Public Class BladeAnalysisTests
         Dim h0, dphi As Single
         form.h0dphi(rmn(5), tgmn(5), 0, cmn(5) / 10, hmn(5), h0, dphi)
         Assert.Equal(rmn(5) * tgmn(5), h0, 4)
+        ' PROPDIMENSION adds the chord-line angle to the pitch angle atan(P / (2 pi r)); the
+        ' rudder ship's hub section has one.
+        Dim rmm(20), x(40), cmm(20), cemm(20), dmmm(20), rkmm(20), pdcor(20), wmmm(20), dthick(40, 20), wcham(40, 20), dwstac(40, 20) As Single
+        form.PROPDIMENSION(Nothing, Nothing, Nothing, Nothing, rmm, x, cmm, cemm, dmmm, rkmm, pdcor, wmmm, dthick, wcham, dwstac)
+        With FOC.Prop
+            Dim rp = (.Yo(1, 1) + .Yu(1, 1) - .Yo(1, .NC) - .Yu(1, .NC)) / 2
+            Assert.NotEqual(0.0F, rp)
+            Assert.Equal(Math.Tan(Math.Atan(.Pitchm(1) / (2 * Math.PI * .rad(1))) + Math.Atan(rp / .Chord(1))) * Math.PI * rmm(1), CDbl(pdcor(1)), 0.0001)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub CalKtKq_TakesTheFirstStripsFirstVelocityBetweenItsOwnStations()
+        ' Two strips of four elements and one blade. Only element 1 of strip 1 carries circulation,
+        ' on a unit segment along z with its chordwise direction along -y, so Kt is 2.467401 times
+        ' the velocity there: 1 and 2 at x = 0.1 and 0.3 give 1.5 at x = 0.2.
+        Dim v2ij(2, 8), gam(1, 8), xij(6), xmn(4), cij(2), cs(2), rkt(2), rkq(2), eta(2), qmn(3, 4, 3), taumn(3, 4, 2, 2), tmn(5, 2), noij(3, 4, 2) As Single
+        v2ij(1, 1) = 1 : v2ij(1, 2) = 2 : gam(1, 1) = 1 : taumn(2, 1, 1, 1) = -1 : qmn(3, 1, 2) = 1 : qmn(3, 1, 3) = 2
+        xij = {0, 0, 0.1F, 0.3F, 0.5F, 0.7F, 0.9F} : xmn(1) = 0.2F : cij = {0, 1, 1}
+        Dim form = Ship_Performance_Pro.My.MyProject.Forms.Ship_Powering
+        form.CalKtKq(v2ij, taumn, gam, qmn, New Single() {0, 0.5F, 0.75F, 1}, Nothing, tmn, xmn, cij, xij, 1, 4, 2, 1, noij, cs, 0.5, rkt, rkq, eta)
+        Assert.Equal(2.467401F * 1.5F, rkt(1), 4)
     End Sub
 
     <Fact>
