@@ -106,12 +106,14 @@ Partial Public Class Ship_Powering
     End Sub
     Sub Remove_Prop_Design()
         Dim ctr As Integer
-        ' Removal runs backwards because each Remove shifts the later indices down.
+        ' Removal runs backwards because each removal shifts the later indices down.
         For ctr = Prop_Design_Y.Controls.Count - 1 To 0 Step -1
-            Prop_Design_Y.Controls.Remove(Prop_Design_Y.Controls(ctr))
+            Dim box As Control = Prop_Design_Y.Controls(ctr), boxFont As Font = box.Font
+            box.Dispose() : boxFont.Dispose()
         Next
         For ctr = Prop_Design_X.Controls.Count - 1 To 0 Step -1
-            Prop_Design_X.Controls.Remove(Prop_Design_X.Controls(ctr))
+            Dim box As Control = Prop_Design_X.Controls(ctr), boxFont As Font = box.Font
+            box.Dispose() : boxFont.Dispose()
         Next
     End Sub
     Private Sub PropDesignYBoxes(ByVal LocationX As Object, ByVal LocationY As Object, ByVal Text As Object)
