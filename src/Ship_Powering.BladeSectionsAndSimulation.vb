@@ -211,14 +211,14 @@ Partial Public Class Ship_Powering
         Dim RemP As Single
         Dim Splitblade As Integer
         Dim Dr As Single
-        If TextBox8.Text = "" Then
+        If TxtAdj.Text = "" Then
             Splitblade = CInt(TextBox3.Text)
-            ' When TextBox8 is empty the sweep splits the range into Splitblade steps starting at
+            ' When TxtAdj is empty the sweep splits the range into Splitblade steps starting at
             ' the minimum, so the maximum itself is never run. For example, min 0.2, max 1.0 and 4
             ' steps give Dr = 0.2 and J = 0.2, 0.4, 0.6, 0.8.
             Dr = (CDbl(TxtMaxAdj.Text) - CDbl(TxtMinAdj.Text)) / Splitblade
         Else
-            ' A value in TextBox8 means one run at exactly that advance coefficient, so the sweep
+            ' A value in TxtAdj means one run at exactly that advance coefficient, so the sweep
             ' range boxes are ignored.
             Splitblade = 1
             Dr = 0
@@ -272,10 +272,10 @@ Partial Public Class Ship_Powering
             ' xx1 holds the number of blades, which KTKQPROP takes as k0 with each J.
             xx1 = FOC.Ship_Dimensions.Z
             For j1 = 1 To Splitblade
-                If TextBox8.Text = "" Then
+                If TxtAdj.Text = "" Then
                     J = CDbl(TxtMinAdj.Text) + (j1 - 1) * Dr
                 Else
-                    J = CDbl(TextBox8.Text) + (j1 - 1) * Dr
+                    J = CDbl(TxtAdj.Text) + (j1 - 1) * Dr
                 End If
 
                 KTKQPROP(xx1, 10, 10, J, RadScale, Scaler, Scaler1, xij, RadPosInfLIN, RadPosBladesNet, RadPosBladesNetSE, RadPosBladesNetCntr, RadPosBladesDevNetCntr, RemP, RadPosNormBladesNetCntr, RadPosBladesDevNet, CompNet, CompLLocalRadNet, CompLLocalRadNetN, CompLLocalRadNet1N, CompNetNLIN, RadPosNormBladesDevNetCntr, RadPosBladesNLIN, RadPosBladesNetNLINCntr, RadPosBladesDevNetNLIN, RadScalea, Scalera, Scaler1a, Xija, RadPosInfLINa, RadPosBladesNeta, RadPosBladesNetSEa, RadPosBladesNetCntra, RadPosBladesDevNetCntra, RadPosNormBladesNetCntra, RadPosBladesDevNeta, CompNeta, CompLLocalRadNeta, CompLLocalRadNetNa, CompLLocalRadNet1Na, CompNetNLINa, RadPosNormBladesDevNetCntra, RadPosBladesNLINa, RadPosBladesNetNLINCntra, RadPosBladesDevNetNLINa, Kti, Kqi, Vai, cppl, cpmi)

@@ -73,7 +73,7 @@ Partial Class Ship_Powering
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.Label27 = New System.Windows.Forms.Label()
         Me.Label26 = New System.Windows.Forms.Label()
-        Me.TextBox8 = New System.Windows.Forms.TextBox()
+        Me.TxtAdj = New System.Windows.Forms.TextBox()
         Me.Label25 = New System.Windows.Forms.Label()
         Me.Label24 = New System.Windows.Forms.Label()
         Me.TextBox6 = New System.Windows.Forms.TextBox()
@@ -1017,7 +1017,7 @@ Partial Class Ship_Powering
         Me.GroupBox2.BackColor = System.Drawing.Color.Black
         Me.GroupBox2.Controls.Add(Me.Label27)
         Me.GroupBox2.Controls.Add(Me.Label26)
-        Me.GroupBox2.Controls.Add(Me.TextBox8)
+        Me.GroupBox2.Controls.Add(Me.TxtAdj)
         Me.GroupBox2.Controls.Add(Me.Label25)
         Me.GroupBox2.Controls.Add(Me.Label24)
         Me.GroupBox2.Controls.Add(Me.TextBox6)
@@ -1065,18 +1065,18 @@ Partial Class Ship_Powering
         Me.Label26.Text = "Propeller expanded ratio"
         Me.Label26.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'TextBox8
+        'TxtAdj
         '
-        Me.TextBox8.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TextBox8.BackColor = System.Drawing.Color.Peru
-        Me.TextBox8.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox8.ForeColor = System.Drawing.Color.Black
-        Me.TextBox8.Location = New System.Drawing.Point(231, 112)
-        Me.TextBox8.Margin = New System.Windows.Forms.Padding(4)
-        Me.TextBox8.Name = "TextBox8"
-        Me.TextBox8.Size = New System.Drawing.Size(95, 26)
-        Me.TextBox8.TabIndex = 294
-        Me.TextBox8.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TxtAdj.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TxtAdj.BackColor = System.Drawing.Color.Peru
+        Me.TxtAdj.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TxtAdj.ForeColor = System.Drawing.Color.Black
+        Me.TxtAdj.Location = New System.Drawing.Point(231, 112)
+        Me.TxtAdj.Margin = New System.Windows.Forms.Padding(4)
+        Me.TxtAdj.Name = "TxtAdj"
+        Me.TxtAdj.Size = New System.Drawing.Size(95, 26)
+        Me.TxtAdj.TabIndex = 294
+        Me.TxtAdj.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label25
         '

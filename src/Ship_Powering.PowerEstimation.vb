@@ -14,7 +14,7 @@ Partial Public Class Ship_Powering
     Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox12 As System.Windows.Forms.TextBox
-    Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtAdj As System.Windows.Forms.TextBox
 
     '_______________________ Powering______________
 
@@ -113,7 +113,7 @@ Partial Public Class Ship_Powering
         TextBox6.Text = Format(Ship_Dimensions.Dp, "0.00")
         TextBox12.Text = Format(Ship_Dimensions.Pd, "0.000")
         TextBox7.Text = Format(Ship_Dimensions.AE, "0.000")
-        TextBox8.Text = Format(Ship_Dimensions.ADJ, "0.0000")
+        TxtAdj.Text = Format(Ship_Dimensions.ADJ, "0.0000")
 
         ' Any Drive value other than exactly "Rudder" shows the pod resistance.
         If Ship_Dimensions.Drive = "Rudder" Then

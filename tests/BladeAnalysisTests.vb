@@ -28,7 +28,7 @@ Public Class BladeAnalysisTests
         ' The camber file holds its own table, not the thickness file's text again.
         Assert.DoesNotContain(File.ReadAllText(Path.Combine("Propeller", "OutProptbl.txt")), File.ReadAllText(Path.Combine("Propeller", "OutPropCamb.txt")))
         Dim row = Rows(report).Single()
-        Dim J = CSng(form.TextBox8.Text)
+        Dim J = CSng(form.TxtAdj.Text)
         Assert.Equal(J, row(1), 3)
         ' The open-water table of Ship Powering, at the nearest J.
         Dim table = form.Propeller_Performance.Items.Cast(Of ListViewItem).OrderBy(Function(it) Math.Abs(CSng(it.SubItems(0).Text) - J)).First()
@@ -43,7 +43,7 @@ Public Class BladeAnalysisTests
         Assert.Equal(100, report.Split({vbLf}, StringSplitOptions.None).Count(Function(s) s.Trim().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Length = 3 And Not s.Contains("/")))
 
         ' A sweep from Min in No.steps steps: each J on a line of its own, Kt falling as J rises.
-        form.TextBox8.Text = "" : form.TxtMinAdj.Text = "0.3" : form.TxtMaxAdj.Text = "0.9" : form.TextBox3.Text = "3"
+        form.TxtAdj.Text = "" : form.TxtMinAdj.Text = "0.3" : form.TxtMaxAdj.Text = "0.9" : form.TextBox3.Text = "3"
         form.Btn_Simulation.PerformClick()
         Dim sweep = Rows(form.TextBox2.Text)
         Assert.Equal({0.3F, 0.5F, 0.7F}, sweep.Select(Function(r) r(1)).ToArray())
