@@ -21,7 +21,7 @@ Partial Public Class Ship_Powering
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents TxtMinAdj As System.Windows.Forms.TextBox
     Friend WithEvents TxtMaxAdj As System.Windows.Forms.TextBox
-    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtSteps As System.Windows.Forms.TextBox
 
     Private Sub PropellerGeometry_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PropellerGeometry.MouseClick
 
@@ -212,7 +212,7 @@ Partial Public Class Ship_Powering
         Dim Splitblade As Integer
         Dim Dr As Single
         If TxtAdj.Text = "" Then
-            Splitblade = CInt(TextBox3.Text)
+            Splitblade = CInt(TxtSteps.Text)
             ' When TxtAdj is empty the sweep splits the range into Splitblade steps starting at
             ' the minimum, so the maximum itself is never run. For example, min 0.2, max 1.0 and 4
             ' steps give Dr = 0.2 and J = 0.2, 0.4, 0.6, 0.8.

@@ -8,7 +8,7 @@ Partial Public Class Ship_Powering
     Friend WithEvents Pnl_Y_axis As System.Windows.Forms.Panel
     Friend WithEvents Pnl_X_Axis As System.Windows.Forms.Panel
     Friend WithEvents Picture_Pressure As System.Windows.Forms.PictureBox
-    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtRadius As System.Windows.Forms.TextBox
 
     Sub Lidif2(ByVal X, ByVal Y, ByVal ddy, ByVal XVAL, ByVal yval, ByVal jdim, ByVal idim, ByVal r0)
         Dim i, j, lsk As Integer
@@ -227,7 +227,7 @@ Partial Public Class Ship_Powering
         Lbl_Header.Visible = True
         ' The text is converted implicitly and also indexes cppl and cpmi, so a non-numeric entry
         ' throws.
-        If TextBox4.Text = 1 Then
+        If TxtRadius.Text = 1 Then
             Lbl_Header.Text = "Pressure distribution on suction and pressure sides of Propeller blade "
         End If
 
@@ -256,7 +256,7 @@ Partial Public Class Ship_Powering
         ' is 1000 and cp=0.05 lands at y=50.
         Dim cpx As Single = 0.1
         For cThick = 1 To x
-            cpx = Math.Max(cpx, Math.Max(Math.Abs(cppl(TextBox4.Text, cThick)), Math.Abs(cpmi(TextBox4.Text, cThick))))
+            cpx = Math.Max(cpx, Math.Max(Math.Abs(cppl(TxtRadius.Text, cThick)), Math.Abs(cpmi(TxtRadius.Text, cThick))))
         Next cThick
         Dim Wy As Single = objPictureBox.Height / (2 * cpx)
         ReDim XPosi(x)
@@ -264,8 +264,8 @@ Partial Public Class Ship_Powering
 
             ' This reduces to Width*(cThick-1)/(x-1): the points are evenly spaced edge to edge.
             XPosi(cThick) = Wx * ((cThick - 1) * (xij(x) - xij(1)) / (x - 1))
-            yj(cThick) = Wy * (cpx - cppl(TextBox4.Text, cThick))
-            yjm(cThick) = Wy * (cpx - cpmi(TextBox4.Text, cThick))
+            yj(cThick) = Wy * (cpx - cppl(TxtRadius.Text, cThick))
+            yjm(cThick) = Wy * (cpx - cpmi(TxtRadius.Text, cThick))
 
         Next cThick
         Dim SBrush As New SolidBrush(Color.LimeGreen)  ''''suc lin

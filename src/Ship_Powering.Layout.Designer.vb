@@ -140,7 +140,7 @@ Partial Class Ship_Powering
         Me.PropellerGeometry = New System.Windows.Forms.ListView()
         Me.Propeller_Blade_Analysis = New System.Windows.Forms.TabPage()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
-        Me.TextBox4 = New System.Windows.Forms.TextBox()
+        Me.TxtRadius = New System.Windows.Forms.TextBox()
         Me.Button6 = New System.Windows.Forms.Button()
         Me.Pct_X_Value = New System.Windows.Forms.Label()
         Me.Button2 = New System.Windows.Forms.Button()
@@ -153,7 +153,7 @@ Partial Class Ship_Powering
         Me.Label23 = New System.Windows.Forms.Label()
         Me.Label20 = New System.Windows.Forms.Label()
         Me.Label18 = New System.Windows.Forms.Label()
-        Me.TextBox3 = New System.Windows.Forms.TextBox()
+        Me.TxtSteps = New System.Windows.Forms.TextBox()
         Me.TxtMaxAdj = New System.Windows.Forms.TextBox()
         Me.TxtMinAdj = New System.Windows.Forms.TextBox()
         Me.Btn_Simulation = New System.Windows.Forms.Button()
@@ -2024,7 +2024,7 @@ Partial Class Ship_Powering
         '
         Me.GroupBox4.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.GroupBox4.Controls.Add(Me.TextBox4)
+        Me.GroupBox4.Controls.Add(Me.TxtRadius)
         Me.GroupBox4.Controls.Add(Me.Button6)
         Me.GroupBox4.Controls.Add(Me.Pct_X_Value)
         Me.GroupBox4.Controls.Add(Me.Button2)
@@ -2041,15 +2041,15 @@ Partial Class Ship_Powering
         Me.GroupBox4.TabIndex = 289
         Me.GroupBox4.TabStop = False
         '
-        'TextBox4
+        'TxtRadius
         '
-        Me.TextBox4.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TextBox4.Location = New System.Drawing.Point(424, 534)
-        Me.TextBox4.Margin = New System.Windows.Forms.Padding(4)
-        Me.TextBox4.Name = "TextBox4"
-        Me.TextBox4.Size = New System.Drawing.Size(43, 23)
-        Me.TextBox4.TabIndex = 297
-        Me.TextBox4.Text = "1"
+        Me.TxtRadius.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TxtRadius.Location = New System.Drawing.Point(424, 534)
+        Me.TxtRadius.Margin = New System.Windows.Forms.Padding(4)
+        Me.TxtRadius.Name = "TxtRadius"
+        Me.TxtRadius.Size = New System.Drawing.Size(43, 23)
+        Me.TxtRadius.TabIndex = 297
+        Me.TxtRadius.Text = "1"
         '
         'Button6
         '
@@ -2158,7 +2158,7 @@ Partial Class Ship_Powering
         Me.GroupBox1.Controls.Add(Me.Label23)
         Me.GroupBox1.Controls.Add(Me.Label20)
         Me.GroupBox1.Controls.Add(Me.Label18)
-        Me.GroupBox1.Controls.Add(Me.TextBox3)
+        Me.GroupBox1.Controls.Add(Me.TxtSteps)
         Me.GroupBox1.Controls.Add(Me.TxtMaxAdj)
         Me.GroupBox1.Controls.Add(Me.TxtMinAdj)
         Me.GroupBox1.Controls.Add(Me.Btn_Simulation)
@@ -2215,13 +2215,13 @@ Partial Class Ship_Powering
         Me.Label18.Text = "No.steps"
         Me.Label18.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'TextBox3
+        'TxtSteps
         '
-        Me.TextBox3.Location = New System.Drawing.Point(400, 26)
-        Me.TextBox3.Margin = New System.Windows.Forms.Padding(4)
-        Me.TextBox3.Name = "TextBox3"
-        Me.TextBox3.Size = New System.Drawing.Size(57, 23)
-        Me.TextBox3.TabIndex = 252
+        Me.TxtSteps.Location = New System.Drawing.Point(400, 26)
+        Me.TxtSteps.Margin = New System.Windows.Forms.Padding(4)
+        Me.TxtSteps.Name = "TxtSteps"
+        Me.TxtSteps.Size = New System.Drawing.Size(57, 23)
+        Me.TxtSteps.TabIndex = 252
         '
         'TxtMaxAdj
         '

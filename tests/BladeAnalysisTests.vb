@@ -43,7 +43,7 @@ Public Class BladeAnalysisTests
         Assert.Equal(100, report.Split({vbLf}, StringSplitOptions.None).Count(Function(s) s.Trim().Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Length = 3 And Not s.Contains("/")))
 
         ' A sweep from Min in No.steps steps: each J on a line of its own, Kt falling as J rises.
-        form.TxtAdj.Text = "" : form.TxtMinAdj.Text = "0.3" : form.TxtMaxAdj.Text = "0.9" : form.TextBox3.Text = "3"
+        form.TxtAdj.Text = "" : form.TxtMinAdj.Text = "0.3" : form.TxtMaxAdj.Text = "0.9" : form.TxtSteps.Text = "3"
         form.Btn_Simulation.PerformClick()
         Dim sweep = Rows(form.TextBox2.Text)
         Assert.Equal({0.3F, 0.5F, 0.7F}, sweep.Select(Function(r) r(1)).ToArray())
@@ -54,7 +54,7 @@ Public Class BladeAnalysisTests
     Public Sub ViewGraphics_DrawsBothSidesWithAxisLabels_ClearViewHidesThem()
         Dim form = Simulated()
         For Each radius In {"1", "5"}
-            form.TextBox4.Text = radius
+            form.TxtRadius.Text = radius
             form.Button2.PerformClick()
             Application.DoEvents()
             Assert.True(form.Picture_Pressure.Visible And form.Pnl_X_Axis.Visible And form.Pnl_Y_axis.Visible)
