@@ -33,7 +33,7 @@ Partial Public Class Ship_Powering
         g.Dispose() : font.Dispose() : fontfamily.Dispose() : bsh.Dispose() : SF.Dispose()
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+    Private Sub Btn_Clear_Pressure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Clear_Pressure.Click
         Picture_Pressure.Visible = False
         ' Dropping the image as well as hiding the box leaves no old plot to reappear.
         Picture_Pressure.Image = Nothing

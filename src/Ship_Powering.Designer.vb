@@ -115,14 +115,14 @@ Partial Class Ship_Powering
     Friend WithEvents Btn_Clear As System.Windows.Forms.Button
     Friend WithEvents Btn_View_Characteristic As System.Windows.Forms.Button
     Friend WithEvents Propeller_Blade_Analysis As System.Windows.Forms.TabPage
-    Friend WithEvents Button6 As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Btn_Clear_Pressure As System.Windows.Forms.Button
+    Friend WithEvents Btn_View_Pressure As System.Windows.Forms.Button
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents Label23 As System.Windows.Forms.Label
     Friend WithEvents Label20 As System.Windows.Forms.Label
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents Btn_Simulation As System.Windows.Forms.Button
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents Button4 As System.Windows.Forms.Button
-    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Btn_Clear_Propeller As System.Windows.Forms.Button
+    Friend WithEvents Btn_View_Propeller As System.Windows.Forms.Button
 End Class

@@ -218,7 +218,7 @@ Partial Public Class Ship_Powering
         'scalar of teo vctor A and B =ab
         ab = A(1) * B(1) + A(2) * B(2) + A(3) * B(3)
     End Function
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Btn_View_Pressure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_View_Pressure.Click
         Picture_Pressure.Visible = True
         ' A new radius is drawn on a clean picture with its own scale labels.
         Picture_Pressure.Refresh()

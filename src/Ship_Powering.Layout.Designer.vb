@@ -141,9 +141,9 @@ Partial Class Ship_Powering
         Me.Propeller_Blade_Analysis = New System.Windows.Forms.TabPage()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
         Me.TxtRadius = New System.Windows.Forms.TextBox()
-        Me.Button6 = New System.Windows.Forms.Button()
+        Me.Btn_Clear_Pressure = New System.Windows.Forms.Button()
         Me.Pct_X_Value = New System.Windows.Forms.Label()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.Btn_View_Pressure = New System.Windows.Forms.Button()
         Me.Pct_Y_Value = New System.Windows.Forms.PictureBox()
         Me.Lbl_Header = New System.Windows.Forms.Label()
         Me.Pnl_Y_axis = New System.Windows.Forms.Panel()
@@ -163,8 +163,8 @@ Partial Class Ship_Powering
         Me.GroupBox6 = New System.Windows.Forms.GroupBox()
         Me.Propeller_Performance = New System.Windows.Forms.ListView()
         Me.GroupBox5 = New System.Windows.Forms.GroupBox()
-        Me.Button4 = New System.Windows.Forms.Button()
-        Me.Button5 = New System.Windows.Forms.Button()
+        Me.Btn_Clear_Propeller = New System.Windows.Forms.Button()
+        Me.Btn_View_Propeller = New System.Windows.Forms.Button()
         Me.PropXaxe = New System.Windows.Forms.Label()
         Me.Propeller_X = New System.Windows.Forms.Panel()
         Me.Propeller_Y = New System.Windows.Forms.Panel()
@@ -2025,9 +2025,9 @@ Partial Class Ship_Powering
         Me.GroupBox4.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.GroupBox4.Controls.Add(Me.TxtRadius)
-        Me.GroupBox4.Controls.Add(Me.Button6)
+        Me.GroupBox4.Controls.Add(Me.Btn_Clear_Pressure)
         Me.GroupBox4.Controls.Add(Me.Pct_X_Value)
-        Me.GroupBox4.Controls.Add(Me.Button2)
+        Me.GroupBox4.Controls.Add(Me.Btn_View_Pressure)
         Me.GroupBox4.Controls.Add(Me.Pct_Y_Value)
         Me.GroupBox4.Controls.Add(Me.Lbl_Header)
         Me.GroupBox4.Controls.Add(Me.Pnl_Y_axis)
@@ -2051,16 +2051,16 @@ Partial Class Ship_Powering
         Me.TxtRadius.TabIndex = 297
         Me.TxtRadius.Text = "1"
         '
-        'Button6
+        'Btn_Clear_Pressure
         '
-        Me.Button6.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button6.Location = New System.Drawing.Point(311, 532)
-        Me.Button6.Margin = New System.Windows.Forms.Padding(4)
-        Me.Button6.Name = "Button6"
-        Me.Button6.Size = New System.Drawing.Size(105, 28)
-        Me.Button6.TabIndex = 296
-        Me.Button6.Text = "Clear View"
-        Me.Button6.UseVisualStyleBackColor = True
+        Me.Btn_Clear_Pressure.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Btn_Clear_Pressure.Location = New System.Drawing.Point(311, 532)
+        Me.Btn_Clear_Pressure.Margin = New System.Windows.Forms.Padding(4)
+        Me.Btn_Clear_Pressure.Name = "Btn_Clear_Pressure"
+        Me.Btn_Clear_Pressure.Size = New System.Drawing.Size(105, 28)
+        Me.Btn_Clear_Pressure.TabIndex = 296
+        Me.Btn_Clear_Pressure.Text = "Clear View"
+        Me.Btn_Clear_Pressure.UseVisualStyleBackColor = True
         '
         'Pct_X_Value
         '
@@ -2078,16 +2078,16 @@ Partial Class Ship_Powering
         Me.Pct_X_Value.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.Pct_X_Value.Visible = False
         '
-        'Button2
+        'Btn_View_Pressure
         '
-        Me.Button2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button2.Location = New System.Drawing.Point(476, 532)
-        Me.Button2.Margin = New System.Windows.Forms.Padding(4)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(128, 28)
-        Me.Button2.TabIndex = 251
-        Me.Button2.Text = "View Graphics"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.Btn_View_Pressure.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Btn_View_Pressure.Location = New System.Drawing.Point(476, 532)
+        Me.Btn_View_Pressure.Margin = New System.Windows.Forms.Padding(4)
+        Me.Btn_View_Pressure.Name = "Btn_View_Pressure"
+        Me.Btn_View_Pressure.Size = New System.Drawing.Size(128, 28)
+        Me.Btn_View_Pressure.TabIndex = 251
+        Me.Btn_View_Pressure.Text = "View Graphics"
+        Me.Btn_View_Pressure.UseVisualStyleBackColor = True
         '
         'Pct_Y_Value
         '
@@ -2333,8 +2333,8 @@ Partial Class Ship_Powering
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.GroupBox5.BackColor = System.Drawing.Color.Black
-        Me.GroupBox5.Controls.Add(Me.Button4)
-        Me.GroupBox5.Controls.Add(Me.Button5)
+        Me.GroupBox5.Controls.Add(Me.Btn_Clear_Propeller)
+        Me.GroupBox5.Controls.Add(Me.Btn_View_Propeller)
         Me.GroupBox5.Controls.Add(Me.PropXaxe)
         Me.GroupBox5.Controls.Add(Me.Propeller_X)
         Me.GroupBox5.Controls.Add(Me.Propeller_Y)
@@ -2351,31 +2351,31 @@ Partial Class Ship_Powering
         Me.GroupBox5.TabStop = False
         Me.GroupBox5.Text = "Propeller Performance"
         '
-        'Button4
+        'Btn_Clear_Propeller
         '
-        Me.Button4.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button4.Font = New System.Drawing.Font("Times New Roman", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button4.ForeColor = System.Drawing.Color.Black
-        Me.Button4.Location = New System.Drawing.Point(502, 648)
-        Me.Button4.Margin = New System.Windows.Forms.Padding(4)
-        Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(175, 31)
-        Me.Button4.TabIndex = 296
-        Me.Button4.Text = "Clear"
-        Me.Button4.UseVisualStyleBackColor = True
+        Me.Btn_Clear_Propeller.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Btn_Clear_Propeller.Font = New System.Drawing.Font("Times New Roman", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Btn_Clear_Propeller.ForeColor = System.Drawing.Color.Black
+        Me.Btn_Clear_Propeller.Location = New System.Drawing.Point(502, 648)
+        Me.Btn_Clear_Propeller.Margin = New System.Windows.Forms.Padding(4)
+        Me.Btn_Clear_Propeller.Name = "Btn_Clear_Propeller"
+        Me.Btn_Clear_Propeller.Size = New System.Drawing.Size(175, 31)
+        Me.Btn_Clear_Propeller.TabIndex = 296
+        Me.Btn_Clear_Propeller.Text = "Clear"
+        Me.Btn_Clear_Propeller.UseVisualStyleBackColor = True
         '
-        'Button5
+        'Btn_View_Propeller
         '
-        Me.Button5.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button5.Font = New System.Drawing.Font("Times New Roman", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button5.ForeColor = System.Drawing.Color.Black
-        Me.Button5.Location = New System.Drawing.Point(685, 648)
-        Me.Button5.Margin = New System.Windows.Forms.Padding(4)
-        Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(175, 31)
-        Me.Button5.TabIndex = 295
-        Me.Button5.Text = "View Graphic"
-        Me.Button5.UseVisualStyleBackColor = True
+        Me.Btn_View_Propeller.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Btn_View_Propeller.Font = New System.Drawing.Font("Times New Roman", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Btn_View_Propeller.ForeColor = System.Drawing.Color.Black
+        Me.Btn_View_Propeller.Location = New System.Drawing.Point(685, 648)
+        Me.Btn_View_Propeller.Margin = New System.Windows.Forms.Padding(4)
+        Me.Btn_View_Propeller.Name = "Btn_View_Propeller"
+        Me.Btn_View_Propeller.Size = New System.Drawing.Size(175, 31)
+        Me.Btn_View_Propeller.TabIndex = 295
+        Me.Btn_View_Propeller.Text = "View Graphic"
+        Me.Btn_View_Propeller.UseVisualStyleBackColor = True
         '
         'PropXaxe
         '

@@ -8,7 +8,7 @@ Partial Public Class Ship_Powering
 #Region "Propeller_Subroutine"
 
 #Region "Propeller_Picture"
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Btn_View_Propeller_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_View_Propeller.Click
         ' Lines drawn through CreateGraphics are not stored in Image and vanish when the box
         ' repaints.
         Dim g As Graphics = PicturePropeller.CreateGraphics
@@ -137,7 +137,7 @@ Partial Public Class Ship_Powering
     ''' <summary>
     ''' The labels stay in the panels while hidden; the next draw clears them through Remove_Prop.
     ''' </summary>
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Private Sub Btn_Clear_Propeller_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Clear_Propeller.Click
         PicturePropeller.Image = Nothing ' allows user to clear image
         PropTitle.Visible = False
         Propeller_X.Visible = False

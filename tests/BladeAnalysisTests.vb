@@ -55,12 +55,12 @@ Public Class BladeAnalysisTests
         Dim form = Simulated()
         For Each radius In {"1", "5"}
             form.TxtRadius.Text = radius
-            form.Button2.PerformClick()
+            form.Btn_View_Pressure.PerformClick()
             Application.DoEvents()
             Assert.True(form.Picture_Pressure.Visible And form.Pnl_X_Axis.Visible And form.Pnl_Y_axis.Visible)
             Assert.Equal({10, 10}, {form.Pnl_X_Axis.Controls.Count, form.Pnl_Y_axis.Controls.Count})
         Next
-        form.Button6.PerformClick()
+        form.Btn_Clear_Pressure.PerformClick()
         Assert.False(form.Picture_Pressure.Visible Or form.Pnl_X_Axis.Visible Or form.Pnl_Y_axis.Visible Or form.Lbl_Header.Visible)
     End Sub
 

@@ -58,15 +58,15 @@ Public Class ChartTests
     Public Sub PropellerCharts_DrawWithScaleLabelsAndClear()
         Dim form = PoweringTests.Powered("rudder_ship.txt")
         form.TabControlResult.SelectedTab = form.Propeller_Characteristic
-        form.Button5.PerformClick()
+        form.Btn_View_Propeller.PerformClick()
         Assert.Equal(9, form.Propeller_X.Controls.Count)
         Assert.Equal("1.000", form.Propeller_Y.Controls(8).Text)
-        form.Button4.PerformClick()
+        form.Btn_Clear_Propeller.PerformClick()
         Assert.False(form.Propeller_X.Visible Or form.Propeller_Y.Visible Or form.PropTitle.Visible)
-        form.Button5.PerformClick()
+        form.Btn_View_Propeller.PerformClick()
         Raise(form.PicturePropeller, "OnDoubleClick", EventArgs.Empty)
         Assert.Empty(form.Propeller_X.Controls)
-        form.Button5.PerformClick()
+        form.Btn_View_Propeller.PerformClick()
         form.TabControlResult.SelectedTab = form.Propeller_Dimension
 
         ' Two rows of the geometry list in turn: each section brings its own scale labels and
