@@ -95,7 +95,7 @@ Partial Public Class Prop_Design
 
         Next
 
-        Ship_Powering.TextBox1.Text = OFS.ToString
+        Ship_Powering.TxtOffsets.Text = OFS.ToString
 
         bd = Dprop / 1000
         ' For Dprop = 4000 and AE = 0.5, bd = 4 and the weight is 153·64·0.7854·0.5/1000 ≈ 3.85.

@@ -18,7 +18,7 @@ Partial Public Class Ship_Powering
     Dim cpmi(,) As Single
     Dim sb As StringBuilder
 
-    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtSimulation As System.Windows.Forms.TextBox
     Friend WithEvents TxtMinAdj As System.Windows.Forms.TextBox
     Friend WithEvents TxtMaxAdj As System.Windows.Forms.TextBox
     Friend WithEvents TxtSteps As System.Windows.Forms.TextBox
@@ -307,9 +307,9 @@ Partial Public Class Ship_Powering
                     sb.AppendLine(" " + Format(xij(k1 + 1), "0.0000") + "     " + Format(cppl(i, k1), "0.0000") + "     " + Format(cpmi(i, k1), "0.0000") + "")
                 Next
             Next
-            ' The whole report is written in one call and also shown in TextBox2.
+            ' The whole report is written in one call and also shown in TxtSimulation.
             objWriter.Write(sb.ToString())
-            TextBox2.Text = sb.ToString()
+            TxtSimulation.Text = sb.ToString()
         Finally
             ' Disposing the writer flushes it even when the sweep throws, so a partial report can
             ' still reach disk.

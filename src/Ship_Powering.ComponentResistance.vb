@@ -2,7 +2,7 @@ Partial Public Class Ship_Powering
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbCurve As System.Windows.Forms.ComboBox
 
     Public Sub Component_Resistance(ByVal g As Object, ByVal p As Object)
         Dim total As Single
@@ -184,7 +184,7 @@ Partial Public Class Ship_Powering
         ' Matches the exact item text, so an item spelt differently draws nothing. Each number
         ' passed is a column index in the HeaderPowering layout. For example, 4 is "Cfs [e-3]" and
         ' 24 is "Bhp [kw]".
-        Select Case ComboBox1.Text
+        Select Case CmbCurve.Text
             Case "Friction resistance"
                 Cf_Curve(4, g, p)
                 Yaxes(4)

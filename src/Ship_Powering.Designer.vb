@@ -122,7 +122,7 @@ Partial Class Ship_Powering
     Friend WithEvents Label20 As System.Windows.Forms.Label
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents Btn_Simulation As System.Windows.Forms.Button
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtOffsets As System.Windows.Forms.TextBox
     Friend WithEvents Btn_Clear_Propeller As System.Windows.Forms.Button
     Friend WithEvents Btn_View_Propeller As System.Windows.Forms.Button
 End Class

@@ -121,7 +121,7 @@ Partial Class Ship_Powering
         Me.Label16 = New System.Windows.Forms.Label()
         Me.PoweringView = New System.Windows.Forms.ListView()
         Me.GroupPower = New System.Windows.Forms.GroupBox()
-        Me.ComboBox1 = New System.Windows.Forms.ComboBox()
+        Me.CmbCurve = New System.Windows.Forms.ComboBox()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.Btn_Clear = New System.Windows.Forms.Button()
         Me.Btn_View_Characteristic = New System.Windows.Forms.Button()
@@ -157,8 +157,8 @@ Partial Class Ship_Powering
         Me.TxtMaxAdj = New System.Windows.Forms.TextBox()
         Me.TxtMinAdj = New System.Windows.Forms.TextBox()
         Me.Btn_Simulation = New System.Windows.Forms.Button()
-        Me.TextBox2 = New System.Windows.Forms.TextBox()
-        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.TxtSimulation = New System.Windows.Forms.TextBox()
+        Me.TxtOffsets = New System.Windows.Forms.TextBox()
         Me.Propeller_Characteristic = New System.Windows.Forms.TabPage()
         Me.GroupBox6 = New System.Windows.Forms.GroupBox()
         Me.Propeller_Performance = New System.Windows.Forms.ListView()
@@ -1759,7 +1759,7 @@ Partial Class Ship_Powering
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.GroupPower.BackColor = System.Drawing.Color.Black
-        Me.GroupPower.Controls.Add(Me.ComboBox1)
+        Me.GroupPower.Controls.Add(Me.CmbCurve)
         Me.GroupPower.Controls.Add(Me.PictureBox1)
         Me.GroupPower.Controls.Add(Me.Btn_Clear)
         Me.GroupPower.Controls.Add(Me.Btn_View_Characteristic)
@@ -1777,17 +1777,17 @@ Partial Class Ship_Powering
         Me.GroupPower.TabIndex = 246
         Me.GroupPower.TabStop = False
         '
-        'ComboBox1
+        'CmbCurve
         '
-        Me.ComboBox1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ComboBox1.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ComboBox1.FormattingEnabled = True
-        Me.ComboBox1.Items.AddRange(New Object() {"Friction resistance", "Wave resistance", "Effective horse power", "Hull efficiency", "Open water efficiency", "Rotative efficiency", "Engine speed", "Break horse power"})
-        Me.ComboBox1.Location = New System.Drawing.Point(993, 403)
-        Me.ComboBox1.Margin = New System.Windows.Forms.Padding(4)
-        Me.ComboBox1.Name = "ComboBox1"
-        Me.ComboBox1.Size = New System.Drawing.Size(184, 27)
-        Me.ComboBox1.TabIndex = 296
+        Me.CmbCurve.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.CmbCurve.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CmbCurve.FormattingEnabled = True
+        Me.CmbCurve.Items.AddRange(New Object() {"Friction resistance", "Wave resistance", "Effective horse power", "Hull efficiency", "Open water efficiency", "Rotative efficiency", "Engine speed", "Break horse power"})
+        Me.CmbCurve.Location = New System.Drawing.Point(993, 403)
+        Me.CmbCurve.Margin = New System.Windows.Forms.Padding(4)
+        Me.CmbCurve.Name = "CmbCurve"
+        Me.CmbCurve.Size = New System.Drawing.Size(184, 27)
+        Me.CmbCurve.TabIndex = 296
         '
         'PictureBox1
         '
@@ -2011,8 +2011,8 @@ Partial Class Ship_Powering
         Me.Propeller_Blade_Analysis.BackColor = System.Drawing.Color.Black
         Me.Propeller_Blade_Analysis.Controls.Add(Me.GroupBox4)
         Me.Propeller_Blade_Analysis.Controls.Add(Me.GroupBox1)
-        Me.Propeller_Blade_Analysis.Controls.Add(Me.TextBox2)
-        Me.Propeller_Blade_Analysis.Controls.Add(Me.TextBox1)
+        Me.Propeller_Blade_Analysis.Controls.Add(Me.TxtSimulation)
+        Me.Propeller_Blade_Analysis.Controls.Add(Me.TxtOffsets)
         Me.Propeller_Blade_Analysis.Location = New System.Drawing.Point(4, 26)
         Me.Propeller_Blade_Analysis.Margin = New System.Windows.Forms.Padding(4)
         Me.Propeller_Blade_Analysis.Name = "Propeller_Blade_Analysis"
@@ -2249,36 +2249,36 @@ Partial Class Ship_Powering
         Me.Btn_Simulation.Text = "Run Simulation"
         Me.Btn_Simulation.UseVisualStyleBackColor = True
         '
-        'TextBox2
+        'TxtSimulation
         '
-        Me.TextBox2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.TxtSimulation.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.TextBox2.BackColor = System.Drawing.Color.Black
-        Me.TextBox2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox2.ForeColor = System.Drawing.Color.White
-        Me.TextBox2.Location = New System.Drawing.Point(685, 11)
-        Me.TextBox2.Margin = New System.Windows.Forms.Padding(4)
-        Me.TextBox2.Multiline = True
-        Me.TextBox2.Name = "TextBox2"
-        Me.TextBox2.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        Me.TextBox2.Size = New System.Drawing.Size(643, 100)
-        Me.TextBox2.TabIndex = 249
+        Me.TxtSimulation.BackColor = System.Drawing.Color.Black
+        Me.TxtSimulation.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TxtSimulation.ForeColor = System.Drawing.Color.White
+        Me.TxtSimulation.Location = New System.Drawing.Point(685, 11)
+        Me.TxtSimulation.Margin = New System.Windows.Forms.Padding(4)
+        Me.TxtSimulation.Multiline = True
+        Me.TxtSimulation.Name = "TxtSimulation"
+        Me.TxtSimulation.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.TxtSimulation.Size = New System.Drawing.Size(643, 100)
+        Me.TxtSimulation.TabIndex = 249
         '
-        'TextBox1
+        'TxtOffsets
         '
-        Me.TextBox1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.TxtOffsets.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.TextBox1.BackColor = System.Drawing.Color.Black
-        Me.TextBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox1.ForeColor = System.Drawing.Color.White
-        Me.TextBox1.Location = New System.Drawing.Point(11, 11)
-        Me.TextBox1.Margin = New System.Windows.Forms.Padding(4)
-        Me.TextBox1.Multiline = True
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        Me.TextBox1.Size = New System.Drawing.Size(665, 604)
-        Me.TextBox1.TabIndex = 247
+        Me.TxtOffsets.BackColor = System.Drawing.Color.Black
+        Me.TxtOffsets.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TxtOffsets.ForeColor = System.Drawing.Color.White
+        Me.TxtOffsets.Location = New System.Drawing.Point(11, 11)
+        Me.TxtOffsets.Margin = New System.Windows.Forms.Padding(4)
+        Me.TxtOffsets.Multiline = True
+        Me.TxtOffsets.Name = "TxtOffsets"
+        Me.TxtOffsets.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.TxtOffsets.Size = New System.Drawing.Size(665, 604)
+        Me.TxtOffsets.TabIndex = 247
         '
         'Propeller_Characteristic
         '

@@ -23,7 +23,7 @@ Public Class BladeAnalysisTests
     Public Sub RunSimulation_ReportsKtKqEtaPerJAndThePressureTable()
         Dim form = Simulated()
         Dim report = File.ReadAllText(Path.Combine(form.Txt_Output_Address.Text, "OutPropPerf.txt"))
-        Assert.Equal(report, form.TextBox2.Text)
+        Assert.Equal(report, form.TxtSimulation.Text)
         Assert.True(File.Exists(Path.Combine("Propeller", "OutProptbl.txt")) And File.Exists(Path.Combine("Propeller", "OutPropCamb.txt")))
         ' The camber file holds its own table, not the thickness file's text again.
         Assert.DoesNotContain(File.ReadAllText(Path.Combine("Propeller", "OutProptbl.txt")), File.ReadAllText(Path.Combine("Propeller", "OutPropCamb.txt")))
@@ -45,7 +45,7 @@ Public Class BladeAnalysisTests
         ' A sweep from Min in No.steps steps: each J on a line of its own, Kt falling as J rises.
         form.TxtAdj.Text = "" : form.TxtMinAdj.Text = "0.3" : form.TxtMaxAdj.Text = "0.9" : form.TxtSteps.Text = "3"
         form.Btn_Simulation.PerformClick()
-        Dim sweep = Rows(form.TextBox2.Text)
+        Dim sweep = Rows(form.TxtSimulation.Text)
         Assert.Equal({0.3F, 0.5F, 0.7F}, sweep.Select(Function(r) r(1)).ToArray())
         Assert.True(sweep(0)(2) > sweep(1)(2) And sweep(1)(2) > sweep(2)(2) And sweep(2)(2) > 0)
     End Sub

@@ -34,8 +34,8 @@ Public Class ChartTests
         Dim form = PoweringTests.Powered("podded_ship.txt")
         form.TabControlResult.SelectedTab = form.Ship_Characteristic
         Dim titles As New List(Of String)
-        For Each item In form.ComboBox1.Items
-            form.ComboBox1.Text = item
+        For Each item In form.CmbCurve.Items
+            form.CmbCurve.Text = item
             form.Btn_View_Characteristic.PerformClick()
             Assert.Equal(form.PoweringView.Items.Count, form.Power_X.Controls.Count)
             Assert.Equal(form.PoweringView.Items.Count, form.Power_Y.Controls.Count)

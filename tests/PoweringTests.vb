@@ -83,7 +83,7 @@ Public Class PoweringTests
         Next
         Assert.Equal(0.0, Cell(form.Propeller_Performance, 0, 0))
         Assert.Equal(12, form.PropellerGeometry.Items.Count)
-        Assert.NotEqual("", form.TextBox1.Text)
+        Assert.NotEqual("", form.TxtOffsets.Text)
         ' Each radius's pitch angle is atan(P/D / (pi r/R)) in degrees.
         For i = 0 To 11
             Assert.Equal(System.Math.Atan(Cell(form.PropellerGeometry, i, 10) / (System.Math.PI * Cell(form.PropellerGeometry, i, 11))) * 180 / System.Math.PI,
