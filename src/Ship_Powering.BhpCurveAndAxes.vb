@@ -21,7 +21,7 @@ Partial Public Class Ship_Powering
         Dim Ax As Single = p.Location.X + Hsp * (Ship_Dimensions.Fn - CDbl(PoweringView.Items(0).SubItems(2).Text))
         Dim Ay As Single = p.Location.Y + Oy + Wsp * (PoweringView.Items(0).SubItems(e).Text - TxtMCR.Text)
         ' The marker's bottom edge sits at Ay, so the marker image rests on the rated-power point.
-        PictureBox1.Location = New Point((Ax + PictureBox1.Size.Width / 2), Ay - PictureBox1.Size.Height)
+        PictureMarker.Location = New Point((Ax + PictureMarker.Size.Width / 2), Ay - PictureMarker.Size.Height)
         ' Each array's upper bound is Count, one past the last row, so the last slot stays zero.
         ' DrawLine is given Count - 1 as its upper index.
         ReDim PowerPtr(0 To PoweringView.Items.Count), Ptr(0 To PoweringView.Items.Count)
@@ -133,7 +133,7 @@ Partial Public Class Ship_Powering
         ' Visible = True repaint it after the text is drawn.
         PowerYaxe.Invalidate()
         PowerXaxe.Visible = False
-        PictureBox1.Visible = False
+        PictureMarker.Visible = False
     End Sub
 
     Sub Remove_Power()

@@ -17,7 +17,7 @@ Partial Public Class Ship_Powering
         ' edge.
         Y1 = p.Location.Y + YSpacing * (PoweringView.Items.Item(0).SubItems.Item(e).Text - TxtCf.Text)
         ' The marker's bottom edge rests on the point, shifted right by half its width.
-        PictureBox1.Location = New Point(X1 + PictureBox1.Size.Width / 2, Y1 - PictureBox1.Size.Height)
+        PictureMarker.Location = New Point(X1 + PictureMarker.Size.Width / 2, Y1 - PictureMarker.Size.Height)
         ' ArrayY takes horizontal and ArrayX vertical positions; both have one element beyond the
         ' last row.
         Dim ArrayY(PoweringView.Items.Count) As Single
@@ -61,7 +61,7 @@ Partial Public Class Ship_Powering
         YSpacing = p.Height / (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(5).Text - PoweringView.Items.Item(0).SubItems.Item(5).Text)
         X1 = p.Location.X + XSpacing * (FOC.Ship_Dimensions.Fn - PoweringView.Items.Item(0).SubItems.Item(2).Text)
         Y1 = p.Location.Y + YSpacing * (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(5).Text - TxtCw.Text)
-        PictureBox1.Location = New Point(X1 + PictureBox1.Width / 2, Y1 - PictureBox1.Height)
+        PictureMarker.Location = New Point(X1 + PictureMarker.Width / 2, Y1 - PictureMarker.Height)
         Dim ArrayY(PoweringView.Items.Count) As Single
         Dim ArrayX(PoweringView.Items.Count) As Single
         For ithe = 0 To PoweringView.Items.Count - 1

@@ -1,7 +1,7 @@
 Partial Public Class Ship_Powering
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureMarker As System.Windows.Forms.PictureBox
     Friend WithEvents CmbCurve As System.Windows.Forms.ComboBox
 
     Public Sub Component_Resistance(ByVal g As Object, ByVal p As Object)
@@ -162,7 +162,7 @@ Partial Public Class Ship_Powering
         PowerTitle.Visible = True
         PowerYaxe.Visible = True
         PowerXaxe.Visible = True
-        PictureBox1.Visible = True
+        PictureMarker.Visible = True
         PicturePowering.Visible = True
 
 

@@ -70,7 +70,7 @@ Partial Public Class Ship_Powering
         ' Adding p.Location.Y converts to form coordinates, because the marker is placed on the
         ' form rather than in p.
         Dim c As Single = p.Location.Y + b + a1 * (PoweringView.Items(0).SubItems(e).Text - TxtEta_O.Text)
-        PictureBox1.Location = New Point(bb + PictureBox1.Size.Width / 2, c - PictureBox1.Size.Height)
+        PictureMarker.Location = New Point(bb + PictureMarker.Size.Width / 2, c - PictureMarker.Size.Height)
         Dim f(), x() As Single
         ReDim f(PoweringView.Items.Count)
         ReDim x(PoweringView.Items.Count)

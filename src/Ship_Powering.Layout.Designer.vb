@@ -122,7 +122,7 @@ Partial Class Ship_Powering
         Me.PoweringView = New System.Windows.Forms.ListView()
         Me.GroupPower = New System.Windows.Forms.GroupBox()
         Me.CmbCurve = New System.Windows.Forms.ComboBox()
-        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.PictureMarker = New System.Windows.Forms.PictureBox()
         Me.Btn_Clear = New System.Windows.Forms.Button()
         Me.Btn_View_Characteristic = New System.Windows.Forms.Button()
         Me.Power_X = New System.Windows.Forms.Panel()
@@ -185,7 +185,7 @@ Partial Class Ship_Powering
         CType(Me.PictureResistance, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Ship_Characteristic.SuspendLayout()
         Me.GroupPower.SuspendLayout()
-        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureMarker, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PowerYaxe, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PicturePowering, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Propeller_Dimension.SuspendLayout()
@@ -1760,7 +1760,7 @@ Partial Class Ship_Powering
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.GroupPower.BackColor = System.Drawing.Color.Black
         Me.GroupPower.Controls.Add(Me.CmbCurve)
-        Me.GroupPower.Controls.Add(Me.PictureBox1)
+        Me.GroupPower.Controls.Add(Me.PictureMarker)
         Me.GroupPower.Controls.Add(Me.Btn_Clear)
         Me.GroupPower.Controls.Add(Me.Btn_View_Characteristic)
         Me.GroupPower.Controls.Add(Me.Power_X)
@@ -1789,18 +1789,18 @@ Partial Class Ship_Powering
         Me.CmbCurve.Size = New System.Drawing.Size(184, 27)
         Me.CmbCurve.TabIndex = 296
         '
-        'PictureBox1
+        'PictureMarker
         '
-        Me.PictureBox1.BackColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
-        Me.PictureBox1.BackgroundImage = CType(resources.GetObject("PictureBox1.BackgroundImage"), System.Drawing.Image)
-        Me.PictureBox1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.PictureBox1.Location = New System.Drawing.Point(513, 160)
-        Me.PictureBox1.Margin = New System.Windows.Forms.Padding(4)
-        Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(68, 107)
-        Me.PictureBox1.TabIndex = 295
-        Me.PictureBox1.TabStop = False
-        Me.PictureBox1.Visible = False
+        Me.PictureMarker.BackColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.PictureMarker.BackgroundImage = CType(resources.GetObject("PictureMarker.BackgroundImage"), System.Drawing.Image)
+        Me.PictureMarker.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.PictureMarker.Location = New System.Drawing.Point(513, 160)
+        Me.PictureMarker.Margin = New System.Windows.Forms.Padding(4)
+        Me.PictureMarker.Name = "PictureMarker"
+        Me.PictureMarker.Size = New System.Drawing.Size(68, 107)
+        Me.PictureMarker.TabIndex = 295
+        Me.PictureMarker.TabStop = False
+        Me.PictureMarker.Visible = False
         '
         'Btn_Clear
         '
@@ -2481,7 +2481,7 @@ Partial Class Ship_Powering
         Me.Ship_Characteristic.PerformLayout()
         Me.GroupPower.ResumeLayout(False)
         Me.GroupPower.PerformLayout()
-        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureMarker, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PowerYaxe, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PicturePowering, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Propeller_Dimension.ResumeLayout(False)

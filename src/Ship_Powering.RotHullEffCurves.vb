@@ -21,7 +21,7 @@ Partial Public Class Ship_Powering
         ' Adds p.Location.Y because the marker is placed on the form, while the curve points are
         ' relative to p.
         Dim Ypos As Single = p.Location.Y + Add1 + SecondRes_2 * (PoweringView.Items(0).SubItems(e).Text - TxtEta_R.Text)
-        PictureBox1.Location = New Point(Xpos + (PictureBox1.Size.Width / 2), (Ypos - PictureBox1.Size.Height))
+        PictureMarker.Location = New Point(Xpos + (PictureMarker.Size.Width / 2), (Ypos - PictureMarker.Size.Height))
 
         ' VB bounds give Count+1 slots. The last slot is unused, since DrawLine receives Count-1
         ' as its top index.
@@ -77,7 +77,7 @@ Partial Public Class Ship_Powering
         Dim Add1 As Single = p.Height - (SecondRes_2 * PoweringView.Items(0).SubItems(e).Text)
         Dim Xpos As Single = p.Location.X + SecondRes_1 * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
         Dim Ypos As Single = p.Location.Y + Add1 + SecondRes_2 * (PoweringView.Items(0).SubItems(e).Text - TxtHull.Text)
-        PictureBox1.Location = New Point(Xpos + (PictureBox1.Size.Width / 2), (Ypos - PictureBox1.Size.Height))
+        PictureMarker.Location = New Point(Xpos + (PictureMarker.Size.Width / 2), (Ypos - PictureMarker.Size.Height))
 
         Dim IEF_arr(PoweringView.Items.Count) As Single
         Dim YPos_arr(PoweringView.Items.Count) As Single

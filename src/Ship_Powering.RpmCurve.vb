@@ -30,7 +30,7 @@ Partial Public Class Ship_Powering
         c_rpmac = p.Location.X + xaxis_factor_rpm * (FOC.Ship_Dimensions.Fn - CDbl(PoweringView.Items.Item(0).SubItems.Item(2).Text))
         d_rpmac = p.Location.Y + a_rpmtm + (yaxis_factor_rpm * (PoweringView.Items.Item(0).SubItems.Item(e).Text - TxtRMCR.Text))
 
-        PictureBox1.Location = New Point(c_rpmac + PictureBox1.Size.Width / 2, d_rpmac - PictureBox1.Size.Height)
+        PictureMarker.Location = New Point(c_rpmac + PictureMarker.Size.Width / 2, d_rpmac - PictureMarker.Size.Height)
 
         For i As Integer = 0 To PoweringView.Items.Count - 1
             ypoint_rpm(i) = xaxis_factor_rpm * (CDbl(PoweringView.Items.Item(i).SubItems.Item(2).Text) - CDbl(PoweringView.Items.Item(0).SubItems.Item(2).Text))

@@ -43,9 +43,9 @@ Public Class ChartTests
             titles.Add(form.PowerTitle.Text)
             ' The MCR marker stands half its width right of the ship's Froude number on the plot.
             Dim fn0 = CDbl(form.PoweringView.Items(0).SubItems(2).Text), fn6 = CDbl(form.PoweringView.Items(6).SubItems(2).Text)
-            If item <> "Effective horse power" Then Assert.InRange(form.PictureBox1.Left - form.PictureBox1.Width / 2 - form.PicturePowering.Left - form.PicturePowering.Width * (FOC.Ship_Dimensions.Fn - fn0) / (fn6 - fn0), -1, 1)
+            If item <> "Effective horse power" Then Assert.InRange(form.PictureMarker.Left - form.PictureMarker.Width / 2 - form.PicturePowering.Left - form.PicturePowering.Width * (FOC.Ship_Dimensions.Fn - fn0) / (fn6 - fn0), -1, 1)
             ' The MCR marker rests on the curve inside the plot.
-            If item = "Engine speed" Or item = "Break horse power" Then Assert.InRange(form.PictureBox1.Bottom, form.PicturePowering.Top, form.PicturePowering.Bottom)
+            If item = "Engine speed" Or item = "Break horse power" Then Assert.InRange(form.PictureMarker.Bottom, form.PicturePowering.Top, form.PicturePowering.Bottom)
             form.Btn_Clear.PerformClick()
             Assert.Empty(form.Power_X.Controls)
             Assert.Empty(form.Power_Y.Controls)
