@@ -19,9 +19,9 @@ Partial Public Class Ship_Powering
         Dim SF As New StringFormat()
         Dim Point As New PointF(10, 0)
         Dim bsh As New SolidBrush(Color.White)
-        ' Centres the title vertically in GroupBox4: a height of 300 with a 100 high box gives Y =
+        ' Centres the title vertically in GBox_Pressure: a height of 300 with a 100 high box gives Y =
         ' 100.
-        Pct_Y_Value.Location = New Point(5, GroupBox4.Height / 2 - Pct_Y_Value.Height / 2)
+        Pct_Y_Value.Location = New Point(5, GBox_Pressure.Height / 2 - Pct_Y_Value.Height / 2)
         Dim g As Graphics
         ' Text drawn through CreateGraphics is not kept by the control, so it must be drawn again
         ' after the box repaints. Mono's libgdiplus draws no DirectionVertical text at a point, so

@@ -1,7 +1,7 @@
 Partial Public Class Ship_Powering
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GBox_Pressure As System.Windows.Forms.GroupBox
     Friend WithEvents Pct_X_Value As System.Windows.Forms.Label
     Friend WithEvents Pct_Y_Value As System.Windows.Forms.PictureBox
     Friend WithEvents Lbl_Header As System.Windows.Forms.Label
@@ -231,9 +231,9 @@ Partial Public Class Ship_Powering
             Lbl_Header.Text = "Pressure distribution on suction and pressure sides of Propeller blade "
         End If
 
-        Lbl_Header.Location = New Point(GroupBox4.Width / 2 - Lbl_Header.Width / 2, Lbl_Header.Location.Y)
+        Lbl_Header.Location = New Point(GBox_Pressure.Width / 2 - Lbl_Header.Width / 2, Lbl_Header.Location.Y)
         Pct_X_Value.Visible = True
-        Pct_X_Value.Location = New Point(GroupBox4.Width / 2 - Pct_X_Value.Width / 2, Pct_X_Value.Location.Y)
+        Pct_X_Value.Location = New Point(GBox_Pressure.Width / 2 - Pct_X_Value.Width / 2, Pct_X_Value.Location.Y)
         Pnl_X_Axis.Visible = True
         Pnl_Y_axis.Visible = True
         Pct_Y_Value.Visible = True

@@ -139,7 +139,7 @@ Partial Class Ship_Powering
         Me.PropellerDesign = New System.Windows.Forms.PictureBox()
         Me.PropellerGeometry = New System.Windows.Forms.ListView()
         Me.Propeller_Blade_Analysis = New System.Windows.Forms.TabPage()
-        Me.GroupBox4 = New System.Windows.Forms.GroupBox()
+        Me.GBox_Pressure = New System.Windows.Forms.GroupBox()
         Me.TxtRadius = New System.Windows.Forms.TextBox()
         Me.Btn_Clear_Pressure = New System.Windows.Forms.Button()
         Me.Pct_X_Value = New System.Windows.Forms.Label()
@@ -192,7 +192,7 @@ Partial Class Ship_Powering
         Me.GroupBox7.SuspendLayout()
         CType(Me.PropellerDesign, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Propeller_Blade_Analysis.SuspendLayout()
-        Me.GroupBox4.SuspendLayout()
+        Me.GBox_Pressure.SuspendLayout()
         CType(Me.Pct_Y_Value, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Picture_Pressure, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox1.SuspendLayout()
@@ -2009,7 +2009,7 @@ Partial Class Ship_Powering
         'Propeller_Blade_Analysis
         '
         Me.Propeller_Blade_Analysis.BackColor = System.Drawing.Color.Black
-        Me.Propeller_Blade_Analysis.Controls.Add(Me.GroupBox4)
+        Me.Propeller_Blade_Analysis.Controls.Add(Me.GBox_Pressure)
         Me.Propeller_Blade_Analysis.Controls.Add(Me.GroupBox1)
         Me.Propeller_Blade_Analysis.Controls.Add(Me.TxtSimulation)
         Me.Propeller_Blade_Analysis.Controls.Add(Me.TxtOffsets)
@@ -2020,26 +2020,26 @@ Partial Class Ship_Powering
         Me.Propeller_Blade_Analysis.TabIndex = 7
         Me.Propeller_Blade_Analysis.Text = "Propeller Blade Analysis"
         '
-        'GroupBox4
+        'GBox_Pressure
         '
-        Me.GroupBox4.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
+        Me.GBox_Pressure.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.GroupBox4.Controls.Add(Me.TxtRadius)
-        Me.GroupBox4.Controls.Add(Me.Btn_Clear_Pressure)
-        Me.GroupBox4.Controls.Add(Me.Pct_X_Value)
-        Me.GroupBox4.Controls.Add(Me.Btn_View_Pressure)
-        Me.GroupBox4.Controls.Add(Me.Pct_Y_Value)
-        Me.GroupBox4.Controls.Add(Me.Lbl_Header)
-        Me.GroupBox4.Controls.Add(Me.Pnl_Y_axis)
-        Me.GroupBox4.Controls.Add(Me.Pnl_X_Axis)
-        Me.GroupBox4.Controls.Add(Me.Picture_Pressure)
-        Me.GroupBox4.Location = New System.Drawing.Point(685, 119)
-        Me.GroupBox4.Margin = New System.Windows.Forms.Padding(4)
-        Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Padding = New System.Windows.Forms.Padding(4)
-        Me.GroupBox4.Size = New System.Drawing.Size(643, 570)
-        Me.GroupBox4.TabIndex = 289
-        Me.GroupBox4.TabStop = False
+        Me.GBox_Pressure.Controls.Add(Me.TxtRadius)
+        Me.GBox_Pressure.Controls.Add(Me.Btn_Clear_Pressure)
+        Me.GBox_Pressure.Controls.Add(Me.Pct_X_Value)
+        Me.GBox_Pressure.Controls.Add(Me.Btn_View_Pressure)
+        Me.GBox_Pressure.Controls.Add(Me.Pct_Y_Value)
+        Me.GBox_Pressure.Controls.Add(Me.Lbl_Header)
+        Me.GBox_Pressure.Controls.Add(Me.Pnl_Y_axis)
+        Me.GBox_Pressure.Controls.Add(Me.Pnl_X_Axis)
+        Me.GBox_Pressure.Controls.Add(Me.Picture_Pressure)
+        Me.GBox_Pressure.Location = New System.Drawing.Point(685, 119)
+        Me.GBox_Pressure.Margin = New System.Windows.Forms.Padding(4)
+        Me.GBox_Pressure.Name = "GBox_Pressure"
+        Me.GBox_Pressure.Padding = New System.Windows.Forms.Padding(4)
+        Me.GBox_Pressure.Size = New System.Drawing.Size(643, 570)
+        Me.GBox_Pressure.TabIndex = 289
+        Me.GBox_Pressure.TabStop = False
         '
         'TxtRadius
         '
@@ -2490,8 +2490,8 @@ Partial Class Ship_Powering
         CType(Me.PropellerDesign, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Propeller_Blade_Analysis.ResumeLayout(False)
         Me.Propeller_Blade_Analysis.PerformLayout()
-        Me.GroupBox4.ResumeLayout(False)
-        Me.GroupBox4.PerformLayout()
+        Me.GBox_Pressure.ResumeLayout(False)
+        Me.GBox_Pressure.PerformLayout()
         CType(Me.Pct_Y_Value, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Picture_Pressure, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupBox1.ResumeLayout(False)
