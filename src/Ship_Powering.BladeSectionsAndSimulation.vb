@@ -208,7 +208,7 @@ Partial Public Class Ship_Powering
         Me.Text = Nothing
     End Sub
     Private Sub Blade_Simulation()
-        Dim RemP As Single
+        Dim r0 As Single
         Dim Splitblade As Integer
         Dim Dr As Single
         If TextBox8.Text = "" Then
@@ -227,39 +227,39 @@ Partial Public Class Ship_Powering
 
         Dim J As Single
         Dim i, j1, k1 As Integer
-        Dim xx1 As Single
-        Dim Kti(), Kqi(), Vai() As Single
+        Dim nBlades As Single
+        Dim Kti(), Kqi(), Etai() As Single
 
-        Dim RadScale(30), Scaler(30), Scaler1(30) As Single
-        Dim RadPosInfLIN(30, 30) As Single
-        Dim RadPosBladesNet(3, 30, 30), RadPosBladesNetSE(3, 30, 30) As Single
-        Dim RadPosBladesNetCntr(30, 30), RadPosBladesDevNetCntr(30, 30), RadPosNormBladesNetCntr(30, 30) As Single
-        Dim RadPosBladesDevNet(3, 30, 30) As Single
-        Dim CompNet(30), CompLLocalRadNet(30), CompLLocalRadNetN(30), CompLLocalRadNet1N(30), CompNetNLIN(30) As Single
-        Dim RadPosNormBladesDevNetCntr(30, 30) As Single
-        Dim RadPosBladesNLIN(3, 30, 30) As Single
-        Dim RadPosBladesNetNLINCntr(30, 30) As Single
-        Dim RadPosBladesDevNetNLIN(3, 30, 30) As Single
+        Dim rij(30), cij(30), pdij(30) As Single
+        Dim rtetij(30, 30) As Single
+        Dim pij(3, 30, 30), noij(3, 30, 30) As Single
+        Dim notet(30, 30), nor(30, 30), tmn(30, 30) As Single
+        Dim lij(3, 30, 30) As Single
+        Dim rmn(30), cmn(30), tgmn(30), hmn(30), xmn(30) As Single
+        Dim rtmn(30, 30) As Single
+        Dim qmn(3, 30, 30) As Single
+        Dim tmn2(30, 30) As Single
+        Dim nomn(3, 30, 30) As Single
 
         ' The blade is set up twice, on a 10 by 10 and a 5 by 5 grid, into separate array sets,
         ' because KTKQPROP takes both sets on every call. All arrays are dimensioned 0 to 30, so
         ' neither grid count can exceed 30.
-        PROPDOFFSET(10, 10, RadScale, Scaler, Scaler1, xij, RadPosInfLIN, RadPosBladesNet, RadPosBladesNetSE, RadPosBladesNetCntr, RadPosBladesDevNetCntr, RadPosNormBladesNetCntr, RadPosBladesDevNet, CompNet, CompLLocalRadNet, CompLLocalRadNetN, CompLLocalRadNet1N, CompNetNLIN, RadPosNormBladesDevNetCntr, RadPosBladesNLIN, RadPosBladesNetNLINCntr, RadPosBladesDevNetNLIN, RemP)
+        PROPDOFFSET(10, 10, rij, cij, pdij, xij, rtetij, pij, noij, notet, nor, tmn, lij, rmn, cmn, tgmn, hmn, xmn, rtmn, qmn, tmn2, nomn, r0)
 
-        Dim RadScalea(30), Scalera(30), Scaler1a(30), Xija(30) As Single
-        Dim RadPosInfLINa(30, 30) As Single
-        Dim RadPosBladesNeta(3, 30, 30), RadPosBladesNetSEa(3, 30, 30) As Single
-        Dim RadPosBladesNetCntra(30, 30), RadPosBladesDevNetCntra(30, 30), RadPosNormBladesNetCntra(30, 30) As Single
-        Dim RadPosBladesDevNeta(3, 30, 30) As Single
-        Dim CompNeta(30), CompLLocalRadNeta(30), CompLLocalRadNetNa(30), CompLLocalRadNet1Na(30), CompNetNLINa(30) As Single
-        Dim RadPosNormBladesDevNetCntra(30, 30) As Single
-        Dim RadPosBladesNLINa(3, 30, 30) As Single
-        Dim RadPosBladesNetNLINCntra(30, 30) As Single
-        Dim RadPosBladesDevNetNLINa(3, 30, 30) As Single
+        Dim rijk(30), cijk(30), pdijk(30), xijk(30) As Single
+        Dim rtetijk(30, 30) As Single
+        Dim pijk(3, 30, 30), noijk(3, 30, 30) As Single
+        Dim notetk(30, 30), nork(30, 30), tmnk(30, 30) As Single
+        Dim lijk(3, 30, 30) As Single
+        Dim rmnk(30), cmnk(30), tgmnk(30), hmnk(30), xmnk(30) As Single
+        Dim rtmnk(30, 30) As Single
+        Dim qmnk(3, 30, 30) As Single
+        Dim tmn2k(30, 30) As Single
+        Dim nomnk(3, 30, 30) As Single
 
-        PROPDOFFSET(5, 5, RadScalea, Scalera, Scaler1a, Xija, RadPosInfLINa, RadPosBladesNeta, RadPosBladesNetSEa, RadPosBladesNetCntra, RadPosBladesDevNetCntra, RadPosNormBladesNetCntra, RadPosBladesDevNeta, CompNeta, CompLLocalRadNeta, CompLLocalRadNetNa, CompLLocalRadNet1Na, CompNetNLINa, RadPosNormBladesDevNetCntra, RadPosBladesNLINa, RadPosBladesNetNLINCntra, RadPosBladesDevNetNLINa, RemP)
+        PROPDOFFSET(5, 5, rijk, cijk, pdijk, xijk, rtetijk, pijk, noijk, notetk, nork, tmnk, lijk, rmnk, cmnk, tgmnk, hmnk, xmnk, rtmnk, qmnk, tmn2k, nomnk, r0)
 
-        ReDim Vai(2), Kti(2), Kqi(2)
+        ReDim Etai(2), Kti(2), Kqi(2)
         ' The report name is fixed, and StreamWriter(path) overwrites an existing file of that
         ' name on each run.
         outfiles = Txt_Output_Address.Text + "\OutPropPerf.txt"
@@ -269,8 +269,8 @@ Partial Public Class Ship_Powering
             sb = New StringBuilder
             sb.AppendLine(" Diameter    Adj       Kt Model    10 Kq Model      Eta Model       Kt FShip    10 Kq FShip      Eta FShip")
 
-            ' xx1 holds the number of blades, which KTKQPROP takes as k0 with each J.
-            xx1 = FOC.Ship_Dimensions.Z
+            ' nBlades holds the number of blades, which KTKQPROP takes as k0 with each J.
+            nBlades = FOC.Ship_Dimensions.Z
             For j1 = 1 To Splitblade
                 If TextBox8.Text = "" Then
                     J = CDbl(TxtMinAdj.Text) + (j1 - 1) * Dr
@@ -278,7 +278,7 @@ Partial Public Class Ship_Powering
                     J = CDbl(TextBox8.Text) + (j1 - 1) * Dr
                 End If
 
-                KTKQPROP(xx1, 10, 10, J, RadScale, Scaler, Scaler1, xij, RadPosInfLIN, RadPosBladesNet, RadPosBladesNetSE, RadPosBladesNetCntr, RadPosBladesDevNetCntr, RemP, RadPosNormBladesNetCntr, RadPosBladesDevNet, CompNet, CompLLocalRadNet, CompLLocalRadNetN, CompLLocalRadNet1N, CompNetNLIN, RadPosNormBladesDevNetCntr, RadPosBladesNLIN, RadPosBladesNetNLINCntr, RadPosBladesDevNetNLIN, RadScalea, Scalera, Scaler1a, Xija, RadPosInfLINa, RadPosBladesNeta, RadPosBladesNetSEa, RadPosBladesNetCntra, RadPosBladesDevNetCntra, RadPosNormBladesNetCntra, RadPosBladesDevNeta, CompNeta, CompLLocalRadNeta, CompLLocalRadNetNa, CompLLocalRadNet1Na, CompNetNLINa, RadPosNormBladesDevNetCntra, RadPosBladesNLINa, RadPosBladesNetNLINCntra, RadPosBladesDevNetNLINa, Kti, Kqi, Vai, cppl, cpmi)
+                KTKQPROP(nBlades, 10, 10, J, rij, cij, pdij, xij, rtetij, pij, noij, notet, nor, r0, tmn, lij, rmn, cmn, tgmn, hmn, xmn, rtmn, qmn, tmn2, nomn, rijk, cijk, pdijk, xijk, rtetijk, pijk, noijk, notetk, nork, tmnk, lijk, rmnk, cmnk, tgmnk, hmnk, xmnk, rtmnk, qmnk, tmn2k, nomnk, Kti, Kqi, Etai, cppl, cpmi)
 
                 ' The result arrays are filled from index 1 to Splitblade, so each one must
                 ' already hold index Splitblade. Index 1 of KTKQPROP's results is the full-size
@@ -290,8 +290,8 @@ Partial Public Class Ship_Powering
                 FTP(j1) = Kti(1)
                 ' KTKQPROP returns 10 Kq already, as the report header has it.
                 FQP(j1) = Kqi(1)
-                FETA(j1) = Vai(1)
-                sb.AppendLine(Format(2 * RemP, "0.000").PadLeft(9) + Format(Adf(j1), "0.000").PadLeft(7) + Format(Ktf(j1), "0.0000").PadLeft(15) + Format(Kqf(j1), "0.0000").PadLeft(15) + Format(Vai(2), "0.0000").PadLeft(15) + Format(FTP(j1), "0.0000").PadLeft(15) + Format(FQP(j1), "0.0000").PadLeft(15) + Format(FETA(j1), "0.0000").PadLeft(15))
+                FETA(j1) = Etai(1)
+                sb.AppendLine(Format(2 * r0, "0.000").PadLeft(9) + Format(Adf(j1), "0.000").PadLeft(7) + Format(Ktf(j1), "0.0000").PadLeft(15) + Format(Kqf(j1), "0.0000").PadLeft(15) + Format(Etai(2), "0.0000").PadLeft(15) + Format(FTP(j1), "0.0000").PadLeft(15) + Format(FQP(j1), "0.0000").PadLeft(15) + Format(FETA(j1), "0.0000").PadLeft(15))
             Next
             sb.AppendLine(" ----------------------------------------------------------------------------------------------------------------------")
             sb.AppendLine("  Pressure distribution ")
@@ -299,7 +299,7 @@ Partial Public Class Ship_Powering
             ' The pressure table is written once, after the sweep, for 10 radii by 10 chord
             ' points.
             For i = 1 To 10
-                sb.AppendLine(" r/R :        " + Format(RadScale(i), "0.0000") + "")
+                sb.AppendLine(" r/R :        " + Format(rij(i), "0.0000") + "")
                 sb.AppendLine("  cj/Ci     Suction +  Pressure - ")
                 For k1 = 1 To 10
                     ' Chord positions are read from xij(k1 + 1), one index ahead of the cppl and
