@@ -140,7 +140,7 @@ Partial Public Class Ship_Powering
 			For k = 1 To 2
 				' Reynolds number is floored at 2,000,000. At that floor log10(Rn) = 6.301, so cf
 				' = 0.066 / (6.301 - 2.03)^2 = 0.066 / 18.24 ≈ 0.00362.
-				rns = vx * rps(k) * 2.0 * 3.141592654 * dpr(k) ^ 2 * cij(m) / 1.1882E-06
+				rns = vx * rps(k) * 2.0 * FOC.Pi * dpr(k) ^ 2 * cij(m) / 1.1882E-06
 				If rns < 2000000.0 Then rns = 2000000.0
 				cf = 0.066 / (Math.Log(rns) / Math.Log(10) - 2.03) ^ 2
 				chjlu = 2.0 * cf

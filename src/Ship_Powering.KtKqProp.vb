@@ -133,10 +133,10 @@ Partial Public Class Ship_Powering
         Dim ri As Single
         ' For example, pdij(i0) = 1.0 and fjm = 0.8 give ri = 0.9 / pi, about 0.286.
         ri = (pdij(i0) + fjm) / 2
-        ri = ri / 3.141592654
+        ri = ri / FOC.Pi
         Dim delpitch As Single
         ' For example, fjm = 0.8 gives delpitch of about 0.255.
-        delpitch = fjm / 3.141592654
+        delpitch = fjm / FOC.Pi
         calco(f, s, j0, icl, 1)
         calco(ff, ss, i0, kcl, 0)
         calco(p0, df0, j0, icl, 0)

@@ -119,12 +119,12 @@ Partial Public Class Ship_Powering
             ' VB divides left to right, so this is (pitch / Dia) / (pi * 2r/D), which is atan(P /
             ' (2 pi r)). For example, pitch 4200 with Dia 6000 gives 0.7; at r/R 0.7 that is
             ' atan(0.7 / 2.199), about 0.308 rad.
-            PHI = Math.Atan(TEQM(NRAD1) / Dia / (3.141592654 * PDYMM(NRAD1)))
+            PHI = Math.Atan(TEQM(NRAD1) / Dia / (FOC.Pi * PDYMM(NRAD1)))
             PSI = Math.Atan(RP / CMM(NRAD1))
             ' The chord-line angle PSI is added to the pitch angle, and the sum is turned back
             ' into a pitch ratio. When RP is 0, PSI is 0 and the input pitch ratio comes back
             ' unchanged.
-            PDCOR(NRAD1) = Math.Tan(PHI + PSI) * 3.141592654 * PDYMM(NRAD1)
+            PDCOR(NRAD1) = Math.Tan(PHI + PSI) * FOC.Pi * PDYMM(NRAD1)
             '  For convergence and maximum thickness##############
 
             DIRM = 1.0

@@ -38,9 +38,9 @@ Partial Public Class Ship_Powering
         For n = 1 To NRAD
             crr(n) = CMM(n) / (Dia / 2)
             fcr(n) = WMMM(n) / CMM(n)
-            cb = 1.0 / (1.0 + (PDCOR(n) / 3.141592654 / RMM(n)) ^ 2) ^ 0.5
+            cb = 1.0 / (1.0 + (PDCOR(n) / FOC.Pi / RMM(n)) ^ 2) ^ 0.5
             skr(n) = (0.5 * CMM(n) - CEMM(n)) / (Dia / 2) * cb / RMM(n)
-            xmr(n) = RKMM(n) / (Dia / 2) + PDCOR(n) / 3.141592654 * skr(n)
+            xmr(n) = RKMM(n) / (Dia / 2) + PDCOR(n) / FOC.Pi * skr(n)
             For k = 1 To NCHO
                 tivih(k, n) = DTHICK(k, n) * DMMM(n) / (Dia / 2)
             Next
@@ -74,12 +74,12 @@ Partial Public Class Ship_Powering
         ' wake leaves each vortex radius.
         INTERPOLA(RMM, rmn, X, xmn, WCHAM, ys, NRAD, i0 + 1, NCHO, j0)
         For i = 1 To i0 + 1
-            cb = 1.0 / (1.0 + (pdm(i) / 3.141592654 / rmn(i)) ^ 2) ^ 0.5
+            cb = 1.0 / (1.0 + (pdm(i) / FOC.Pi / rmn(i)) ^ 2) ^ 0.5
             For j = 1 To j0
                 te(j) = skm(i) + (xmn(j) - 0.5) * cmn(i) * cb / rmn(i)
                 yy(j) = ys((i - 1) * j0 + j)
             Next
-            xutet(1.0, rmn(i), xmm(i) - pdm(i) / 3.141592654 * skm(i), pdm(i), fcm(i) * cmn(i), yy, te, p, j0)
+            xutet(1.0, rmn(i), xmm(i) - pdm(i) / FOC.Pi * skm(i), pdm(i), fcm(i) * cmn(i), yy, te, p, j0)
             For j = 1 To j0
                 tet(j, i) = te(j)
                 rtmn(j, i) = rmn(i) * te(j)
@@ -128,12 +128,12 @@ Partial Public Class Ship_Powering
         INTERPOLA(RMM, rij, X, xmn, DWSTAC, dys, NRAD, i0, NCHO, j0)
         skel2(cij, dc, dxm, dsk, pdij, dpd, fc, dfc, ys, dys, xmn, ntet, nx, NR, rij, j0, i0, 2.0, 0)
         For i = 1 To i0
-            cb = 1.0 / (1.0 + (pdij(i) / 3.141592654 / rij(i)) ^ 2) ^ 0.5
+            cb = 1.0 / (1.0 + (pdij(i) / FOC.Pi / rij(i)) ^ 2) ^ 0.5
             For j = 1 To j0
                 te(j) = sk(i) + (xmn(j) - 0.5) * cij(i) * cb / rij(i)
                 yy(j) = ys((i - 1) * j0 + j)
             Next
-            xutet(1.0, rij(i), xm(i) - pdij(i) / 3.141592654 * sk(i), pdij(i), fc(i) * cij(i), yy, te, p, j0)
+            xutet(1.0, rij(i), xm(i) - pdij(i) / FOC.Pi * sk(i), pdij(i), fc(i) * cij(i), yy, te, p, j0)
             For j = 1 To j0
                 tmn2(j, i) = rij(i) * te(j)
                 nomn(1, j, i) = nx(j, i)

@@ -36,8 +36,8 @@ Partial Public Class Ship_Powering
 
         ' the skin frictional correction for the screw torque due to KQ changes ...
 
-        skave2(3.141592654 * reynolds, suc3)
-        sucq = 3.141592654 * reynolds * sucq * 0.5
+        skave2(FOC.Pi * reynolds, suc3)
+        sucq = FOC.Pi * reynolds * sucq * 0.5
 
         '
         ' RKT's simply reflect the change in KT, which occurs as a 
@@ -62,9 +62,9 @@ Partial Public Class Ship_Powering
         ' By not including an expression for RETA, that in effect is what
         ' is being accomplished.
         '
-        eta(1) = fjm * rkt(1) * 0.5 / 3.141592654 / (rkq(1) / 10)
+        eta(1) = fjm * rkt(1) * 0.5 / FOC.Pi / (rkq(1) / 10)
         ' rkq holds 10 KQ, so eta = J*KT/(2*pi*rkq/10); e.g. J=0.8, rkt=0.2, rkq=0.3 gives 0.849.
-        eta(2) = fjm * rkt(2) * 0.5 / 3.141592654 / (rkq(2) / 10)
+        eta(2) = fjm * rkt(2) * 0.5 / FOC.Pi / (rkq(2) / 10)
 
         '
         ' Thus, we are now done with our estimates of thrust and torque coefficients and 
