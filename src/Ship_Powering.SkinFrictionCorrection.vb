@@ -13,31 +13,31 @@ Partial Public Class Ship_Powering
         Dim di4 As Single = -0.0434 * fjm ^ 3 + 0.053 * fjm ^ 2 + 0.2181 * fjm + 0.1443
         Dim pblock As Single = -0.2166 * fjm ^ 3 + 0.6312 * fjm ^ 2 + 0.2398 * fjm - 0.0082
 
-        Dim reynolds As Single
-        reynolds = 2.467401
+        Dim ktfac As Single
+        ktfac = 2.467401
 
         ' Equation (25) p. 121
 
-        skave2(reynolds, KT)
+        skave2(ktfac, KT)
         KT(1) = KT(1) * k0
 
-        skave2(0.5 * reynolds, KQ)
+        skave2(0.5 * ktfac, KQ)
         KQ(1) = KQ(1) * k0
 
         ' Scaled only after the KT and KQ calls, so those use the unscaled value and the later
         ' terms use the scaled one.
-        reynolds = reynolds * k0
+        ktfac = ktfac * k0
 
-        ktvis(1) = ktvis(1) * reynolds
+        ktvis(1) = ktvis(1) * ktfac
 
-        kqvis(1) = kqvis(1) * reynolds * 0.5
-        ktvis(2) = ktvis(2) * reynolds
-        kqvis(2) = kqvis(2) * reynolds * 0.5
+        kqvis(1) = kqvis(1) * ktfac * 0.5
+        ktvis(2) = ktvis(2) * ktfac
+        kqvis(2) = kqvis(2) * ktfac * 0.5
 
         ' the skin frictional correction for the screw torque due to KQ changes ...
 
-        skave2(FOC.Pi * reynolds, suc3)
-        sucq = FOC.Pi * reynolds * sucq * 0.5
+        skave2(FOC.Pi * ktfac, suc3)
+        sucq = FOC.Pi * ktfac * sucq * 0.5
 
         '
         ' RKT's simply reflect the change in KT, which occurs as a 
