@@ -9,7 +9,7 @@ Partial Public Class Ship_Powering
 	' ******************************************************************************
 	Public Sub CalKtKq(ByVal v2ij As Object, ByVal taumn As Object, ByVal gamnn As Object, ByVal qmn As Object, ByVal rmn As Object, ByVal siai As Object, ByVal tmnn As Object, ByVal xmn As Object, ByVal cij As Object, ByVal xij As Object, ByVal r0 As Object, ByVal j0 As Object, ByVal i0 As Object, ByVal k0 As Object, ByVal noij As Object, ByVal cs As Object, ByVal fjm As Object, ByVal rkt As Object, ByVal rkq As Object, ByVal eta As Object)
 		Dim sdot As Single
-		Dim chjlu As Single
+		Dim cd As Single
 		Dim dtn(3), dfn(3) As Single
 		Dim cf, xk As Single
 		Dim force(3) As Single
@@ -143,9 +143,9 @@ Partial Public Class Ship_Powering
 				rns = vx * rps(k) * 2.0 * FOC.Pi * dpr(k) ^ 2 * cij(m) / 1.1882E-06
 				If rns < 2000000.0 Then rns = 2000000.0
 				cf = 0.066 / (Math.Log(rns) / Math.Log(10) - 2.03) ^ 2
-				chjlu = 2.0 * cf
-				dfn(k) = 0.5 * vx * vel(1) * chjlu * cij(m)
-				dtn(k) = 0.5 * vx ^ 2 * qn * chjlu * cij(m)
+				cd = 2.0 * cf
+				dfn(k) = 0.5 * vx * vel(1) * cd * cij(m)
+				dtn(k) = 0.5 * vx ^ 2 * qn * cd * cij(m)
 			Next k
 			rmid = (rmn(m + 1) + rmn(m)) / 2.0
 			dr = rmn(m + 1) - rmn(m)
