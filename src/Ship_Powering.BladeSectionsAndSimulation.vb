@@ -5,13 +5,13 @@ Partial Public Class Ship_Powering
     Inherits System.Windows.Forms.Form
 
     Dim outfiles As String
-    Dim Adf As Single()
-    Dim Ktf As Single()
-    Dim Kqf As Single()
-    Dim FAJ As Single()
-    Dim FTP As Single()
-    Dim FQP As Single()
-    Dim FETA As Single()
+    Dim JModel As Single()
+    Dim KtModel As Single()
+    Dim KqModel As Single()
+    Dim JShip As Single()
+    Dim KtShip As Single()
+    Dim KqShip As Single()
+    Dim EtaShip As Single()
     Dim xij As Single()
 
     Dim cppl(,) As Single
@@ -223,7 +223,7 @@ Partial Public Class Ship_Powering
             Splitblade = 1
             Dr = 0
         End If
-        ReDim Adf(Splitblade), Ktf(Splitblade), Kqf(Splitblade), FAJ(Splitblade), FTP(Splitblade), FQP(Splitblade), FETA(Splitblade), xij(30), cppl(10, 10), cpmi(10, 10)
+        ReDim JModel(Splitblade), KtModel(Splitblade), KqModel(Splitblade), JShip(Splitblade), KtShip(Splitblade), KqShip(Splitblade), EtaShip(Splitblade), xij(30), cppl(10, 10), cpmi(10, 10)
 
         Dim J As Single
         Dim i, j1, k1 As Integer
@@ -283,15 +283,15 @@ Partial Public Class Ship_Powering
                 ' The result arrays are filled from index 1 to Splitblade, so each one must
                 ' already hold index Splitblade. Index 1 of KTKQPROP's results is the full-size
                 ' propeller and index 2 the model.
-                Adf(j1) = J
-                Ktf(j1) = Kti(2)
-                Kqf(j1) = Kqi(2)
-                FAJ(j1) = J
-                FTP(j1) = Kti(1)
+                JModel(j1) = J
+                KtModel(j1) = Kti(2)
+                KqModel(j1) = Kqi(2)
+                JShip(j1) = J
+                KtShip(j1) = Kti(1)
                 ' KTKQPROP returns 10 Kq already, as the report header has it.
-                FQP(j1) = Kqi(1)
-                FETA(j1) = Etai(1)
-                sb.AppendLine(Format(2 * r0, "0.000").PadLeft(9) + Format(Adf(j1), "0.000").PadLeft(7) + Format(Ktf(j1), "0.0000").PadLeft(15) + Format(Kqf(j1), "0.0000").PadLeft(15) + Format(Etai(2), "0.0000").PadLeft(15) + Format(FTP(j1), "0.0000").PadLeft(15) + Format(FQP(j1), "0.0000").PadLeft(15) + Format(FETA(j1), "0.0000").PadLeft(15))
+                KqShip(j1) = Kqi(1)
+                EtaShip(j1) = Etai(1)
+                sb.AppendLine(Format(2 * r0, "0.000").PadLeft(9) + Format(JModel(j1), "0.000").PadLeft(7) + Format(KtModel(j1), "0.0000").PadLeft(15) + Format(KqModel(j1), "0.0000").PadLeft(15) + Format(Etai(2), "0.0000").PadLeft(15) + Format(KtShip(j1), "0.0000").PadLeft(15) + Format(KqShip(j1), "0.0000").PadLeft(15) + Format(EtaShip(j1), "0.0000").PadLeft(15))
             Next
             sb.AppendLine(" ----------------------------------------------------------------------------------------------------------------------")
             sb.AppendLine("  Pressure distribution ")
