@@ -9,87 +9,87 @@ Partial Public Class Ship_Powering
     ''' point). This means qmn needs i0+1 stations.
     ''' </summary>
     Sub calcs3(ByVal qmn As Object, ByVal pij As Object, ByVal nij As Object, ByVal bn0t0 As Object, ByVal jp As Object, ByVal ip As Object, ByVal j0 As Object, ByVal i0 As Object)
-        Dim rs, ds, EPSA, SROKA As Single
-        Dim ITRI(3)
-        Dim R12, r3s, r1s, R12s, R13s, TRI As Single
-        Dim JRI, L12DIF, L13DIF, L14DIF, L1s2, L1s1, l13, L12, ZE As Single
-        Dim L1sdif, L2sdif, L3sdif As Single
-        Dim U1s, U2s, U3s As Single
+        Dim xa, ya, vt, scl As Single
+        Dim vel(3)
+        Dim ap, zap, ap2, xap, yap, TRI As Single
+        Dim JRI, xab, yab, zab, bp2, ab2, ab, bp, za As Single
+        Dim xbp, ybp, zbp As Single
+        Dim xb, yb, zb As Single
         Dim I, NXJ, J, K_1, I_1, L As Integer
-        Dim U, V, W, U1, U2, U3 As Single
+        Dim xn, yn, zn, xp, yp, zp As Single
         ' Points are numbered (I-1)*jp+J and segments (K_1-1)*j0+I_1, the same order initial uses
         ' for KB_1.
         NXJ = 1
         For I = 1 To ip
             For J = 1 To jp
-                U = nij(1, J, I)
-                V = nij(2, J, I)
-                W = nij(3, J, I)
+                xn = nij(1, J, I)
+                yn = nij(2, J, I)
+                zn = nij(3, J, I)
                 L = 1
                 For K_1 = 1 To i0
                     For I_1 = 1 To j0
-                        rs = qmn(1, I_1, K_1)
-                        ds = qmn(2, I_1, K_1)
-                        ZE = qmn(3, I_1, K_1)
-                        U1s = qmn(1, I_1, K_1 + 1)
-                        U2s = qmn(2, I_1, K_1 + 1)
-                        U3s = qmn(3, I_1, K_1 + 1)
-                        U1 = pij(1, J, I)
-                        U2 = pij(2, J, I)
-                        U3 = pij(3, J, I)
-                        L1sdif = U1s - U1
-                        L2sdif = U2s - U2
-                        L3sdif = U3s - U3
-                        L1s2 = L1sdif * L1sdif + L2sdif * L2sdif + L3sdif * L3sdif
-                        L12 = L1s2 ^ 0.5
-                        L12DIF = U1s - rs
-                        L13DIF = U2s - ds
-                        L14DIF = U3s - ZE
-                        L1s1 = L12DIF * L12DIF + L13DIF * L13DIF + L14DIF * L14DIF
-                        l13 = L1s1 ^ 0.5
-                        R12s = rs - U1
-                        R13s = ds - U2
-                        r3s = ZE - U3
-                        r1s = R12s ^ 2 + R13s ^ 2 + r3s ^ 2
-                        R12 = r1s ^ 0.5
+                        xa = qmn(1, I_1, K_1)
+                        ya = qmn(2, I_1, K_1)
+                        za = qmn(3, I_1, K_1)
+                        xb = qmn(1, I_1, K_1 + 1)
+                        yb = qmn(2, I_1, K_1 + 1)
+                        zb = qmn(3, I_1, K_1 + 1)
+                        xp = pij(1, J, I)
+                        yp = pij(2, J, I)
+                        zp = pij(3, J, I)
+                        xbp = xb - xp
+                        ybp = yb - yp
+                        zbp = zb - zp
+                        bp2 = xbp * xbp + ybp * ybp + zbp * zbp
+                        bp = bp2 ^ 0.5
+                        xab = xb - xa
+                        yab = yb - ya
+                        zab = zb - za
+                        ab2 = xab * xab + yab * yab + zab * zab
+                        ab = ab2 ^ 0.5
+                        xap = xa - xp
+                        yap = ya - yp
+                        zap = za - zp
+                        ap2 = xap ^ 2 + yap ^ 2 + zap ^ 2
+                        ap = ap2 ^ 0.5
                         ' TRI is the projection of P-A onto the segment times its length, and JRI
                         ' is the squared distance from P to the segment's line. For example,
-                        ' A=(0,0,0), B=(2,0,0), P=(1,1,0) gives L1s1=4, r1s=2, L1s2=2, TRI=2,
+                        ' A=(0,0,0), B=(2,0,0), P=(1,1,0) gives ab2=4, ap2=2, bp2=2, TRI=2,
                         ' JRI=1.
-                        TRI = (L1s1 + r1s - L1s2) / 2.0
-                        JRI = r1s - TRI ^ 2 / L1s1
+                        TRI = (ab2 + ap2 - bp2) / 2.0
+                        JRI = ap2 - TRI ^ 2 / ab2
                         ' A point on the line but outside the segment would make the general form
                         ' divide by a near-zero JRI, so the collinear form below is used instead.
-                        If (JRI < 0.000001) And ((TRI < 0) Or (TRI > L1s1)) Then
+                        If (JRI < 0.000001) And ((TRI < 0) Or (TRI > ab2)) Then
                         Else
                             ' 0.07957747155 is 1/(4π). Both arm vectors are then made unit length.
-                            EPSA = 0.07957747155 * ((r1s - R12 * L12 - TRI) / JRI) / l13
-                            R12s = R12s / R12
-                            R13s = R13s / R12
-                            r3s = r3s / R12
-                            L1sdif = L1sdif / L12
-                            L2sdif = L2sdif / L12
-                            L3sdif = L3sdif / L12
+                            vt = 0.07957747155 * ((ap2 - ap * bp - TRI) / JRI) / ab
+                            xap = xap / ap
+                            yap = yap / ap
+                            zap = zap / ap
+                            xbp = xbp / bp
+                            ybp = ybp / bp
+                            zbp = zbp / bp
                             GoTo line
                         End If
                         ' 0.039788735775 is 1/(8π). The sign flips when the point lies past the B
                         ' end.
-                        EPSA = 0.039788735775 * (L1s1 / (L1s2 - JRI)) / TRI
-                        If TRI > L1s1 Then
-                            EPSA = -EPSA
+                        vt = 0.039788735775 * (ab2 / (bp2 - JRI)) / TRI
+                        If TRI > ab2 Then
+                            vt = -vt
                         End If
-                        SROKA = -(L1s2 - r1s) / TRI
-                        R12s = R12s * SROKA
-                        R13s = R13s * SROKA
-                        r3s = r3s * SROKA
-                        L1sdif = L12DIF
-                        L2sdif = L13DIF
-                        L3sdif = L14DIF
+                        scl = -(bp2 - ap2) / TRI
+                        xap = xap * scl
+                        yap = yap * scl
+                        zap = zap * scl
+                        xbp = xab
+                        ybp = yab
+                        zbp = zab
 line:
-                        ITRI(1) = EPSA * (R12s + L1sdif)
-                        ITRI(2) = EPSA * (R13s + L2sdif)
-                        ITRI(3) = EPSA * (r3s + L3sdif)
-                        bn0t0(L, NXJ) = U * ITRI(1) + V * ITRI(2) + W * ITRI(3)
+                        vel(1) = vt * (xap + xbp)
+                        vel(2) = vt * (yap + ybp)
+                        vel(3) = vt * (zap + zbp)
+                        bn0t0(L, NXJ) = xn * vel(1) + yn * vel(2) + zn * vel(3)
                         L = L + 1
                     Next I_1
                 Next K_1
