@@ -21,30 +21,30 @@ Partial Public Class Ship_Powering
     End Sub
 
     Public Sub mul1(ByVal bnkt0, ByVal gamnk, ByVal rsi1, ByVal j0, ByVal i0, ByVal j0k, ByVal i0k)
-        Dim num10 As Single
+        Dim ssum As Single
         Dim c As Integer = 0
         For i As Integer = 1 To i0
             For m As Integer = 1 To j0
                 c = c + 1
-                num10 = 0
-                Dim num12 = 0
+                ssum = 0
+                Dim kk = 0
                 For ii As Integer = 1 To i0k
                     For k As Integer = 1 To j0k
-                        num12 = num12 + 1
-                        num10 = num10 + bnkt0(num12, c) * gamnk(num12)
+                        kk = kk + 1
+                        ssum = ssum + bnkt0(kk, c) * gamnk(kk)
                     Next
                 Next
                 ' rsi1(c) is column c of bnkt0 dotted with gamnk, so i0 = 2 and j0 = 3 fill 6
                 ' entries.
-                rsi1(c) = num10
+                rsi1(c) = ssum
             Next
         Next
     End Sub
 
     Public Sub calpexij(ByVal qwml, ByRef pexij, ByRef nexij, ByVal rmn, ByVal rij, ByVal j1, ByVal j2, ByVal i0)
-        Dim num4, num6, b2, b3, b4, b7, b6, b5, b8, b9, b10, b11, amp1, xsit2, xsit1, xsit3, xsit4, xsit5, xsit6 As Single
-        Dim num10, num12, num13, numero As Single
-        Dim num5, wgh As Single
+        Dim dqa1, dqa3, b2, b3, b4, b7, b6, b5, b8, b9, b10, b11, amp1, xsit2, xsit1, xsit3, xsit4, xsit5, xsit6 As Single
+        Dim xn, yn, zn, dn As Single
+        Dim dqa2, wgh As Single
         Dim circle As Integer
         For i As Integer = 1 To i0
             b8 = rij(i) - rmn(i)
@@ -54,18 +54,18 @@ Partial Public Class Ship_Powering
             wgh = b8 / b11
             circle = j1
             amp1 = 0.5
-            num4 = qwml(1, circle, i + 1) - qwml(1, circle, i)
-            num5 = qwml(2, circle, i + 1) - qwml(2, circle, i)
-            num6 = qwml(3, circle, i + 1) - qwml(3, circle, i)
+            dqa1 = qwml(1, circle, i + 1) - qwml(1, circle, i)
+            dqa2 = qwml(2, circle, i + 1) - qwml(2, circle, i)
+            dqa3 = qwml(3, circle, i + 1) - qwml(3, circle, i)
             b9 = qwml(1, circle + 1, i + 1) - qwml(1, circle + 1, i)
             b10 = qwml(2, circle + 1, i + 1) - qwml(2, circle + 1, i)
             ' b11 is reused here; its radius difference was only needed for wgh.
             b11 = qwml(3, circle + 1, i + 1) - qwml(3, circle + 1, i)
-            b2 = qwml(1, circle, i) + num4 * wgh
+            b2 = qwml(1, circle, i) + dqa1 * wgh
             b3 = qwml(1, circle + 1, i) + b9 * wgh
-            b4 = qwml(2, circle, i) + num5 * wgh
+            b4 = qwml(2, circle, i) + dqa2 * wgh
             b5 = qwml(2, circle + 1, i) + b10 * wgh
-            b6 = qwml(3, circle, i) + num6 * wgh
+            b6 = qwml(3, circle, i) + dqa3 * wgh
             b7 = qwml(3, circle + 1, i) + b11 * wgh
             ' This is the midpoint between strips circle and circle+1, taken at that radial
             ' fraction.
@@ -81,14 +81,14 @@ Partial Public Class Ship_Powering
             xsit4 = qwml(1, circle + 1, i + 1) - qwml(1, circle, i)
 
             ' The normal is the cross product of the panel's two diagonals. A flat or degenerate
-            ' panel gives numero = 0 and NaN components.
-            num10 = -xsit3 * xsit5 + xsit6 * xsit2
-            num12 = -xsit1 * xsit6 + xsit4 * xsit3
-            num13 = -xsit2 * xsit4 + xsit5 * xsit1
-            numero = (num10 * num10 + num12 * num12 + num13 * num13) ^ 0.5
-            nexij(3, j2, i) = num13 / numero
-            nexij(2, j2, i) = num12 / numero
-            nexij(1, j2, i) = num10 / numero
+            ' panel gives dn = 0 and NaN components.
+            xn = -xsit3 * xsit5 + xsit6 * xsit2
+            yn = -xsit1 * xsit6 + xsit4 * xsit3
+            zn = -xsit2 * xsit4 + xsit5 * xsit1
+            dn = (xn * xn + yn * yn + zn * zn) ^ 0.5
+            nexij(3, j2, i) = zn / dn
+            nexij(2, j2, i) = yn / dn
+            nexij(1, j2, i) = xn / dn
         Next
     End Sub
 
