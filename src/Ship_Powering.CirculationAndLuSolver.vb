@@ -10,9 +10,9 @@ Partial Public Class Ship_Powering
 #End Region
 
     Sub calgal(ByVal gamn, ByVal gaml0, ByVal sibn, ByVal cij, ByVal j0, ByVal i0)
-        Dim gaus2n, peint As Single
+        Dim gsum, peint As Single
 
-        Dim kgaus2 As Integer
+        Dim j As Integer
 
         Dim jcount, i1 As Integer
 
@@ -22,20 +22,20 @@ Partial Public Class Ship_Powering
 
             peint = (2.0 * j0) / 3.141592654 / cij(i1)
 
-            gaus2n = 0.0
+            gsum = 0.0
 
-            For kgaus2 = 1 To j0
+            For j = 1 To j0
 
                 ' jcount keeps running across i1, so gamn row 1 is read as i0 blocks of j0
                 ' entries.
-                gaus2n = gaus2n + gamn(1, jcount)
+                gsum = gsum + gamn(1, jcount)
 
                 jcount = jcount + 1
 
-            Next kgaus2
+            Next j
 
             ' The section's bound circulation is the sum of its j0 vortices.
-            gaml0(i1) = gaus2n
+            gaml0(i1) = gsum
 
         Next i1
 
@@ -43,18 +43,18 @@ Partial Public Class Ship_Powering
 
     Sub emamu(ByVal isu, ByVal m1, ByVal m2, ByRef m3, ByVal ilm1, ByVal ism1, ByVal ism2)
 
-        Dim i9, jx2, is1 As Integer, gamss As Single
+        Dim i, j, k As Integer, ssum As Single
 
-        For jx2 = 1 To ilm1
-            For i9 = 1 To ism2
-                gamss = 0.0
-                For is1 = 1 To ism1
-                    gamss = gamss + m1(is1, jx2) * m2(i9, is1)
-                Next is1
+        For j = 1 To ilm1
+            For i = 1 To ism2
+                ssum = 0.0
+                For k = 1 To ism1
+                    ssum = ssum + m1(k, j) * m2(i, k)
+                Next k
                 ' An isu of 0 overwrites m3, and an isu of 1 adds the product to it.
-                m3(i9, jx2) = gamss + isu * m3(i9, jx2)
-            Next i9
-        Next jx2
+                m3(i, j) = ssum + isu * m3(i, j)
+            Next i
+        Next j
 
     End Sub
 
