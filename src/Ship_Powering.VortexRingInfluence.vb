@@ -3,7 +3,7 @@ Partial Public Class Ship_Powering
 
     Public Sub calcb3(ByVal qmn, ByVal qwm1, ByVal pij, ByVal nij, ByVal bn0t0, ByVal jp, ByVal ip, ByVal j0, ByVal i0, ByVal k, ByVal ista)
         ' pqnb holds 30 rows, so j0 must not exceed 30.
-        Dim X1(3), Y1(3), Z1(3), X2(3), pqnb(3, 30) As Single
+        Dim c(3), e(3), f(3), g(3), pqnb(3, 30) As Single
         Dim i, dl, dw, m, n As Integer
         Dim n1, n2, n3 As Single
         Dim pn(3) As Single
@@ -16,21 +16,21 @@ Partial Public Class Ship_Powering
                 i = 1
                 For i00 As Integer = 1 To i0 '(x)
                     If k = 0 Then
-                        X1(1) = qmn(1, j0, i00)
-                        X1(2) = qmn(2, j0, i00)
-                        X1(3) = qmn(3, j0, i00)
-                        Y1(1) = qmn(1, j0, i00 + 1)
-                        Y1(2) = qmn(2, j0, i00 + 1)
-                        Y1(3) = qmn(3, j0, i00 + 1)
-                        Z1(1) = qwm1(1, i00 + 1)
-                        Z1(2) = qwm1(2, i00 + 1)
-                        Z1(3) = qwm1(3, i00 + 1)
-                        X2(1) = qwm1(1, i00)
-                        X2(2) = qwm1(2, i00)
-                        X2(3) = qwm1(3, i00)
+                        c(1) = qmn(1, j0, i00)
+                        c(2) = qmn(2, j0, i00)
+                        c(3) = qmn(3, j0, i00)
+                        e(1) = qmn(1, j0, i00 + 1)
+                        e(2) = qmn(2, j0, i00 + 1)
+                        e(3) = qmn(3, j0, i00 + 1)
+                        f(1) = qwm1(1, i00 + 1)
+                        f(2) = qwm1(2, i00 + 1)
+                        f(3) = qwm1(3, i00 + 1)
+                        g(1) = qwm1(1, i00)
+                        g(2) = qwm1(2, i00)
+                        g(3) = qwm1(3, i00)
                     End If
 
-                    quadri(X1, Y1, Z1, X2, pij, pqnb, j0, n, ni)
+                    quadri(c, e, f, g, pij, pqnb, j0, n, ni)
                     If ista = 1 Then 'image calc
                         biot(qwm1(1, i00 + 1), qwm1(2, i00 + 1), qwm1(3, i00 + 1), qwm1(1, i00), qwm1(2, i00), qwm1(3, i00), pij(1, ni, n), pij(2, ni, n), pij(3, ni, n), pn)
                         If k = 0 Then
@@ -43,20 +43,20 @@ Partial Public Class Ship_Powering
                         dl = j0 - m1 + 1
                         dw = j0 - m1
                         If k = 0 Then
-                            X1(1) = qmn(1, dw, i00)
-                            X1(2) = qmn(2, dw, i00)
-                            X1(3) = qmn(3, dw, i00)
-                            Y1(1) = qmn(1, dw, i00 + 1)
-                            Y1(2) = qmn(2, dw, i00 + 1)
-                            Y1(3) = qmn(3, dw, i00 + 1)
-                            Z1(1) = qmn(1, dl, i00 + 1)
-                            Z1(2) = qmn(2, dl, i00 + 1)
-                            Z1(3) = qmn(3, dl, i00 + 1)
-                            X2(1) = qmn(1, dl, i00)
-                            X2(2) = qmn(2, dl, i00)
-                            X2(3) = qmn(3, dl, i00)
+                            c(1) = qmn(1, dw, i00)
+                            c(2) = qmn(2, dw, i00)
+                            c(3) = qmn(3, dw, i00)
+                            e(1) = qmn(1, dw, i00 + 1)
+                            e(2) = qmn(2, dw, i00 + 1)
+                            e(3) = qmn(3, dw, i00 + 1)
+                            f(1) = qmn(1, dl, i00 + 1)
+                            f(2) = qmn(2, dl, i00 + 1)
+                            f(3) = qmn(3, dl, i00 + 1)
+                            g(1) = qmn(1, dl, i00)
+                            g(2) = qmn(2, dl, i00)
+                            g(3) = qmn(3, dl, i00)
                         End If
-                        quadri(X1, Y1, Z1, X2, pij, pqnb, dw, n, ni)
+                        quadri(c, e, f, g, pij, pqnb, dw, n, ni)
                         ' Rings run from row j0-1 down to 1, so pqnb(dl) already holds every ring
                         ' behind it. With j0 = 3, pqnb(2) = ring2 + ring3 and pqnb(1) = ring1 +
                         ' ring2 + ring3.
