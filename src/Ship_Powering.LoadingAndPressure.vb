@@ -57,7 +57,7 @@ Partial Public Class Ship_Powering
         'Calculation of the pressure coefficients cppl and cpmi of the blade sections
         Const a0 As Double = 3.141592654
         Dim rCfn(30, 3), rr1(30), gak(20), gak1(20) As Single
-        Dim qk(3), k1dot(3), v1(3), v3(3), v2in(3), v2im(3), v2nij(3), veljgk(3), wn2n(3), temp(3), qkk(3) As Single
+        Dim qk(3), k1dot(3), v1(3), v3(3), v2in(3), v2im(3), dl(3), rn(3), wn2n(3), temp(3), qkk(3) As Single
         Dim dvk, dlamda, zm, zn, azp, rcp, sinzm, dlamz, dj, u2, v2, v2n, azn, dene, zk, zgam, u3ij, den As Single
         Dim m0, n1, i, j As Integer
 
@@ -126,17 +126,17 @@ Partial Public Class Ship_Powering
                 Call skave1(v2n, v2im, v3)
                 Call addve(v3, v1)
 
-                v2nij(1) = lij(1, j, i)
-                v2nij(2) = lij(2, j, i)
-                v2nij(3) = lij(3, j, i)
+                dl(1) = lij(1, j, i)
+                dl(2) = lij(2, j, i)
+                dl(3) = lij(3, j, i)
 
-                veljgk(1) = noij(1, j, i)
-                veljgk(2) = noij(2, j, i)
-                veljgk(3) = noij(3, j, i)
+                rn(1) = noij(1, j, i)
+                rn(2) = noij(2, j, i)
+                rn(3) = noij(3, j, i)
 
-                Call skapro(v2nij, v2im, dene)
+                Call skapro(dl, v2im, dene)
 
-                Call cropro(v2nij, veljgk, qk, v3)
+                Call cropro(dl, rn, qk, v3)
 
                 If j = 1 Then Call skave1(1.0, qk, k1dot)
                 ' dene, cij(i) and azp must be nonzero. For j0 = 10, azp is about 0.0246.
