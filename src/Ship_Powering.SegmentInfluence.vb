@@ -110,7 +110,7 @@ line:
         ' Every factor is 1, so hvonr is hm on each strip. i0 must not exceed 30.
         Dim nvaa(30) As Single
         Dim SX1S(3) As Single
-        Dim xxl, PAPAP As Single
+        Dim vy, vz As Single
         For K_1 = 1 To i0
             nvaa(K_1) = 1
         Next K_1
@@ -130,13 +130,13 @@ line:
                 lij(2, KBA, K_1) = SX1S(2)
                 lij(3, KBA, K_1) = SX1S(3)
                 ' With θ=0 and r=0.5, the inflow is (hm, -0.5, 0).
-                xxl = -Math.Cos(tetij(KBA, K_1)) * rij(K_1)
-                PAPAP = -Math.Sin(tetij(KBA, K_1)) * rij(K_1)
+                vy = -Math.Cos(tetij(KBA, K_1)) * rij(K_1)
+                vz = -Math.Sin(tetij(KBA, K_1)) * rij(K_1)
                 vqn(KB_1) = 0.0
-                vin(KB_1) = noij(1, KBA, K_1) * vn0 + noij(2, KBA, K_1) * xxl + noij(3, KBA, K_1) * PAPAP
+                vin(KB_1) = noij(1, KBA, K_1) * vn0 + noij(2, KBA, K_1) * vy + noij(3, KBA, K_1) * vz
                 DP1S2(1) = vn0
-                DP1S2(2) = xxl
-                DP1S2(3) = PAPAP
+                DP1S2(2) = vy
+                DP1S2(3) = vz
                 vi3(1, KB_1) = DP1S2(1)
                 vi3(2, KB_1) = DP1S2(2)
                 vi3(3, KB_1) = DP1S2(3)
