@@ -5,10 +5,10 @@ Public Class Cfk
     ''' Parameters are untyped Object and resolved at run time. Example: Vm = 2 m/s, Lppm = 100 m
     ''' gives Re = 200 / 1.13902e-6, about 1.756e8.
     ''' </summary>
-    Function d(ByVal Vm, ByVal Lppm) As Single
+    Function Cfk(ByVal Vm, ByVal Lppm) As Single
         Dim Re As Single
         Dim i As Integer
-        Re = Vm * Lppm / 0.00000113902
+        Re = Vm * Lppm / FOC.Visc
         i = 0
         Dim X0, A, fnx, fdx, Dif As Single
         X0 = 0.001
@@ -23,7 +23,7 @@ Public Class Cfk
             X0 = A
             i = i + 1
         Loop
-        d = A
+        Cfk = A
     End Function
 
 End Class

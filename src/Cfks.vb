@@ -8,7 +8,7 @@ Public Class Cfks
         X0 = 0.001
         Dif = 1
         Do While Dif > 0.000000001
-            ' Same Newton iteration as Cfk.d, except Rn is passed in directly rather than computed
+            ' Same Newton iteration as Cfk.Cfk, except Rn is passed in directly rather than computed
             ' from speed and length.
             FK = (0.242 / X0 ^ 0.5) - System.Math.Log(X0 * Rn) / System.Math.Log(10)
             Ctfk = (-0.121 * X0 ^ (-1.5) - 1 / System.Math.Log(10) / X0)

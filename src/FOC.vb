@@ -31,8 +31,7 @@ Module FOC
     Public Const RhoSea As Integer = 1025
     Public Const RhoWater As Integer = 1000
     ''' <summary>
-    ''' Kinematic viscosity in m²/s. Cfk.d repeats this same literal instead of using the constant,
-    ''' so changing one does not change the other.
+    ''' Kinematic viscosity in m²/s.
     ''' </summary>
     Public Const Visc As Double = 0.00000113902
     Public Const DenProp As Integer = 7650
