@@ -44,9 +44,9 @@ Public Class Pod
             For k = 1 To j
                 ' k = 1..j spaces the copies evenly around the X axis: with j = 3 the angles are
                 ' 0, 120 and 240 degrees, e.g. k = 2 gives 120 * pi / 180 ≈ 2.094 rad.
-                Dim Xangleunit As Single = (k - 1) * (360 / j) * 3.141592654 / 180
-                Dim Yangleunit As Single = 0 * 3.141592654 / 180
-                Dim Zangleunit As Single = 0 * 3.141592654 / 180
+                Dim Xangleunit As Single = (k - 1) * (360 / j) * FOC.Pi / 180
+                Dim Yangleunit As Single = 0 * FOC.Pi / 180
+                Dim Zangleunit As Single = 0 * FOC.Pi / 180
                 obj = New Math
                 CType(obj, Object).MatrixBuild(Xangleunit, Yangleunit, Zangleunit)
 
@@ -114,13 +114,13 @@ Public Class Pod
         lS = (offset / 2 - Bp / 2) * Cs * 2 'strut wetted area
         Bk = (Hs - offset / 2 - Bp / 2) * Cs * 2
         ' The divisor acts as the kinematic viscosity in the Reynolds number V * L / nu.
-        RnI = Va * Cs / (1.13902 * 10 ^ -6)
+        RnI = Va * Cs / FOC.Visc
         ' This is the ITTC-1957 friction line, 0.075 / (log10 Rn - 2)^2. An Rn of exactly 100
         ' divides by zero.
         Cfric = 0.075 / (Log(RnI) / Log(10) - 2) ^ 2
         Re = Cfric * k
         Fc = 500 * Va ^ 2 * lS * Re
-        Rn = Vaw * Cs / (1.13902 * 10 ^ -6)
+        Rn = Vaw * Cs / FOC.Visc
         Cfric = 0.075 / (Log(Rn) / Log(10) - 2) ^ 2
         Re = Cfric * k
         Fn = 500.0 * Vaw ^ 2 * Bk * Re
@@ -128,8 +128,8 @@ Public Class Pod
 
         'Hole Form drag of Streamlined body
         AA = 3 * (Lp / Bp) + 4.5 * (1 / (Lp / Bp)) ^ 0.5 + 21 * (1 / (Lp / Bp)) ^ 2
-        A = 3.141592654 / 4 * (Bp) ^ 2
-        RnI = Va * Lp / (1.13902 * 10 ^ -6)
+        A = FOC.Pi / 4 * (Bp) ^ 2
+        RnI = Va * Lp / FOC.Visc
         Cfric = 0.075 / (Log(RnI) / Log(10) - 2) ^ 2
         Kw = Cfric * AA
         RPod = 500.0 * Kw * (Va ^ 2) * A / 1000
@@ -143,7 +143,7 @@ Public Class Pod
         'Holtrop's intermediate Rintm
         Rintm = (16.55 * (RPod + Rstrut)) / 1000 'end
         RWhirm = (14.655 * (RPod + Rstrut)) / 1000 'inner
-        Rn = Va * Cf / (1.13902 * 10 ^ -6)
+        Rn = Va * Cf / FOC.Visc
         Cfric = (0.075 / ((Log(Rn) / Log(10)) - 2) ^ 2)
         Rfin = ((500.0 * Cfric * Va ^ 2) * Area_Fin * Skala ^ 2) / 1000
         Rtotalm = RPod + Rstrut + RWhirm + Rintm + Rfin

@@ -57,7 +57,7 @@ Public Class Powering
         End If
 
         ''0.3.VmTPAworking
-        VsKnot = ((-0.4 * CB * BM / LPP) + 0.2) * (LWL * 9.8067) ^ 0.5 / 0.51444
+        VsKnot = ((-0.4 * CB * BM / LPP) + 0.2) * (LWL * FOC.Gravitacy) ^ 0.5 / FOC.MFact
 
         ''0.4.Daya Efektif
         Dp = 3.75 * ((BHP * Eta_T / VsKnot) / (Rev / 10.0) ^ 2) ^ 0.25
@@ -68,9 +68,9 @@ Public Class Powering
         Do
             Zz = Zz + 1
             ''1.1.1.Variabel Perhitungan 
-            VsMS = VsKnot * 0.51444
-            Fn = VsMS / (LWL * 9.8067) ^ 0.5
-            Rn = VsMS * LWL / 1.13902E-06
+            VsMS = VsKnot * FOC.MFact
+            Fn = VsMS / (LWL * FOC.Gravitacy) ^ 0.5
+            Rn = VsMS * LWL / FOC.Visc
 
             obj = New Cfks
             Cf = obj.Cfks(Rn, KForm)
@@ -135,7 +135,7 @@ Public Class Powering
                 ' Each area ratio has its own cubic in ET, scaled by AG/Rev, to give a diameter.
                 DpList(A) = (CoefA(A) * ET ^ 3 + CoefB(A) * ET ^ 2 + CoefC(A) * ET + CoefD(A)) * AG / Rev
                 ' J = Va/(n·D), with AG converted to m/s and Rev converted to rev/s.
-                J = 0.51444 * AG / (Rev * DpList(A) / 60)
+                J = FOC.MFact * AG / (Rev * DpList(A) / 60)
                 ' The required torque coefficient scales as 1/(n³·D⁵), like Kq itself.
                 KQReq = 0.7355 * BHP * Eta_T / (6.4402649407 * (Rev / 60) ^ 3 * DpList(A) ^ 5)
                 PdList(A) = 0.4
@@ -162,9 +162,9 @@ Public Class Powering
 
                 ' This is the section speed at 0.7R: 0.7·π·n·D. For example, 120 rpm and D = 4 m
                 ' give 0.7·π·2·4 = 17.6 m/s.
-                TipSpeed = 0.7 * 3.141592654 * (Rev / 60) * 0.5 * DpList(A) * 2
+                TipSpeed = 0.7 * FOC.Pi * (Rev / 60) * 0.5 * DpList(A) * 2
 
-                VelSq = 52.25 * ((0.51444 * AG) ^ 2 + TipSpeed ^ 2)
+                VelSq = 52.25 * ((FOC.MFact * AG) ^ 2 + TipSpeed ^ 2)
 
                 ' Immersion is measured to the shaft centre, taken as the draught less half the
                 ' diameter and a further 0.1.
@@ -179,7 +179,7 @@ Public Class Powering
 
                 ' This is the expanded area ratio that the thrust load at this diameter needs,
                 ' given the allowed TauC and the P/D correction 1.067 − 0.229·P/D.
-                AEAList(A) = (75 * BHP * Eta_T * EtaOList(A) * Eta_R / (0.51444 * AG)) / (VelSq * TauC * (3.141592654 * DpList(A) ^ 2 / 4) * (1.067 - 0.229 * PdList(A)))
+                AEAList(A) = (75 * BHP * Eta_T * EtaOList(A) * Eta_R / (FOC.MFact * AG)) / (VelSq * TauC * (FOC.Pi * DpList(A) ^ 2 / 4) * (1.067 - 0.229 * PdList(A)))
 
             Next A
 
@@ -316,7 +316,7 @@ Public Class Powering
             ' EHP is taken to vary with V³, so the speed that absorbs the delivered power is the
             ' cube root of delivered power over EhpCoef.
             EhpCoef = Ehp / VsMS ^ 3
-            Vs = (0.7355 * BHP * Eta_D / EhpCoef) ^ (1 / 3) / 0.51444
+            Vs = (0.7355 * BHP * Eta_D / EhpCoef) ^ (1 / 3) / FOC.MFact
 
             If Abs(Vs - VsKnot) <= 0.01 Then GoTo FFF1
 
@@ -343,7 +343,7 @@ FFF1:
         Pd = Format(Pd, "0.0000")
         AE = Format(AE, "0.0000")
         ' ADJ uses AG from the last pass and the rounded Dp.
-        ADJ = Format(0.51444 * AG / (Rev * Dp / 60), "0.0000")
+        ADJ = Format(FOC.MFact * AG / (Rev * Dp / 60), "0.0000")
 
         obj = New Prop_Weight_Moment
         PWeight = Format(obj.PropWeight(Dp, AE), "0")
@@ -381,11 +381,11 @@ FFF1:
             ' CInt rounds each row speed to a whole knot. For example, an MCR speed of 14.6 gives
             ' 12 kn on the first row.
             VM_knot = CInt(i - 3 + CDbl(Ship_Powering.TxtVMCR.Text))
-            VM_MS = VM_knot * 0.51444
+            VM_MS = VM_knot * FOC.MFact
 
-            Fn = VM_MS / (FOC.Ship_Dimensions.LWL * 9.8067) ^ 0.5
+            Fn = VM_MS / (FOC.Ship_Dimensions.LWL * FOC.Gravitacy) ^ 0.5
 
-            Rn = VM_MS * FOC.Ship_Dimensions.LWL / 1.13902E-06
+            Rn = VM_MS * FOC.Ship_Dimensions.LWL / FOC.Visc
 
             obj = New DelCf
             DelCfs = obj.DelCf(FOC.Ship_Dimensions.LWL)
@@ -418,7 +418,7 @@ FFF1:
 
             DispTerm = (1.025 * FOC.Ship_Dimensions.DISV) ^ (2 / 3)
             ' CADME = V³·Δ^(2/3)/EHP, with displacement taken as DISV·1.025.
-            CADME = (VM_knot * 0.51444) ^ 3 * DispTerm / Ehps
+            CADME = (VM_knot * FOC.MFact) ^ 3 * DispTerm / Ehps
 
             obj = New Wake
             Wm = obj.Wm(FOC.Ship_Dimensions.Beam, FOC.Ship_Dimensions.Dm, FOC.Ship_Dimensions.WSurf, FOC.Ship_Dimensions.LWL, FOC.Ship_Dimensions.CB, FOC.Ship_Dimensions.CP, FOC.Ship_Dimensions.LCB, Fn, FOC.Ship_Dimensions.Dp)
@@ -430,11 +430,11 @@ FFF1:
 
             Ws = Wm * Ei
 
-            Va = VM_knot * 0.51444 * Ws
+            Va = VM_knot * FOC.MFact * Ws
 
             Thrust = Rts / Td
 
-            KTJ2 = Thrust * 1000 / (1025 * Va ^ 2 * FOC.Ship_Dimensions.Dp ^ 2)
+            KTJ2 = Thrust * 1000 / (FOC.RhoSea * Va ^ 2 * FOC.Ship_Dimensions.Dp ^ 2)
 
             ' J starts at 0.1 and rises by 0.001 steps. It stops at the first J where Kt/J² falls
             ' more than 0.005 below the required KT/J².
@@ -466,7 +466,7 @@ FFF1:
             Eta_D = Eta_H * Eta_O * FOC.Ship_Dimensions.Eta_T * Eta_R
             Bhp = Ehps / Eta_D
 
-            Powering_Result(Ship_Powering.PoweringView, VM_knot, VM_knot * 0.51444, Fn, Rn, Cfs, Cws, Cts, Rts, Ehps, CADME, Td, Wm, Ei, Ws, Va, Adj, KTJ2, Kt, Kq, Eta_O, Eta_R, Eta_H, Eta_D, rpm, Bhp)
+            Powering_Result(Ship_Powering.PoweringView, VM_knot, VM_knot * FOC.MFact, Fn, Rn, Cfs, Cws, Cts, Rts, Ehps, CADME, Td, Wm, Ei, Ws, Va, Adj, KTJ2, Kt, Kq, Eta_O, Eta_R, Eta_H, Eta_D, rpm, Bhp)
         Next i
     End Sub
 

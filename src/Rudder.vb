@@ -74,7 +74,7 @@ Public Class Rudder
 
                 ' Rotation angle steps by 360/WL degrees, so WL = 3 gives copies at 0°, 120° and
                 ' 240°.
-                Rad = ((i - 1) * (360 / (WL)) * 3.141592654 / 180)
+                Rad = ((i - 1) * (360 / (WL)) * FOC.Pi / 180)
                 RadY = 0
                 RadZ = 0
 
@@ -109,7 +109,7 @@ Public Class Rudder
 
         ' With D1 = 0.5, Vj = Vaw × √1.5, so 10 becomes about 12.25.
         Vj = Vaw * (1 + D1) ^ 0.5
-        Rey = (Vj * Ds / 1.13902E-06)
+        Rey = (Vj * Ds / FOC.Visc)
         ' Friction line: 0.075 / (log10(Re) − 2)².
         Ct = 0.075 / ((System.Math.Log(Rey) / System.Math.Log(10)) - 2) ^ 2
         Rts = 500 * Ct * (Vj ^ 2) * FOC.Ship_Dimensions.R_Area

@@ -89,7 +89,7 @@ Public Class Wake
 
         ' Speed is Fn * sqrt(g * LWL) and Rn = V * LWL / nu. Example: LWL 100 m and Fn 0.2 give V
         ' of about 6.26 m/s and Rn of about 5.5e8.
-        Rn = Fn * LWL * (LWL * 9.8067) ^ 0.5 / 0.00000113902 '(m2/s)
+        Rn = Fn * LWL * (LWL * FOC.Gravitacy) ^ 0.5 / FOC.Visc '(m2/s)
         ' The log ratio is log10. An Rn of 100 divides by zero. Rn 5.5e8 gives Cv of about
         ' 0.00165.
         Cv = 0.075 / (Math.Log(Rn) / Math.Log(10) - 2) ^ 2
