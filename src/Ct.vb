@@ -4,8 +4,6 @@ Public Class Ct
     ''' Cf.
     ''' </summary>
     Function Ct(ByVal Delcf, ByVal Cf, ByVal Cw) As Single
-        Dim Ct_Result As Single
-        Ct_Result = Delcf + Cf + Cw
-        Ct = Ct_Result
+        Ct = Delcf + Cf + Cw
     End Function
 End Class

@@ -249,9 +249,7 @@ Public Class KtKq
         T1 = C10K(1) + C10K(2) * P1 + C10K(3) * P2 + C10K(4) * P3 + C10K(5) * P4 + C10K(6) * P5
         T2 = C10K(7) * P6 + C10K(8) * P7 + C10K(9) * P8 + C10K(10) * P9 + C10K(11) * P10
 
-        Kt = T1 + T2
-
-        Return Kt
+        Return T1 + T2
 
     End Function
 
@@ -262,12 +260,9 @@ Public Class KtKq
     ''' </summary>
     Public Function Etao(ByVal AJ, ByRef Kt, ByRef Kq) As Single
 
-        Dim etao1 As Single
         ' VB "/" always divides as floating point, so a Kq of zero gives infinity or NaN instead
         ' of raising an exception.
-        etao1 = 10 * ((AJ * Kt) / (6.283185 * Kq))
-
-        Return etao1
+        Return 10 * ((AJ * Kt) / (6.283185 * Kq))
 
     End Function
 

@@ -48,7 +48,7 @@ Public Class Pod
                 Dim Yangleunit As Single = 0 * FOC.Pi / 180
                 Dim Zangleunit As Single = 0 * FOC.Pi / 180
                 obj = New Math
-                CType(obj, Object).MatrixBuild(Xangleunit, Yangleunit, Zangleunit)
+                obj.MatrixBuild(Xangleunit, Yangleunit, Zangleunit)
 
                 RotPoint = RotatePoint(X(P), Y(P), Z(P))
                 XP(k, P) = RotPoint.X
