@@ -8,7 +8,7 @@ Public Class Eta_R
         ' Cb * CP = 0.5625 with Pd = 1 gives A = 0.13979.
         A = 0.18639 * (Cb * CP) ^ 0.5 * Pd ^ 2
         Eta_R = ((0.027965163519999996 + 0.0742 * (CP - 0.0225 * LCB) + (0.1456 * A + 0.9609)) * 0.5494 * A + 0.9591) * (-0.4017 * A + 1.0493)
-        ' EtaCorrection re-dimensions the shared FOC.Tempo, so any table Cw.t loaded there is gone
+        ' EtaCorrection re-dimensions the shared FOC.Tempo, so any table Cw.Cw loaded there is gone
         ' after this call.
         Eta_R = Eta_R + EtaCorrection((BM / DM) * Cb, Fn)
     End Function

@@ -119,7 +119,7 @@ Public Class KForm
         '- Primera Fórmula de Holtrop -'
         CV_Ho = CV_Henry * (b1 ^ 0.92497) * (CP ^ (-0.521448)) * ((1 - CP + 0.0225 * LCB) ^ 0.6906)
 
-        ' w is the implicit return variable and is 0 on entry, so the result is CV_Ho.
+        ' KForm is the implicit return variable and is 0 on entry, so the result is CV_Ho.
         If KForm = 0 Then
             KForm = CV_Ho + KForm
         Else : KForm = KForm
