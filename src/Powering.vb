@@ -38,8 +38,8 @@ Public Class Powering
         ''0.1.VARIABEL
         Dim CoefA(4), CoefB(4), CoefC(4), CoefD(4), AEList(4), DpList(4), PdList(4), AEAList(4), KtList(4), EtaOList(4) As Single
         Dim VsKnot, VsMS, Fn, Rn, Cts, Rts, Ehp, EhpCoef As Single
-        Dim ET, BHPA, AG, J, KQReq, KqCalc As Single
-        Dim TipSpeed, VelSq, PropRadius, ShaftHead, TauC, Eta_D As Single
+        Dim SqrtBp, Ws, VaKnot, J, KQReq, KqCalc As Single
+        Dim SectionSpeed, DynPress, PropRadius, ShaftHead, TauC, Eta_D As Single
         Dim Zz, A As Integer
 
         ''0.2.Koefisien Bentuk
@@ -124,18 +124,18 @@ Public Class Powering
                 AEList(4) = 0.8
             End If
 
-            ' BHPA is the wake product that turns ship speed into advance speed. AG is the advance
+            ' Ws is the wake product that turns ship speed into advance speed. VaKnot is the advance
             ' speed in knots.
-            BHPA = Wm * Ei
-            AG = VsKnot * BHPA
-            ET = (Rev * (BHP * Eta_T) ^ 0.5 / AG ^ 2.5) ^ 0.5
+            Ws = Wm * Ei
+            VaKnot = VsKnot * Ws
+            SqrtBp = (Rev * (BHP * Eta_T) ^ 0.5 / VaKnot ^ 2.5) ^ 0.5
 
             For A = 1 To 4 Step 1
 
-                ' Each area ratio has its own cubic in ET, scaled by AG/Rev, to give a diameter.
-                DpList(A) = (CoefA(A) * ET ^ 3 + CoefB(A) * ET ^ 2 + CoefC(A) * ET + CoefD(A)) * AG / Rev
-                ' J = Va/(n·D), with AG converted to m/s and Rev converted to rev/s.
-                J = FOC.MFact * AG / (Rev * DpList(A) / 60)
+                ' Each area ratio has its own cubic in SqrtBp, scaled by VaKnot/Rev, to give a diameter.
+                DpList(A) = (CoefA(A) * SqrtBp ^ 3 + CoefB(A) * SqrtBp ^ 2 + CoefC(A) * SqrtBp + CoefD(A)) * VaKnot / Rev
+                ' J = Va/(n·D), with VaKnot converted to m/s and Rev converted to rev/s.
+                J = FOC.MFact * VaKnot / (Rev * DpList(A) / 60)
                 ' The required torque coefficient scales as 1/(n³·D⁵), like Kq itself.
                 KQReq = 0.7355 * BHP * Eta_T / (6.4402649407 * (Rev / 60) ^ 3 * DpList(A) ^ 5)
                 PdList(A) = 0.4
@@ -162,9 +162,9 @@ Public Class Powering
 
                 ' This is the section speed at 0.7R: 0.7·π·n·D. For example, 120 rpm and D = 4 m
                 ' give 0.7·π·2·4 = 17.6 m/s.
-                TipSpeed = 0.7 * FOC.Pi * (Rev / 60) * 0.5 * DpList(A) * 2
+                SectionSpeed = 0.7 * FOC.Pi * (Rev / 60) * 0.5 * DpList(A) * 2
 
-                VelSq = 52.25 * ((FOC.MFact * AG) ^ 2 + TipSpeed ^ 2)
+                DynPress = 52.25 * ((FOC.MFact * VaKnot) ^ 2 + SectionSpeed ^ 2)
 
                 ' Immersion is measured to the shaft centre, taken as the draught less half the
                 ' diameter and a further 0.1.
@@ -173,13 +173,13 @@ Public Class Powering
                 ShaftHead = DM - PropRadius
 
                 ' The cavitation number is rounded to 4 decimals before it goes into the TauC fit.
-                Cavi = Format((10100 + 1025# * ShaftHead) / VelSq, "0.0000")
+                Cavi = Format((10100 + 1025# * ShaftHead) / DynPress, "0.0000")
 
                 TauC = 0.0065 * Cavi ^ 3 - 0.1901 * Cavi ^ 2 + 0.4001 * Cavi + 0.0295
 
                 ' This is the expanded area ratio that the thrust load at this diameter needs,
                 ' given the allowed TauC and the P/D correction 1.067 − 0.229·P/D.
-                AEAList(A) = (75 * BHP * Eta_T * EtaOList(A) * Eta_R / (FOC.MFact * AG)) / (VelSq * TauC * (FOC.Pi * DpList(A) ^ 2 / 4) * (1.067 - 0.229 * PdList(A)))
+                AEAList(A) = (75 * BHP * Eta_T * EtaOList(A) * Eta_R / (FOC.MFact * VaKnot)) / (DynPress * TauC * (FOC.Pi * DpList(A) ^ 2 / 4) * (1.067 - 0.229 * PdList(A)))
 
             Next A
 
@@ -309,7 +309,7 @@ Public Class Powering
             Eta_R = obj.Eta_R(CB, CP, LCB, BM, DM, Pd, Fn)
 
             ' Eta_H is Thd divided by the same wake product used for the advance speed.
-            Eta_H = Thd / BHPA
+            Eta_H = Thd / Ws
 
             Eta_D = Eta_H * Eta_O * Eta_T * Eta_R
 
@@ -318,7 +318,7 @@ Public Class Powering
             EhpCoef = Ehp / VsMS ^ 3
             Vs = (0.7355 * BHP * Eta_D / EhpCoef) ^ (1 / 3) / FOC.MFact
 
-            If Abs(Vs - VsKnot) <= 0.01 Then GoTo FFF1
+            If Abs(Vs - VsKnot) <= 0.01 Then GoTo EndIteration
 
             ' The first pass jumps straight to the new speed. Later passes move only halfway,
             ' which damps oscillation between passes.
@@ -330,11 +330,11 @@ Public Class Powering
                 VsKnot = Vs + (VsKnot - Vs) * 0.5
             End If
 
-            If Zz = 30 Then GoTo FFF1
+            If Zz = 30 Then GoTo EndIteration
 
         Loop
 
-FFF1:
+EndIteration:
 
         ' Vs and Dp are rounded before use, so ADJ, the weight and the moment all come from the
         ' rounded values.
@@ -342,8 +342,8 @@ FFF1:
         Dp = Format(Dp, "0.00")
         Pd = Format(Pd, "0.0000")
         AE = Format(AE, "0.0000")
-        ' ADJ uses AG from the last pass and the rounded Dp.
-        ADJ = Format(FOC.MFact * AG / (Rev * Dp / 60), "0.0000")
+        ' ADJ uses VaKnot from the last pass and the rounded Dp.
+        ADJ = Format(FOC.MFact * VaKnot / (Rev * Dp / 60), "0.0000")
 
         obj = New Prop_Weight_Moment
         PWeight = Format(obj.PropWeight(Dp, AE), "0")
@@ -474,19 +474,19 @@ FFF1:
     ''' Open_KtKq tabulates the open-water curves for the current AE, Pd and Z.
     ''' </summary>
     Public Sub Open_KtKq()
-        Dim Kt, Kq As Single
-        Dim Kt_KqList, EtaO_List As Single
-        ' Here Kt holds the advance coefficient, from 0 to 1.00 in steps of 0.01. It is passed as
+        Dim J, Kq As Single
+        Dim Kt, EtaO As Single
+        ' Here J holds the advance coefficient, from 0 to 1.00 in steps of 0.01. It is passed as
         ' the first argument to Kq, Kt and Etao.
         For i As Integer = 0 To 100 Step 1
-            Kt = 0.01 * i
+            J = 0.01 * i
             obj = New KtKq
-            Kq = obj.Kq(Kt, FOC.Ship_Dimensions.AE, FOC.Ship_Dimensions.Pd, FOC.Ship_Dimensions.Z)
-            Kt_KqList = obj.Kt(Kt, FOC.Ship_Dimensions.AE, FOC.Ship_Dimensions.Pd, FOC.Ship_Dimensions.Z)
-            EtaO_List = obj.Etao(Kt, Kt_KqList, Kq)
+            Kq = obj.Kq(J, FOC.Ship_Dimensions.AE, FOC.Ship_Dimensions.Pd, FOC.Ship_Dimensions.Z)
+            Kt = obj.Kt(J, FOC.Ship_Dimensions.AE, FOC.Ship_Dimensions.Pd, FOC.Ship_Dimensions.Z)
+            EtaO = obj.Etao(J, Kt, Kq)
             ' The table ends before the first point where thrust or torque turns negative.
-            If Kq < 0 Or Kt_KqList < 0 Then Exit For
-            KtKq_Data(Ship_Powering.Propeller_Performance, Kt, Kt_KqList, Kq, EtaO_List)
+            If Kq < 0 Or Kt < 0 Then Exit For
+            KtKq_Data(Ship_Powering.Propeller_Performance, J, Kt, Kq, EtaO)
         Next i
     End Sub
 
