@@ -93,7 +93,7 @@ Public Class Pod
     Public Sub R_Pod(ByVal Skala, ByVal Dp, ByVal Vaw, ByVal Chord_Strut, ByVal Thick_Strut, ByVal Span_Strut, ByVal Area_Strut, ByVal Chord_Pod, _
                  ByVal Span_Pod, ByVal Area_Pod, ByVal Chord_Fin, ByVal Span_Fin, ByVal Area_Fin, ByRef RPod, ByRef Rstrut, ByRef Rfin, ByRef Rintm, ByRef RWhirm, ByRef Rtotalm)
 
-        Dim k, Rn, Ker, IntF, Kw, ReStrut, Re, Fn, lS, Fc, RnI, A, C1, AA, Va, Cfric As Single
+        Dim k, Rn, Ker, IntF, Kw, ReStrut, Cd, Fout, lS, Fslip, RnI, A, C1, AA, Va, Cfric As Single
 
         Dim Bp As Single = Span_Pod * Skala  'Pod Width
         Dim Lp As Single = Chord_Pod * Skala  'Pod Length
@@ -101,30 +101,30 @@ Public Class Pod
         Dim Ts As Single = Thick_Strut * Skala 'Strut thickness
         Dim Cs As Single = Chord_Strut * Skala 'Chord panjang Strut
 
-        Dim Cf As Single = Chord_Fin * Skala 'Chord length of Fin
+        Dim Cfin As Single = Chord_Fin * Skala 'Chord length of Fin
         Dim Hfin As Single = (Area_Fin * Skala) * 2 'Panjang Fin
 
-        Dim Bilge_R, offset, Bk As Single
-        offset = Dp * Skala
-        Bilge_R = 0.5
-        ' With Bilge_R = 0.5, Va = Vaw * sqrt(1.5) ≈ 1.2247 * Vaw.
-        Va = Vaw * ((1 + Bilge_R) ^ 0.5)
+        Dim CTh, Dprop, Bk As Single
+        Dprop = Dp * Skala
+        CTh = 0.5
+        ' With CTh = 0.5, Va = Vaw * sqrt(1.5) ≈ 1.2247 * Vaw.
+        Va = Vaw * ((1 + CTh) ^ 0.5)
         'Hole Bifield drag of frictional resistance due to the Bilge keels)
         k = 4 + 2 * (Ts / Cs) + 120 * (Ts / Cs) ^ 3
-        lS = (offset / 2 - Bp / 2) * Cs * 2 'strut wetted area
-        Bk = (Hs - offset / 2 - Bp / 2) * Cs * 2
+        lS = (Dprop / 2 - Bp / 2) * Cs * 2 'strut wetted area
+        Bk = (Hs - Dprop / 2 - Bp / 2) * Cs * 2
         ' The divisor acts as the kinematic viscosity in the Reynolds number V * L / nu.
         RnI = Va * Cs / FOC.Visc
         ' This is the ITTC-1957 friction line, 0.075 / (log10 Rn - 2)^2. An Rn of exactly 100
         ' divides by zero.
         Cfric = 0.075 / (Log(RnI) / Log(10) - 2) ^ 2
-        Re = Cfric * k
-        Fc = 500 * Va ^ 2 * lS * Re
+        Cd = Cfric * k
+        Fslip = 500 * Va ^ 2 * lS * Cd
         Rn = Vaw * Cs / FOC.Visc
         Cfric = 0.075 / (Log(Rn) / Log(10) - 2) ^ 2
-        Re = Cfric * k
-        Fn = 500.0 * Vaw ^ 2 * Bk * Re
-        Rstrut = (Fc + Fn) / 1000
+        Cd = Cfric * k
+        Fout = 500.0 * Vaw ^ 2 * Bk * Cd
+        Rstrut = (Fslip + Fout) / 1000
 
         'Hole Form drag of Streamlined body
         AA = 3 * (Lp / Bp) + 4.5 * (1 / (Lp / Bp)) ^ 0.5 + 21 * (1 / (Lp / Bp)) ^ 2
@@ -143,7 +143,7 @@ Public Class Pod
         'Holtrop's intermediate Rintm
         Rintm = (16.55 * (RPod + Rstrut)) / 1000 'end
         RWhirm = (14.655 * (RPod + Rstrut)) / 1000 'inner
-        Rn = Va * Cf / FOC.Visc
+        Rn = Va * Cfin / FOC.Visc
         Cfric = (0.075 / ((Log(Rn) / Log(10)) - 2) ^ 2)
         Rfin = ((500.0 * Cfric * Va ^ 2) * Area_Fin * Skala ^ 2) / 1000
         Rtotalm = RPod + Rstrut + RWhirm + Rintm + Rfin

@@ -100,19 +100,19 @@ Public Class Rudder
 
     End Sub
     Public Sub R_Rudder(ByVal Vaw, ByVal Area, ByVal Height, ByRef Rtotalm)
-        Dim Ds, D1 As Single
-        Dim Rey, Ct, Rts, Vj As Single
+        Dim Ds, CTh As Single
+        Dim Rey, Cf, Rts, Vj As Single
 
         ' Area over span gives the mean chord, used as the Reynolds length.
         Ds = FOC.Ship_Dimensions.R_Area / FOC.Ship_Dimensions.R_Span
-        D1 = 0.5
+        CTh = 0.5
 
-        ' With D1 = 0.5, Vj = Vaw × √1.5, so 10 becomes about 12.25.
-        Vj = Vaw * (1 + D1) ^ 0.5
+        ' With CTh = 0.5, Vj = Vaw × √1.5, so 10 becomes about 12.25.
+        Vj = Vaw * (1 + CTh) ^ 0.5
         Rey = (Vj * Ds / FOC.Visc)
         ' Friction line: 0.075 / (log10(Re) − 2)².
-        Ct = 0.075 / ((System.Math.Log(Rey) / System.Math.Log(10)) - 2) ^ 2
-        Rts = 500 * Ct * (Vj ^ 2) * FOC.Ship_Dimensions.R_Area
+        Cf = 0.075 / ((System.Math.Log(Rey) / System.Math.Log(10)) - 2) ^ 2
+        Rts = 500 * Cf * (Vj ^ 2) * FOC.Ship_Dimensions.R_Area
         Rtotalm = Rts / 1000
 
     End Sub
