@@ -368,7 +368,7 @@ EndIteration:
 
         ''0.1.Varibel
         Dim VM_knot As Integer
-        Dim VM_MS, Fn, Rn, DelCfs, Cfs, Cws, Cts, Rt_Prop, Rts, Ehps, DispTerm, CADME As Single
+        Dim VM_MS, Fn, Rn, DelCfs, Cfs, Cws, Cts, Rt_Rud, Rts, Ehps, DispTerm, CADME As Single
         Dim Wm, Ei, Td, Ws, Va, Thrust, KTJ2, Adj, Kt, KtJ2Calc, rpm As Single
         Dim Kq, Eta_O, Eta_R, Eta_H, Eta_D, Bhp As Single
         Dim i As Integer
@@ -403,9 +403,9 @@ EndIteration:
             Select Case Drive
                 Case "Rudder"
                     obj = New Rudder
-                    Call obj.R_Rudder(VM_MS, Area_Strut, Span_Strut, Rt_Prop)
+                    Call obj.R_Rudder(VM_MS, Area_Strut, Span_Strut, Rt_Rud)
                     obj = New RT
-                    Rts = obj.RT(Cts, VM_knot, WSurf, Rt_Prop)
+                    Rts = obj.RT(Cts, VM_knot, WSurf, Rt_Rud)
                 Case "Podded"
                     obj = New Pod
                     Call obj.R_Pod(1, Dp, VM_MS, Chord_Strut, Thick_Strut, Span_Strut, Area_Strut, Chord_Body, Span_Body, Area_Body, Chord_Fin, Span_Fin, Area_Fin, Rt_Body, Rt_Strut, Rt_Fin, Rt_Interaction, Rt_Whirling, Rt_Pod)
