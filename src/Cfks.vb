@@ -1,7 +1,7 @@
 Public Class Cfks
 
     Function Cfks(ByVal Rn, ByVal K_Form) As Single
-        Dim FK, X0, Ctfk, Xn1, Dif As Single
+        Dim fnx, X0, fdx, Xn1, Dif As Single
 
         Dim i As Integer
         i = 0
@@ -10,9 +10,9 @@ Public Class Cfks
         Do While Dif > 0.000000001
             ' Same Newton iteration as Cfk.Cfk, except Rn is passed in directly rather than computed
             ' from speed and length.
-            FK = (0.242 / X0 ^ 0.5) - System.Math.Log(X0 * Rn) / System.Math.Log(10)
-            Ctfk = (-0.121 * X0 ^ (-1.5) - 1 / System.Math.Log(10) / X0)
-            Xn1 = -FK / Ctfk + X0
+            fnx = (0.242 / X0 ^ 0.5) - System.Math.Log(X0 * Rn) / System.Math.Log(10)
+            fdx = (-0.121 * X0 ^ (-1.5) - 1 / System.Math.Log(10) / X0)
+            Xn1 = -fnx / fdx + X0
             Dif = System.Math.Abs(Xn1 - X0)
             X0 = Xn1
             i = i + 1
