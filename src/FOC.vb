@@ -57,7 +57,7 @@ Module FOC
     Public X_Mesh As Integer
     Public Y_Mesh As Integer
     Public Pos As PositionCoord
-    Public POST_PTOCESSOR As POST_PROCESS
+    Public POST_PROCESSOR As POST_PROCESS
     Public CFD As CFD_Panel
     Public ANIMA As ANIMATION
     ''' <summary>
