@@ -14,10 +14,10 @@ Public Class Offset_Data
     ''' If the file does not exist, nothing changes: the text box and the ship data keep their
     ''' previous contents.
     ''' </summary>
-    Public Sub Read_Dimension_Data(ByVal ShipName As Object)
+    Public Sub Read_Dimension_Data(ByVal FilePath As Object)
 
         Dim Filename As String
-        Filename = CType(ShipName, String)
+        Filename = CType(FilePath, String)
 
         If System.IO.File.Exists(Filename) = True Then
             Dim objReader As New System.IO.StreamReader(Filename)
