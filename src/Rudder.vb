@@ -14,15 +14,15 @@ Public Class Rudder
 
         Dim XYsl, YYsl, ZYsl As Single
         Dim sl As Double = 0
-        Dim Area, Asl As Single
+        Dim YZsl, Asl As Single
         ' With fewer than two waterlines or columns, the loops don't run and the area is 0.
         For i = 1 To NWL - 1
             For j = 1 To NCl - 1
                 XYsl = 0.5 * (XHydro(i + 1, j + 1) + XHydro(i, j + 1)) - 0.5 * (XHydro(i + 1, j) + XHydro(i, j))
                 YYsl = YHydro(i + 1, j) - YHydro(i, j)
                 ZYsl = 0.5 * (ZHydro(i + 1, j) - ZHydro(i, j) + (ZHydro(i + 1, j + 1) - ZHydro(i, j + 1)))
-                Area = (ZYsl ^ 2 + YYsl ^ 2) ^ 0.5
-                sl = sl + System.Math.Abs(XYsl * Area)
+                YZsl = (ZYsl ^ 2 + YYsl ^ 2) ^ 0.5
+                sl = sl + System.Math.Abs(XYsl * YZsl)
             Next
         Next
         Wsurface = sl
