@@ -4,7 +4,7 @@ Imports System.Math
 Public Class Pod
     Dim obj As Object
     Dim RotPoint As TDPoint
-    Public Sub ReadData(Rudder, Pod, ByRef Chord_Strut, ByRef Thick_Struct, ByRef Span_Strut, ByRef Area_Strut, ByRef Chord_Pod, ByRef Span_Pod, ByRef Area_Pod)
+    Public Sub ReadData(Rudder, Pod, ByRef Chord_Strut, ByRef Thick_Strut, ByRef Span_Strut, ByRef Area_Strut, ByRef Chord_Pod, ByRef Span_Pod, ByRef Area_Pod)
 
         Dim i As Integer, j As Integer
         Dim XP(3, Max(Rudder.Items.Count, Pod.Items.Count)) As Single
@@ -27,7 +27,7 @@ Public Class Pod
         Next k
         Chord_Strut = XP(j, 1) - XP(j, i)
         obj = New Math
-        Thick_Struct = 2 * obj.Max(Thick, i)
+        Thick_Strut = 2 * obj.Max(Thick, i)
         Span_Strut = YP(1, i) - YP(j, i)
         Area_Strut = Wsurface(j, i, XP, YP, ZP)
 

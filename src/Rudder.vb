@@ -27,7 +27,7 @@ Public Class Rudder
         Next
         Wsurface = sl
     End Function
-    Public Sub ReadData(ByVal Rudder, ByVal Pod, ByRef Chord_Strut, ByRef Thick_Struct, ByRef Span_Strut, ByRef Area_Strut, ByRef Chord_Pod, ByRef Span_Pod, ByRef Area_Pod)
+    Public Sub ReadData(ByVal Rudder, ByVal Pod, ByRef Chord_Strut, ByRef Thick_Strut, ByRef Span_Strut, ByRef Area_Strut, ByRef Chord_Pod, ByRef Span_Pod, ByRef Area_Pod)
 
         '======Define Variables
         Dim XHydroo(3, System.Math.Max(Rudder.Items.Count, Pod.Items.Count)) As Single
@@ -53,7 +53,7 @@ Public Class Rudder
 
         Chord_Strut = (XHydroo(WL, 1) - XHydroo(WL, Cl))
         obj = New Math
-        Thick_Struct = 2 * obj.Max(YCl, Cl)
+        Thick_Strut = 2 * obj.Max(YCl, Cl)
         Span_Strut = (ZHydroo(1, Cl) - ZHydroo(WL, Cl))
         Area_Strut = Wsurface(WL, Cl, XHydroo, ZHydroo, YHydroo)
 
