@@ -38,8 +38,8 @@ Public Class Powering
         ''0.1.VARIABEL
         Dim CoefA(4), CoefB(4), CoefC(4), CoefD(4), AEList(4), DpList(4), PdList(4), AEAList(4), KtList(4), EtaOList(4) As Single
         Dim VsKnot, VsMS, Fn, Rn, Cts, Rts, Ehp, EhpCoef As Single
-        Dim ET, BHPA, AG, J, KQReq, KqCalc As Single
-        Dim TipSpeed, VelSq, PropRadius, ShaftHead, TauC, Eta_D As Single
+        Dim SqrtBp, Ws, VaKnot, J, KQReq, KqCalc As Single
+        Dim SectionSpeed, DynPress, PropRadius, ShaftHead, TauC, Eta_D As Single
         Dim Zz, A As Integer
 
         ''0.2.Koefisien Bentuk
@@ -57,7 +57,7 @@ Public Class Powering
         End If
 
         ''0.3.VmTPAworking
-        VsKnot = ((-0.4 * CB * BM / LPP) + 0.2) * (LWL * 9.8067) ^ 0.5 / 0.51444
+        VsKnot = ((-0.4 * CB * BM / LPP) + 0.2) * (LWL * FOC.Gravitacy) ^ 0.5 / FOC.MFact
 
         ''0.4.Daya Efektif
         Dp = 3.75 * ((BHP * Eta_T / VsKnot) / (Rev / 10.0) ^ 2) ^ 0.25
@@ -68,9 +68,9 @@ Public Class Powering
         Do
             Zz = Zz + 1
             ''1.1.1.Variabel Perhitungan 
-            VsMS = VsKnot * 0.51444
-            Fn = VsMS / (LWL * 9.8067) ^ 0.5
-            Rn = VsMS * LWL / 1.13902E-06
+            VsMS = VsKnot * FOC.MFact
+            Fn = VsMS / (LWL * FOC.Gravitacy) ^ 0.5
+            Rn = VsMS * LWL / FOC.Visc
 
             obj = New Cfks
             Cf = obj.Cfks(Rn, KForm)
@@ -124,18 +124,18 @@ Public Class Powering
                 AEList(4) = 0.8
             End If
 
-            ' BHPA is the wake product that turns ship speed into advance speed. AG is the advance
+            ' Ws is the wake product that turns ship speed into advance speed. VaKnot is the advance
             ' speed in knots.
-            BHPA = Wm * Ei
-            AG = VsKnot * BHPA
-            ET = (Rev * (BHP * Eta_T) ^ 0.5 / AG ^ 2.5) ^ 0.5
+            Ws = Wm * Ei
+            VaKnot = VsKnot * Ws
+            SqrtBp = (Rev * (BHP * Eta_T) ^ 0.5 / VaKnot ^ 2.5) ^ 0.5
 
             For A = 1 To 4 Step 1
 
-                ' Each area ratio has its own cubic in ET, scaled by AG/Rev, to give a diameter.
-                DpList(A) = (CoefA(A) * ET ^ 3 + CoefB(A) * ET ^ 2 + CoefC(A) * ET + CoefD(A)) * AG / Rev
-                ' J = Va/(n·D), with AG converted to m/s and Rev converted to rev/s.
-                J = 0.51444 * AG / (Rev * DpList(A) / 60)
+                ' Each area ratio has its own cubic in SqrtBp, scaled by VaKnot/Rev, to give a diameter.
+                DpList(A) = (CoefA(A) * SqrtBp ^ 3 + CoefB(A) * SqrtBp ^ 2 + CoefC(A) * SqrtBp + CoefD(A)) * VaKnot / Rev
+                ' J = Va/(n·D), with VaKnot converted to m/s and Rev converted to rev/s.
+                J = FOC.MFact * VaKnot / (Rev * DpList(A) / 60)
                 ' The required torque coefficient scales as 1/(n³·D⁵), like Kq itself.
                 KQReq = 0.7355 * BHP * Eta_T / (6.4402649407 * (Rev / 60) ^ 3 * DpList(A) ^ 5)
                 PdList(A) = 0.4
@@ -162,9 +162,9 @@ Public Class Powering
 
                 ' This is the section speed at 0.7R: 0.7·π·n·D. For example, 120 rpm and D = 4 m
                 ' give 0.7·π·2·4 = 17.6 m/s.
-                TipSpeed = 0.7 * 3.141592654 * (Rev / 60) * 0.5 * DpList(A) * 2
+                SectionSpeed = 0.7 * FOC.Pi * (Rev / 60) * 0.5 * DpList(A) * 2
 
-                VelSq = 52.25 * ((0.51444 * AG) ^ 2 + TipSpeed ^ 2)
+                DynPress = 52.25 * ((FOC.MFact * VaKnot) ^ 2 + SectionSpeed ^ 2)
 
                 ' Immersion is measured to the shaft centre, taken as the draught less half the
                 ' diameter and a further 0.1.
@@ -173,13 +173,13 @@ Public Class Powering
                 ShaftHead = DM - PropRadius
 
                 ' The cavitation number is rounded to 4 decimals before it goes into the TauC fit.
-                Cavi = Format((10100 + 1025# * ShaftHead) / VelSq, "0.0000")
+                Cavi = Format((10100 + 1025# * ShaftHead) / DynPress, "0.0000")
 
                 TauC = 0.0065 * Cavi ^ 3 - 0.1901 * Cavi ^ 2 + 0.4001 * Cavi + 0.0295
 
                 ' This is the expanded area ratio that the thrust load at this diameter needs,
                 ' given the allowed TauC and the P/D correction 1.067 − 0.229·P/D.
-                AEAList(A) = (75 * BHP * Eta_T * EtaOList(A) * Eta_R / (0.51444 * AG)) / (VelSq * TauC * (3.141592654 * DpList(A) ^ 2 / 4) * (1.067 - 0.229 * PdList(A)))
+                AEAList(A) = (75 * BHP * Eta_T * EtaOList(A) * Eta_R / (FOC.MFact * VaKnot)) / (DynPress * TauC * (FOC.Pi * DpList(A) ^ 2 / 4) * (1.067 - 0.229 * PdList(A)))
 
             Next A
 
@@ -309,16 +309,16 @@ Public Class Powering
             Eta_R = obj.Eta_R(CB, CP, LCB, BM, DM, Pd, Fn)
 
             ' Eta_H is Thd divided by the same wake product used for the advance speed.
-            Eta_H = Thd / BHPA
+            Eta_H = Thd / Ws
 
             Eta_D = Eta_H * Eta_O * Eta_T * Eta_R
 
             ' EHP is taken to vary with V³, so the speed that absorbs the delivered power is the
             ' cube root of delivered power over EhpCoef.
             EhpCoef = Ehp / VsMS ^ 3
-            Vs = (0.7355 * BHP * Eta_D / EhpCoef) ^ (1 / 3) / 0.51444
+            Vs = (0.7355 * BHP * Eta_D / EhpCoef) ^ (1 / 3) / FOC.MFact
 
-            If Abs(Vs - VsKnot) <= 0.01 Then GoTo FFF1
+            If Abs(Vs - VsKnot) <= 0.01 Then GoTo EndIteration
 
             ' The first pass jumps straight to the new speed. Later passes move only halfway,
             ' which damps oscillation between passes.
@@ -330,11 +330,11 @@ Public Class Powering
                 VsKnot = Vs + (VsKnot - Vs) * 0.5
             End If
 
-            If Zz = 30 Then GoTo FFF1
+            If Zz = 30 Then GoTo EndIteration
 
         Loop
 
-FFF1:
+EndIteration:
 
         ' Vs and Dp are rounded before use, so ADJ, the weight and the moment all come from the
         ' rounded values.
@@ -342,8 +342,8 @@ FFF1:
         Dp = Format(Dp, "0.00")
         Pd = Format(Pd, "0.0000")
         AE = Format(AE, "0.0000")
-        ' ADJ uses AG from the last pass and the rounded Dp.
-        ADJ = Format(0.51444 * AG / (Rev * Dp / 60), "0.0000")
+        ' ADJ uses VaKnot from the last pass and the rounded Dp.
+        ADJ = Format(FOC.MFact * VaKnot / (Rev * Dp / 60), "0.0000")
 
         obj = New Prop_Weight_Moment
         PWeight = Format(obj.PropWeight(Dp, AE), "0")
@@ -368,7 +368,7 @@ FFF1:
 
         ''0.1.Varibel
         Dim VM_knot As Integer
-        Dim VM_MS, Fn, Rn, DelCfs, Cfs, Cws, Cts, Rt_Prop, Rts, Ehps, DispTerm, CADME As Single
+        Dim VM_MS, Fn, Rn, DelCfs, Cfs, Cws, Cts, Rt_Rud, Rts, Ehps, DispTerm, CADME As Single
         Dim Wm, Ei, Td, Ws, Va, Thrust, KTJ2, Adj, Kt, KtJ2Calc, rpm As Single
         Dim Kq, Eta_O, Eta_R, Eta_H, Eta_D, Bhp As Single
         Dim i As Integer
@@ -381,11 +381,11 @@ FFF1:
             ' CInt rounds each row speed to a whole knot. For example, an MCR speed of 14.6 gives
             ' 12 kn on the first row.
             VM_knot = CInt(i - 3 + CDbl(Ship_Powering.TxtVMCR.Text))
-            VM_MS = VM_knot * 0.51444
+            VM_MS = VM_knot * FOC.MFact
 
-            Fn = VM_MS / (FOC.Ship_Dimensions.LWL * 9.8067) ^ 0.5
+            Fn = VM_MS / (FOC.Ship_Dimensions.LWL * FOC.Gravitacy) ^ 0.5
 
-            Rn = VM_MS * FOC.Ship_Dimensions.LWL / 1.13902E-06
+            Rn = VM_MS * FOC.Ship_Dimensions.LWL / FOC.Visc
 
             obj = New DelCf
             DelCfs = obj.DelCf(FOC.Ship_Dimensions.LWL)
@@ -403,9 +403,9 @@ FFF1:
             Select Case Drive
                 Case "Rudder"
                     obj = New Rudder
-                    Call obj.R_Rudder(VM_MS, Area_Strut, Span_Strut, Rt_Prop)
+                    Call obj.R_Rudder(VM_MS, Area_Strut, Span_Strut, Rt_Rud)
                     obj = New RT
-                    Rts = obj.RT(Cts, VM_knot, WSurf, Rt_Prop)
+                    Rts = obj.RT(Cts, VM_knot, WSurf, Rt_Rud)
                 Case "Podded"
                     obj = New Pod
                     Call obj.R_Pod(1, Dp, VM_MS, Chord_Strut, Thick_Strut, Span_Strut, Area_Strut, Chord_Body, Span_Body, Area_Body, Chord_Fin, Span_Fin, Area_Fin, Rt_Body, Rt_Strut, Rt_Fin, Rt_Interaction, Rt_Whirling, Rt_Pod)
@@ -418,7 +418,7 @@ FFF1:
 
             DispTerm = (1.025 * FOC.Ship_Dimensions.DISV) ^ (2 / 3)
             ' CADME = V³·Δ^(2/3)/EHP, with displacement taken as DISV·1.025.
-            CADME = (VM_knot * 0.51444) ^ 3 * DispTerm / Ehps
+            CADME = (VM_knot * FOC.MFact) ^ 3 * DispTerm / Ehps
 
             obj = New Wake
             Wm = obj.Wm(FOC.Ship_Dimensions.Beam, FOC.Ship_Dimensions.Dm, FOC.Ship_Dimensions.WSurf, FOC.Ship_Dimensions.LWL, FOC.Ship_Dimensions.CB, FOC.Ship_Dimensions.CP, FOC.Ship_Dimensions.LCB, Fn, FOC.Ship_Dimensions.Dp)
@@ -430,11 +430,11 @@ FFF1:
 
             Ws = Wm * Ei
 
-            Va = VM_knot * 0.51444 * Ws
+            Va = VM_knot * FOC.MFact * Ws
 
             Thrust = Rts / Td
 
-            KTJ2 = Thrust * 1000 / (1025 * Va ^ 2 * FOC.Ship_Dimensions.Dp ^ 2)
+            KTJ2 = Thrust * 1000 / (FOC.RhoSea * Va ^ 2 * FOC.Ship_Dimensions.Dp ^ 2)
 
             ' J starts at 0.1 and rises by 0.001 steps. It stops at the first J where Kt/J² falls
             ' more than 0.005 below the required KT/J².
@@ -466,7 +466,7 @@ FFF1:
             Eta_D = Eta_H * Eta_O * FOC.Ship_Dimensions.Eta_T * Eta_R
             Bhp = Ehps / Eta_D
 
-            Powering_Result(Ship_Powering.PoweringView, VM_knot, VM_knot * 0.51444, Fn, Rn, Cfs, Cws, Cts, Rts, Ehps, CADME, Td, Wm, Ei, Ws, Va, Adj, KTJ2, Kt, Kq, Eta_O, Eta_R, Eta_H, Eta_D, rpm, Bhp)
+            Powering_Result(Ship_Powering.PoweringView, VM_knot, VM_knot * FOC.MFact, Fn, Rn, Cfs, Cws, Cts, Rts, Ehps, CADME, Td, Wm, Ei, Ws, Va, Adj, KTJ2, Kt, Kq, Eta_O, Eta_R, Eta_H, Eta_D, rpm, Bhp)
         Next i
     End Sub
 
@@ -474,19 +474,19 @@ FFF1:
     ''' Open_KtKq tabulates the open-water curves for the current AE, Pd and Z.
     ''' </summary>
     Public Sub Open_KtKq()
-        Dim Kt, Kq As Single
-        Dim Kt_KqList, EtaO_List As Single
-        ' Here Kt holds the advance coefficient, from 0 to 1.00 in steps of 0.01. It is passed as
+        Dim J, Kq As Single
+        Dim Kt, EtaO As Single
+        ' Here J holds the advance coefficient, from 0 to 1.00 in steps of 0.01. It is passed as
         ' the first argument to Kq, Kt and Etao.
         For i As Integer = 0 To 100 Step 1
-            Kt = 0.01 * i
+            J = 0.01 * i
             obj = New KtKq
-            Kq = obj.Kq(Kt, FOC.Ship_Dimensions.AE, FOC.Ship_Dimensions.Pd, FOC.Ship_Dimensions.Z)
-            Kt_KqList = obj.Kt(Kt, FOC.Ship_Dimensions.AE, FOC.Ship_Dimensions.Pd, FOC.Ship_Dimensions.Z)
-            EtaO_List = obj.Etao(Kt, Kt_KqList, Kq)
+            Kq = obj.Kq(J, FOC.Ship_Dimensions.AE, FOC.Ship_Dimensions.Pd, FOC.Ship_Dimensions.Z)
+            Kt = obj.Kt(J, FOC.Ship_Dimensions.AE, FOC.Ship_Dimensions.Pd, FOC.Ship_Dimensions.Z)
+            EtaO = obj.Etao(J, Kt, Kq)
             ' The table ends before the first point where thrust or torque turns negative.
-            If Kq < 0 Or Kt_KqList < 0 Then Exit For
-            KtKq_Data(Ship_Powering.Propeller_Performance, Kt, Kt_KqList, Kq, EtaO_List)
+            If Kq < 0 Or Kt < 0 Then Exit For
+            KtKq_Data(Ship_Powering.Propeller_Performance, J, Kt, Kq, EtaO)
         Next i
     End Sub
 

@@ -14,20 +14,20 @@ Public Class Rudder
 
         Dim XYsl, YYsl, ZYsl As Single
         Dim sl As Double = 0
-        Dim Area, Asl As Single
+        Dim YZsl, Asl As Single
         ' With fewer than two waterlines or columns, the loops don't run and the area is 0.
         For i = 1 To NWL - 1
             For j = 1 To NCl - 1
                 XYsl = 0.5 * (XHydro(i + 1, j + 1) + XHydro(i, j + 1)) - 0.5 * (XHydro(i + 1, j) + XHydro(i, j))
                 YYsl = YHydro(i + 1, j) - YHydro(i, j)
                 ZYsl = 0.5 * (ZHydro(i + 1, j) - ZHydro(i, j) + (ZHydro(i + 1, j + 1) - ZHydro(i, j + 1)))
-                Area = (ZYsl ^ 2 + YYsl ^ 2) ^ 0.5
-                sl = sl + System.Math.Abs(XYsl * Area)
+                YZsl = (ZYsl ^ 2 + YYsl ^ 2) ^ 0.5
+                sl = sl + System.Math.Abs(XYsl * YZsl)
             Next
         Next
         Wsurface = sl
     End Function
-    Public Sub ReadData(ByVal Rudder, ByVal Pod, ByRef Chord_Strut, ByRef Thick_Struct, ByRef Span_Strut, ByRef Area_Strut, ByRef Chord_Pod, ByRef Span_Pod, ByRef Area_Pod)
+    Public Sub ReadData(ByVal Rudder, ByVal Pod, ByRef Chord_Strut, ByRef Thick_Strut, ByRef Span_Strut, ByRef Area_Strut, ByRef Chord_Pod, ByRef Span_Pod, ByRef Area_Pod)
 
         '======Define Variables
         Dim XHydroo(3, System.Math.Max(Rudder.Items.Count, Pod.Items.Count)) As Single
@@ -53,7 +53,7 @@ Public Class Rudder
 
         Chord_Strut = (XHydroo(WL, 1) - XHydroo(WL, Cl))
         obj = New Math
-        Thick_Struct = 2 * obj.Max(YCl, Cl)
+        Thick_Strut = 2 * obj.Max(YCl, Cl)
         Span_Strut = (ZHydroo(1, Cl) - ZHydroo(WL, Cl))
         Area_Strut = Wsurface(WL, Cl, XHydroo, ZHydroo, YHydroo)
 
@@ -74,7 +74,7 @@ Public Class Rudder
 
                 ' Rotation angle steps by 360/WL degrees, so WL = 3 gives copies at 0°, 120° and
                 ' 240°.
-                Rad = ((i - 1) * (360 / (WL)) * 3.141592654 / 180)
+                Rad = ((i - 1) * (360 / (WL)) * FOC.Pi / 180)
                 RadY = 0
                 RadZ = 0
 
@@ -100,19 +100,19 @@ Public Class Rudder
 
     End Sub
     Public Sub R_Rudder(ByVal Vaw, ByVal Area, ByVal Height, ByRef Rtotalm)
-        Dim Ds, D1 As Single
-        Dim Rey, Ct, Rts, Vj As Single
+        Dim Ds, CTh As Single
+        Dim Rey, Cf, Rts, Vj As Single
 
         ' Area over span gives the mean chord, used as the Reynolds length.
         Ds = FOC.Ship_Dimensions.R_Area / FOC.Ship_Dimensions.R_Span
-        D1 = 0.5
+        CTh = 0.5
 
-        ' With D1 = 0.5, Vj = Vaw × √1.5, so 10 becomes about 12.25.
-        Vj = Vaw * (1 + D1) ^ 0.5
-        Rey = (Vj * Ds / 1.13902E-06)
+        ' With CTh = 0.5, Vj = Vaw × √1.5, so 10 becomes about 12.25.
+        Vj = Vaw * (1 + CTh) ^ 0.5
+        Rey = (Vj * Ds / FOC.Visc)
         ' Friction line: 0.075 / (log10(Re) − 2)².
-        Ct = 0.075 / ((System.Math.Log(Rey) / System.Math.Log(10)) - 2) ^ 2
-        Rts = 500 * Ct * (Vj ^ 2) * FOC.Ship_Dimensions.R_Area
+        Cf = 0.075 / ((System.Math.Log(Rey) / System.Math.Log(10)) - 2) ^ 2
+        Rts = 500 * Cf * (Vj ^ 2) * FOC.Ship_Dimensions.R_Area
         Rtotalm = Rts / 1000
 
     End Sub
