@@ -7,14 +7,14 @@ Partial Public Class Prop_Design
     ''' throws. Index 0 in either dimension is never written and keeps whatever the caller put
     ''' there; entries 1 to 12 by 1 to 13 are overwritten with Double values.
     ''' </summary>
-    Sub Kapplan(ByRef Cx As Object, ByRef Co As Object, ByRef Cu As Object)
+    Sub Kaplan(ByRef Cx As Object, ByRef Co As Object, ByRef Cu As Object)
 
         'Set arrays for Kaplan charts
 
         '3.1 with an expended blade area ratio
         '1.b
 
-        'Koaplan Cx table
+        'Kaplan Cx table
         Cx(1, 1) = 0.0
         ' Second index 1 is all zeros and index 13 all ones, and every value rises with the first
         ' index as well as with the second.
@@ -189,7 +189,7 @@ Partial Public Class Prop_Design
         Cx(11, 13) = 1.0
         Cx(12, 13) = 1.0
 
-        'Koaplan Co table
+        'Kaplan Co table
         Co(1, 1) = 0.23
         ' First indices 1 and 2 hold equal values in every Co and Cu column, though not in Cx.
         Co(2, 1) = 0.23
@@ -366,7 +366,7 @@ Partial Public Class Prop_Design
         Co(11, 13) = 0.0
         Co(12, 13) = 0.0
 
-        'Koaplan Cu table
+        'Kaplan Cu table
         Cu(1, 1) = 0.23
         ' Second indices 1 and 13 of Cu repeat the matching Co columns value for value.
         Cu(2, 1) = 0.23

@@ -54,7 +54,7 @@ Partial Public Class Prop_Design
                 Cpo(i) = (-0.2992 * FOC.Prop.r_R(i) ^ 3 + 0.3161 * FOC.Prop.r_R(i) ^ 2 + 0.2363 * FOC.Prop.r_R(i) + 0.3114)
                 f_r(i) = 1 : Camb_r(i) = 0
             Next i
-            Call Kapplan(SectionData, s_thick, Camb_Dist)
+            Call Kaplan(SectionData, s_thick, Camb_Dist)
             Call Design(Dprop, PD, AE, Aeo, IZ, FOC.Prop.NR, FOC.Prop.NC, cdo, Cpo, f_r, Camb_r, SectionData, s_thick, Camb_Dist, Tipe, Np, AdjE, KTE, KQE, Eta)
         End If
 
