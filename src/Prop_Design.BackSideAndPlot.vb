@@ -5,9 +5,9 @@ Partial Public Class Prop_Design
     ''' shaded; N offsets the Y view angle.
     ''' </summary>
     Private Sub Back_Side(ByVal g, ByVal p, ByVal Collormax, ByVal Collormin, ByVal No_Section, ByVal No_Lines, ByVal No_Point, ByVal XRotate, ByVal YRotate, ByVal ZRotate, ByVal XYZskala, ByVal GridZoom, ByVal CheckSurface, ByVal N)
-        XRotate = (XRotate * 3.141592654) / 180
-        YRotate = ((YRotate - N) * 3.141592654) / 180
-        ZRotate = (ZRotate * 3.141592654) / 180
+        XRotate = (XRotate * Pi) / 180
+        YRotate = ((YRotate - N) * Pi) / 180
+        ZRotate = (ZRotate * Pi) / 180
 
         ' Radius and chord indices start at 1 and the blade index at 0, so every dimension is one
         ' larger than used.
@@ -17,7 +17,7 @@ Partial Public Class Prop_Design
         For i = 0 To Ship_Dimensions.Z - 1
             Dim alpha As Single
             ' Blade i sits at 360/Z*i degrees; with Z = 4 that gives 0, 90, 180 and 270.
-            alpha = (360 / Ship_Dimensions.Z) * i * 3.141592654 / 180
+            alpha = (360 / Ship_Dimensions.Z) * i * Pi / 180
             For R = 1 To Prop.NR
                 For CR = 1 To Prop.NC
                     Dim k As Single
@@ -25,7 +25,7 @@ Partial Public Class Prop_Design
                     kG = Prop.GlLe(R)
                     ' Chord offset from the generator line, scaled by the cosine of the pitch
                     ' angle; rad(R) must be nonzero for the Atan below.
-                    kOS = System.Math.Cos(Prop.PAngle(R) * 3.141592654 / 180) * (kG - Prop.Xo(R, CR))
+                    kOS = System.Math.Cos(Prop.PAngle(R) * Pi / 180) * (kG - Prop.Xo(R, CR))
                     Arcsin_K = System.Math.Atan(kOS / Prop.rad(R))
                     kYB = System.Math.Cos(Arcsin_K)
                     kZB = System.Math.Sin(Arcsin_K)
@@ -95,9 +95,9 @@ Partial Public Class Prop_Design
         Pen.Dispose()
     End Sub
     Public Sub Plot_Propeller(ByVal g, ByVal p, ByVal Collormax, ByVal Collormin, ByVal IZ, ByVal XRotate, ByVal YRotate, ByVal ZRotate)
-        XRotate = (XRotate * 3.141592654) / 180
-        YRotate = (YRotate * 3.141592654) / 180
-        ZRotate = (ZRotate * 3.141592654) / 180
+        XRotate = (XRotate * Pi) / 180
+        YRotate = (YRotate * Pi) / 180
+        ZRotate = (ZRotate * Pi) / 180
         Dim X(IZ, Prop.NR, Prop.NC), Y(IZ, Prop.NR, Prop.NC), Z(IZ, Prop.NR, Prop.NC) As Single
         ' ReDim without Preserve discards earlier blade angles.
         ReDim Prop.BldAng(IZ)
@@ -110,7 +110,7 @@ Partial Public Class Prop_Design
                     ' Geometry is held in millimetres and converted here to metres.
                     kG = Prop.GlLe(R) / 1000
                     kPA = Prop.PAngle(R)
-                    kCosPA = System.Math.Cos(kPA * 3.141592654 / 180)
+                    kCosPA = System.Math.Cos(kPA * Pi / 180)
                     kRad = Prop.rad(R) / 1000
                     kOS = kCosPA * (kG - (Prop.Xo(R, CR) / 1000))
                     Arcsin_K = System.Math.Atan(kOS / kRad)

@@ -64,14 +64,14 @@ Partial Public Class Prop_Design
                 FOC.Prop.Thick(I) = Dprop * (0.0619 * FOC.Prop.r_R(I) ^ 3 - 0.0881 * FOC.Prop.r_R(I) ^ 2 - 0.0152 * FOC.Prop.r_R(I) + 0.0462)
             End If
 
-            FOC.Prop.PAngle(I) = Math.Atan(FOC.Prop.Pitch(I) / (3.141592654 * FOC.Prop.r_R(I))) * 180.0# / 3.141592654
+            FOC.Prop.PAngle(I) = Math.Atan(FOC.Prop.Pitch(I) / (FOC.Pi * FOC.Prop.r_R(I))) * 180.0# / FOC.Pi
             ' This is the leading-edge offset less half the chord, which is the midchord position.
             FOC.Prop.Skew(I) = FOC.Prop.GlLe(I) - FOC.Prop.Chord(I) / 2.0#
             OFS.AppendLine(Format(FOC.Prop.rad(I), "0.000") + "                  ! Radius at r/R :  " + Format(FOC.Prop.r_R(I), "0.000") + "")
             OFS.AppendLine("---------------------------------------------")
             OFS.AppendLine(" No         Chord             (Face)                (Back) ")
 
-            FOC.Prop.Rake(I) = Math.Tan(Deg * 3.141592654 / 180.0#) * FOC.Prop.rad(I)
+            FOC.Prop.Rake(I) = Math.Tan(Deg * FOC.Pi / 180.0#) * FOC.Prop.rad(I)
 
             ' Both maxima start at 0, so a section lying wholly below zero reports 0, not a
             ' negative value.
@@ -109,14 +109,14 @@ Partial Public Class Prop_Design
         bf = 0.05 * bd
         Ttb = (2.26 * AE) / IZ
         CVolume = (0.15 * (bf + DD) / bf) - 0.089
-        bar = 0.09924459999999999 * CVolume * 7650 * AE * bd ^ 5
+        bar = 0.09924459999999999 * CVolume * FOC.DenProp * AE * bd ^ 5
         be = 26.130094731153193 * bd ^ 5 * IZ * (PD ^ 1.445) * Ttb ^ 1.786
         BerP = bar + be
 
         Void_Sum = ((BerP / bar) - 1) * 100
 
         ' As with the weight, an existing nonzero moment is not overwritten.
-        If FOC.Prop.PMoment = 0 Then FOC.Prop.PMoment = BerP * 980.665 / 10000
+        If FOC.Prop.PMoment = 0 Then FOC.Prop.PMoment = BerP * FOC.Gravity / 10000
     End Sub
     Private Sub Propeller_Geometry(ByVal VView As Object, ByVal NR As Object)
 

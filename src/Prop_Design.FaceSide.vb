@@ -5,11 +5,11 @@ Imports System.Drawing
 Partial Public Class Prop_Design
 
     Private Sub Face_Side(ByVal g, ByVal p, ByVal Collormax, ByVal Collormin, ByVal No_Section, ByVal No_Lines, ByVal No_Point, ByVal XRotate, ByVal YRotate, ByVal ZRotate, ByVal XYZskala, ByVal GridZoom, ByVal CheckSurface, ByVal N)
-        XRotate = (XRotate * 3.141592654) / 180
+        XRotate = (XRotate * Pi) / 180
         ' N is taken off the Y view angle while it is still in degrees, before conversion to
         ' radians.
-        YRotate = ((YRotate - N) * 3.141592654) / 180
-        ZRotate = (ZRotate * 3.141592654) / 180
+        YRotate = ((YRotate - N) * Pi) / 180
+        ZRotate = (ZRotate * Pi) / 180
         Dim MX(Ship_Dimensions.Z, Prop.NR, Prop.NC) As Single
         Dim MY(Ship_Dimensions.Z, Prop.NR, Prop.NC) As Single
         Dim MZ(Ship_Dimensions.Z, Prop.NR, Prop.NC) As Single
@@ -19,14 +19,14 @@ Partial Public Class Prop_Design
         Dim penface As New Pen(Color.Yellow, 0.1)
 
         For I = 0 To Ship_Dimensions.Z - 1
-            Dim t As Single = (360 / Ship_Dimensions.Z * I * 3.141592654 / 180)
+            Dim t As Single = (360 / Ship_Dimensions.Z * I * Pi / 180)
 
             For i1 = 1 To Prop.NR
                 For j = 1 To Prop.NC
 
                     Dim ZK As Single = Prop.GlLe(i1)
                     Dim YK As Single
-                    Dim ZK1 As Single = (System.Math.Cos(Prop.PAngle(i1) * 3.141592654 / 180) * (ZK - Prop.Xo(i1, j)))
+                    Dim ZK1 As Single = (System.Math.Cos(Prop.PAngle(i1) * Pi / 180) * (ZK - Prop.Xo(i1, j)))
                     Dim ZNorm As Single = System.Math.Atan(ZK1 / Prop.rad(i1))
                     Dim CosZNorm As Single = System.Math.Cos(ZNorm)
                     Dim SinZNorm As Single = System.Math.Sin(ZNorm)
