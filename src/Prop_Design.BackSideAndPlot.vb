@@ -106,11 +106,10 @@ Partial Public Class Prop_Design
         For i = 1 To 1
             For R = 1 To Prop.NR
                 For CR = 1 To Prop.NC
-                    Dim Arcsin_K, kOS, kYB, kZB, kG, kPA, kCosPA, kRad As Single
+                    Dim Arcsin_K, kOS, kYB, kZB, kG, kCosPA, kRad As Single
                     ' Geometry is held in millimetres and converted here to metres.
                     kG = Prop.GlLe(R) / 1000
-                    kPA = Prop.PAngle(R)
-                    kCosPA = System.Math.Cos(kPA * Pi / 180)
+                    kCosPA = System.Math.Cos(Prop.PAngle(R) * Pi / 180)
                     kRad = Prop.rad(R) / 1000
                     kOS = kCosPA * (kG - (Prop.Xo(R, CR) / 1000))
                     Arcsin_K = System.Math.Atan(kOS / kRad)
