@@ -9,7 +9,7 @@ Partial Public Class Prop_Design
         Dim f_r(15), Camb_r(15) As Single
         Dim SectionData(15, 25), s_thick(15, 25), Camb_Dist(15, 25), POD(11, 8, 8), QOD(11, 8, 8), TIND(8) As Single
         Dim Np As Integer
-        Dim Aeo As Single
+        Dim RakeAngle As Single
 
         ' Diameter is scaled by 1000 before Design sees it, so 4.5 becomes 4500.
         Dprop = Dprop * 1000
@@ -22,7 +22,7 @@ Partial Public Class Prop_Design
         FOC.Prop.r_R(5) = 0.4 : FOC.Prop.r_R(6) = 0.5 : FOC.Prop.r_R(7) = 0.6 : FOC.Prop.r_R(8) = 0.7
         FOC.Prop.r_R(9) = 0.8 : FOC.Prop.r_R(10) = 0.9 : FOC.Prop.r_R(11) = 0.95 : FOC.Prop.r_R(12) = 1.0
 
-        Aeo = 5
+        RakeAngle = 5
 
         If Tipe = 1 Then
             Call Expdata(POD, QOD, TIND)
@@ -44,7 +44,7 @@ Partial Public Class Prop_Design
             ' When IZ is neither 4 nor 5, the section arrays stay zero and Design still runs.
             If IZ = 4 Then Call MAUCOEF4(SectionData, s_thick, Camb_Dist)
             If IZ = 5 Then Call MAUCOEF5(SectionData, s_thick, Camb_Dist)
-            Call Design(Dprop, PD, AE, Aeo, IZ, FOC.Prop.NR, FOC.Prop.NC, cdo, Cpo, f_r, Camb_r, SectionData, s_thick, Camb_Dist, Tipe, Np, AdjE, KTE, KQE, Eta)
+            Call Design(Dprop, PD, AE, RakeAngle, IZ, FOC.Prop.NR, FOC.Prop.NC, cdo, Cpo, f_r, Camb_r, SectionData, s_thick, Camb_Dist, Tipe, Np, AdjE, KTE, KQE, Eta)
         End If
 
         If Tipe = 2 Then
@@ -55,7 +55,7 @@ Partial Public Class Prop_Design
                 f_r(i) = 1 : Camb_r(i) = 0
             Next i
             Call Kaplan(SectionData, s_thick, Camb_Dist)
-            Call Design(Dprop, PD, AE, Aeo, IZ, FOC.Prop.NR, FOC.Prop.NC, cdo, Cpo, f_r, Camb_r, SectionData, s_thick, Camb_Dist, Tipe, Np, AdjE, KTE, KQE, Eta)
+            Call Design(Dprop, PD, AE, RakeAngle, IZ, FOC.Prop.NR, FOC.Prop.NC, cdo, Cpo, f_r, Camb_r, SectionData, s_thick, Camb_Dist, Tipe, Np, AdjE, KTE, KQE, Eta)
         End If
 
         ' Runs for any Tipe; when neither branch ran, NR keeps its earlier value.
