@@ -95,8 +95,8 @@ Partial Public Class Prop_Design
 
                         Dim Pointesf() As PointF = {p1, p2, p3, p4}
 
-                        Dim vColorgreen As Color = Color.FromArgb(CInt(ColorR(iL, j)), CInt(ColorG(iL, j)), CInt(ColorB(iL, j)))
-                        Dim brushFill As SolidBrush = New SolidBrush(vColorgreen)
+                        Dim panelColor As Color = Color.FromArgb(CInt(ColorR(iL, j)), CInt(ColorG(iL, j)), CInt(ColorB(iL, j)))
+                        Dim brushFill As SolidBrush = New SolidBrush(panelColor)
                         g.FillPolygon(brushFill, Pointesf)
                         brushFill.Dispose()
                     Next
