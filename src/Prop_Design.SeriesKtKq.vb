@@ -29,7 +29,7 @@ Partial Public Class Prop_Design
         Dim PT68 As Single = 0.18
         Dim NZP2 As Integer
         Dim MZ, NP1, NP2, II As Integer
-        Dim THICKP1, THICKP2, THICKP3 As Single
+        Dim PIT1, PIT2, PIT3 As Single
         Dim TC1, TC2, TC3, TC4, QTE1, QTE2, QTE3, QTE4 As Single
         Dim KTW1, KTW2, KTW3, KTW4, KQW1, KQW2, KQW3, KQW4 As Single
         'SET THE POWER COEFFICIENTS
@@ -57,9 +57,9 @@ L5:     MZ = 8
         NP2 = 7
         NP1 = 6
 L10:    'NP1,NP2,AND MZ ARE THE CORRECT COLUMN LOCATION
-        THICKP1 = PIT(NP1)
-        THICKP2 = PIT(NP2)
-        THICKP3 = PIT(MZ)
+        PIT1 = PIT(NP1)
+        PIT2 = PIT(NP2)
+        PIT3 = PIT(MZ)
         ' The row count grows with the chosen column: an MZ of 5 gives 9 rows, advance ratios 0 to
         ' 0.8.
         NN = MZ + 4
@@ -70,14 +70,14 @@ L10:    'NP1,NP2,AND MZ ARE THE CORRECT COLUMN LOCATION
 L20:    For II = 1 To NN
             ' Each area slot of this row is first interpolated to Pd. The area step below then
             ' combines three of these results.
-            Call PARA(THICKP1, THICKP2, THICKP3, T(II, NP1, 1), T(II, NP2, 1), T(II, MZ, 1), Pd, TC1, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, T(II, NP1, 2), T(II, NP2, 2), T(II, MZ, 2), Pd, TC2, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, T(II, NP1, 3), T(II, NP2, 3), T(II, MZ, 3), Pd, TC3, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, T(II, NP1, 4), T(II, NP2, 4), T(II, MZ, 4), Pd, TC4, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, q(II, NP1, 1), q(II, NP2, 1), q(II, MZ, 1), Pd, QTE1, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, q(II, NP1, 2), q(II, NP2, 2), q(II, MZ, 2), Pd, QTE2, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, q(II, NP1, 3), q(II, NP2, 3), q(II, MZ, 3), Pd, QTE3, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, q(II, NP1, 4), q(II, NP2, 4), q(II, MZ, 4), Pd, QTE4, 1)
+            Call PARA(PIT1, PIT2, PIT3, T(II, NP1, 1), T(II, NP2, 1), T(II, MZ, 1), Pd, TC1, 1)
+            Call PARA(PIT1, PIT2, PIT3, T(II, NP1, 2), T(II, NP2, 2), T(II, MZ, 2), Pd, TC2, 1)
+            Call PARA(PIT1, PIT2, PIT3, T(II, NP1, 3), T(II, NP2, 3), T(II, MZ, 3), Pd, TC3, 1)
+            Call PARA(PIT1, PIT2, PIT3, T(II, NP1, 4), T(II, NP2, 4), T(II, MZ, 4), Pd, TC4, 1)
+            Call PARA(PIT1, PIT2, PIT3, q(II, NP1, 1), q(II, NP2, 1), q(II, MZ, 1), Pd, QTE1, 1)
+            Call PARA(PIT1, PIT2, PIT3, q(II, NP1, 2), q(II, NP2, 2), q(II, MZ, 2), Pd, QTE2, 1)
+            Call PARA(PIT1, PIT2, PIT3, q(II, NP1, 3), q(II, NP2, 3), q(II, MZ, 3), Pd, QTE3, 1)
+            Call PARA(PIT1, PIT2, PIT3, q(II, NP1, 4), q(II, NP2, 4), q(II, MZ, 4), Pd, QTE4, 1)
             ' Below 0.4 the lower three area slots are used, otherwise the upper three.
             If AE < 0.4 Then GoTo L37 Else GoTo L40
             '************************************AE>=.4
@@ -100,15 +100,15 @@ L38:        AJ(II) = (II - 1) / 10
         'ANCHOR CORRECTION
         '++++++++++++++++++++++++++++++++CORRECTION FACTOR ALGORITHM HERE
 L30:    For II = 1 To NN
-            Call PARA(THICKP1, THICKP2, THICKP3, T(II, NP1, 5), T(II, NP2, 5), T(II, MZ, 5), Pd, KTW1, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, T(II, NP1, 6), T(II, NP2, 6), T(II, MZ, 6), Pd, KTW2, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, T(II, NP1, 7), T(II, NP2, 7), T(II, MZ, 7), Pd, KTW3, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, T(II, NP1, 8), T(II, NP2, 8), T(II, MZ, 8), Pd, KTW4, 1)
+            Call PARA(PIT1, PIT2, PIT3, T(II, NP1, 5), T(II, NP2, 5), T(II, MZ, 5), Pd, KTW1, 1)
+            Call PARA(PIT1, PIT2, PIT3, T(II, NP1, 6), T(II, NP2, 6), T(II, MZ, 6), Pd, KTW2, 1)
+            Call PARA(PIT1, PIT2, PIT3, T(II, NP1, 7), T(II, NP2, 7), T(II, MZ, 7), Pd, KTW3, 1)
+            Call PARA(PIT1, PIT2, PIT3, T(II, NP1, 8), T(II, NP2, 8), T(II, MZ, 8), Pd, KTW4, 1)
 
-            Call PARA(THICKP1, THICKP2, THICKP3, q(II, NP1, 5), q(II, NP2, 5), q(II, MZ, 5), Pd, KQW1, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, q(II, NP1, 6), q(II, NP2, 6), q(II, MZ, 6), Pd, KQW2, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, q(II, NP1, 7), q(II, NP2, 7), q(II, MZ, 7), Pd, KQW3, 1)
-            Call PARA(THICKP1, THICKP2, THICKP3, q(II, NP1, 8), q(II, NP2, 8), q(II, MZ, 8), Pd, KQW4, 1)
+            Call PARA(PIT1, PIT2, PIT3, q(II, NP1, 5), q(II, NP2, 5), q(II, MZ, 5), Pd, KQW1, 1)
+            Call PARA(PIT1, PIT2, PIT3, q(II, NP1, 6), q(II, NP2, 6), q(II, MZ, 6), Pd, KQW2, 1)
+            Call PARA(PIT1, PIT2, PIT3, q(II, NP1, 7), q(II, NP2, 7), q(II, MZ, 7), Pd, KQW3, 1)
+            Call PARA(PIT1, PIT2, PIT3, q(II, NP1, 8), q(II, NP2, 8), q(II, MZ, 8), Pd, KQW4, 1)
             ' This set's area slots sit at 0.35, 0.5, 0.65 and 0.8. The split at 0.5 takes the
             ' lower or upper three.
             If AE < 0.5 Then GoTo L39 Else GoTo L50
