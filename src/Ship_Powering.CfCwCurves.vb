@@ -8,7 +8,7 @@ Partial Public Class Ship_Powering
     ''' </summary>
     Sub Cf_Curve(ByVal e, ByVal g, ByVal p)
         PowerTitle.Text = "Friction Coefficient [Cf]"
-        Dim Pen1 As SolidBrush, TopSpacing As Pen, BotSpacing, X1, Y1, X2, Y2, XSpacing, YSpacing, YSpacing2, RowSpacing As Single
+        Dim brush As SolidBrush, gridPen As Pen, xGrid, X1, Y1, X2, Y2, XSpacing, YSpacing, YSpacing2, yGrid As Single
         ' Pixels per speed unit; cell texts are converted to numbers implicitly.
         XSpacing = p.Width / (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(2).Text - PoweringView.Items.Item(0).SubItems.Item(2).Text)
         YSpacing = p.Height / (PoweringView.Items.Item(0).SubItems.Item(e).Text - PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(e).Text)
@@ -18,43 +18,43 @@ Partial Public Class Ship_Powering
         Y1 = p.Location.Y + YSpacing * (PoweringView.Items.Item(0).SubItems.Item(e).Text - TxtCf.Text)
         ' The marker's bottom edge rests on the point, shifted right by half its width.
         PictureBox1.Location = New Point(X1 + PictureBox1.Size.Width / 2, Y1 - PictureBox1.Size.Height)
-        ' ArrayY takes horizontal and ArrayX vertical positions; both have one element beyond the
+        ' xPixel takes horizontal and yPixel vertical positions; both have one element beyond the
         ' last row.
-        Dim ArrayY(PoweringView.Items.Count) As Single
-        Dim ArrayX(PoweringView.Items.Count) As Single
+        Dim xPixel(PoweringView.Items.Count) As Single
+        Dim yPixel(PoweringView.Items.Count) As Single
         For ithe = 0 To PoweringView.Items.Count - 1
-            ArrayY(ithe) = XSpacing * (PoweringView.Items.Item(ithe).SubItems.Item(2).Text - PoweringView.Items.Item(0).SubItems.Item(2).Text)
-            ArrayX(ithe) = YSpacing * (PoweringView.Items.Item(0).SubItems.Item(e).Text - PoweringView.Items.Item(ithe).SubItems.Item(e).Text)
+            xPixel(ithe) = XSpacing * (PoweringView.Items.Item(ithe).SubItems.Item(2).Text - PoweringView.Items.Item(0).SubItems.Item(2).Text)
+            yPixel(ithe) = YSpacing * (PoweringView.Items.Item(0).SubItems.Item(e).Text - PoweringView.Items.Item(ithe).SubItems.Item(e).Text)
         Next
         obj = New DrawLine
-        obj.DrawLine(g, p, Color.WhiteSmoke, PoweringView.Items.Count - 1, ArrayY, ArrayX)
+        obj.DrawLine(g, p, Color.WhiteSmoke, PoweringView.Items.Count - 1, xPixel, yPixel)
         ' Label step per gridline. Example: speeds 0.1 to 0.3 over 5 rows give 0.05 per line, and
         ' a 400-pixel width puts lines at 0, 100, 200, 300 and 400.
         X2 = (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(2).Text - PoweringView.Items.Item(0).SubItems.Item(2).Text) / (PoweringView.Items.Count - 1)
         YSpacing2 = (PoweringView.Items.Item(0).SubItems.Item(e).Text - PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(e).Text) / (PoweringView.Items.Count - 1)
-        Pen1 = New SolidBrush(Color.White)
-        TopSpacing = New Pen(Pen1)
-        TopSpacing.Width = 0.1
-        TopSpacing.DashCap = Drawing2D.DashCap.Round
-        TopSpacing.DashStyle = Drawing2D.DashStyle.DashDotDot
+        brush = New SolidBrush(Color.White)
+        gridPen = New Pen(brush)
+        gridPen.Width = 0.1
+        gridPen.DashCap = Drawing2D.DashCap.Round
+        gridPen.DashStyle = Drawing2D.DashStyle.DashDotDot
         For ithe = 0 To PoweringView.Items.Count - 1
-            BotSpacing = p.Width * ithe / (PoweringView.Items.Count - 1)
-            g.DrawLine(TopSpacing, BotSpacing, 0, BotSpacing, p.Height)
+            xGrid = p.Width * ithe / (PoweringView.Items.Count - 1)
+            g.DrawLine(gridPen, xGrid, 0, xGrid, p.Height)
             Y2 = PoweringView.Items.Item(0).SubItems.Item(2).Text + X2 * (ithe)
-            PowerXBoxes(BotSpacing, 5, Y2)
+            PowerXBoxes(xGrid, 5, Y2)
             ' Horizontal lines run from the bottom up, so labels start from the last row's value,
             ' the smallest.
-            RowSpacing = p.Height * (1 - ithe / (PoweringView.Items.Count - 1))
-            g.DrawLine(TopSpacing, 0, RowSpacing, p.Width, RowSpacing)
+            yGrid = p.Height * (1 - ithe / (PoweringView.Items.Count - 1))
+            g.DrawLine(gridPen, 0, yGrid, p.Width, yGrid)
             Y2 = PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(e).Text + YSpacing2 * (ithe)
-            PowerYBoxes(3, RowSpacing, Y2, e)
+            PowerYBoxes(3, yGrid, Y2, e)
         Next
-        TopSpacing.Dispose() : Pen1.Dispose()
+        gridPen.Dispose() : brush.Dispose()
     End Sub
 
     Sub Cw_Curve(ByVal e, ByVal g, ByVal p)
         PowerTitle.Text = "Wave Coefficient [Cw]"
-        Dim Pen1 As SolidBrush, TopSpacing As Pen, BotSpacing, X1, Y1, X2, Y2, XSpacing, YSpacing, YSpacing2, RowSpacing As Single
+        Dim brush As SolidBrush, gridPen As Pen, xGrid, X1, Y1, X2, Y2, XSpacing, YSpacing, YSpacing2, yGrid As Single
         XSpacing = p.Width / (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(2).Text - PoweringView.Items.Item(0).SubItems.Item(2).Text)
         ' Here the last row must hold the largest wave coefficient; the vertical axis is flipped
         ' relative to Cf_Curve.
@@ -62,34 +62,34 @@ Partial Public Class Ship_Powering
         X1 = p.Location.X + XSpacing * (FOC.Ship_Dimensions.Fn - PoweringView.Items.Item(0).SubItems.Item(2).Text)
         Y1 = p.Location.Y + YSpacing * (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(5).Text - TxtCw.Text)
         PictureBox1.Location = New Point(X1 + PictureBox1.Width / 2, Y1 - PictureBox1.Height)
-        Dim ArrayY(PoweringView.Items.Count) As Single
-        Dim ArrayX(PoweringView.Items.Count) As Single
+        Dim xPixel(PoweringView.Items.Count) As Single
+        Dim yPixel(PoweringView.Items.Count) As Single
         For ithe = 0 To PoweringView.Items.Count - 1
-            ArrayY(ithe) = XSpacing * (PoweringView.Items.Item(ithe).SubItems.Item(2).Text - PoweringView.Items.Item(0).SubItems.Item(2).Text)
+            xPixel(ithe) = XSpacing * (PoweringView.Items.Item(ithe).SubItems.Item(2).Text - PoweringView.Items.Item(0).SubItems.Item(2).Text)
             ' Subtracting from the height puts the first row on the bottom edge.
-            ArrayX(ithe) = p.Height - YSpacing * (PoweringView.Items.Item(ithe).SubItems.Item(5).Text - PoweringView.Items.Item(0).SubItems.Item(5).Text)
+            yPixel(ithe) = p.Height - YSpacing * (PoweringView.Items.Item(ithe).SubItems.Item(5).Text - PoweringView.Items.Item(0).SubItems.Item(5).Text)
         Next
         obj = New DrawLine
-        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, ArrayY, ArrayX)
-        Pen1 = New SolidBrush(Color.White)
-        TopSpacing = New Pen(Pen1)
-        TopSpacing.Width = 0.1
-        TopSpacing.DashCap = Drawing2D.DashCap.Round
-        TopSpacing.DashStyle = Drawing2D.DashStyle.DashDotDot
+        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, xPixel, yPixel)
+        brush = New SolidBrush(Color.White)
+        gridPen = New Pen(brush)
+        gridPen.Width = 0.1
+        gridPen.DashCap = Drawing2D.DashCap.Round
+        gridPen.DashStyle = Drawing2D.DashStyle.DashDotDot
         X2 = (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(2).Text - PoweringView.Items.Item(0).SubItems.Item(2).Text) / (PoweringView.Items.Count - 1)
         YSpacing2 = (PoweringView.Items.Item(PoweringView.Items.Count - 1).SubItems.Item(5).Text - PoweringView.Items.Item(0).SubItems.Item(5).Text) / (PoweringView.Items.Count - 1)
         For ithe = 0 To PoweringView.Items.Count - 1
-            BotSpacing = p.Width * ithe / (PoweringView.Items.Count - 1)
-            g.DrawLine(TopSpacing, BotSpacing, 0, BotSpacing, p.Height)
+            xGrid = p.Width * ithe / (PoweringView.Items.Count - 1)
+            g.DrawLine(gridPen, xGrid, 0, xGrid, p.Height)
             Y2 = PoweringView.Items.Item(0).SubItems.Item(2).Text + X2 * (ithe)
-            PowerXBoxes(BotSpacing, 5, Y2)
-            RowSpacing = p.Height * (1 - ithe / (PoweringView.Items.Count - 1))
-            g.DrawLine(TopSpacing, 0, RowSpacing, p.Width, RowSpacing)
+            PowerXBoxes(xGrid, 5, Y2)
+            yGrid = p.Height * (1 - ithe / (PoweringView.Items.Count - 1))
+            g.DrawLine(gridPen, 0, yGrid, p.Width, yGrid)
             ' The bottom line carries the first row's value, matching the flipped axis.
             Y2 = PoweringView.Items.Item(0).SubItems.Item(5).Text + YSpacing2 * (ithe)
-            PowerYBoxes(3, RowSpacing, Y2, e)
+            PowerYBoxes(3, yGrid, Y2, e)
         Next
-        TopSpacing.Dispose() : Pen1.Dispose()
+        gridPen.Dispose() : brush.Dispose()
     End Sub
 
 End Class
