@@ -10,32 +10,32 @@ Partial Public Class Ship_Powering
 
         PowerTitle.Text = "Rotative Efficiency [Rot.Eff]"
 
-        Dim SecondRes_1 As Single = (p.Width / (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text))
+        Dim xScale As Single = (p.Width / (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text))
         ' Maps 0 to 1.2 onto the full height. This must stay equal to the 1.2 used for the Y
         ' labels below.
-        Dim SecondRes_2 As Single = p.Height / 1.2
+        Dim yScale As Single = p.Height / 1.2
         ' Example: height 240 gives 200 px per unit, so a first value of 0.9 gives Add1 = 240 -
         ' 180 = 60.
-        Dim Add1 As Single = p.Height - (SecondRes_2 * PoweringView.Items(0).SubItems(e).Text)
-        Dim Xpos As Single = p.Location.X + SecondRes_1 * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
+        Dim Add1 As Single = p.Height - (yScale * PoweringView.Items(0).SubItems(e).Text)
+        Dim Xpos As Single = p.Location.X + xScale * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
         ' Adds p.Location.Y because the marker is placed on the form, while the curve points are
         ' relative to p.
-        Dim Ypos As Single = p.Location.Y + Add1 + SecondRes_2 * (PoweringView.Items(0).SubItems(e).Text - TxtEta_R.Text)
+        Dim Ypos As Single = p.Location.Y + Add1 + yScale * (PoweringView.Items(0).SubItems(e).Text - TxtEta_R.Text)
         PictureBox1.Location = New Point(Xpos + (PictureBox1.Size.Width / 2), (Ypos - PictureBox1.Size.Height))
 
         ' VB bounds give Count+1 slots. The last slot is unused, since DrawLine receives Count-1
         ' as its top index.
-        Dim IEF_arr(PoweringView.Items.Count) As Single
-        Dim YPos_arr(PoweringView.Items.Count) As Single
+        Dim xPixel(PoweringView.Items.Count) As Single
+        Dim yPixel(PoweringView.Items.Count) As Single
 
         For i = 0 To PoweringView.Items.Count - 1
-            IEF_arr(i) = SecondRes_1 * (PoweringView.Items(i).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text)
+            xPixel(i) = xScale * (PoweringView.Items(i).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text)
             ' Reduces to Height - scale * value, i.e. 0 maps to the bottom edge.
-            YPos_arr(i) = Add1 + SecondRes_2 * (PoweringView.Items(0).SubItems(e).Text - PoweringView.Items(i).SubItems(e).Text)
+            yPixel(i) = Add1 + yScale * (PoweringView.Items(0).SubItems(e).Text - PoweringView.Items(i).SubItems(e).Text)
         Next
 
         obj = New DrawLine
-        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, IEF_arr, YPos_arr)
+        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, xPixel, yPixel)
 
         Dim whitebrush As New SolidBrush(Color.White)
         Dim WhitePen As New Pen(whitebrush)
@@ -50,10 +50,9 @@ Partial Public Class Ship_Powering
             Dim SecondRes_3 As Single = p.Width * z / (PoweringView.Items.Count - 1)
             g.DrawLine(WhitePen, SecondRes_3, 0, SecondRes_3, p.Height)
 
-            Dim Vert_Label_Pos As Single = SecondRes_3
             Dim Hor_Label_Pos As Single = PoweringView.Items(0).SubItems(2).Text + VertVert_inc * z
 
-            PowerXBoxes(Vert_Label_Pos, 5, Hor_Label_Pos)
+            PowerXBoxes(SecondRes_3, 5, Hor_Label_Pos)
 
             Dim YPosition2 As Single = p.Height - (SecondRes_4 * z)
             g.DrawLine(WhitePen, 0, YPosition2, p.Width, YPosition2)
@@ -72,23 +71,23 @@ Partial Public Class Ship_Powering
 
         PowerTitle.Text = "Hull Efficiency [Hull.Eff]"
 
-        Dim SecondRes_1 As Single = (p.Width / (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text))
-        Dim SecondRes_2 As Single = p.Height / 2
-        Dim Add1 As Single = p.Height - (SecondRes_2 * PoweringView.Items(0).SubItems(e).Text)
-        Dim Xpos As Single = p.Location.X + SecondRes_1 * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
-        Dim Ypos As Single = p.Location.Y + Add1 + SecondRes_2 * (PoweringView.Items(0).SubItems(e).Text - TxtHull.Text)
+        Dim xScale As Single = (p.Width / (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text))
+        Dim yScale As Single = p.Height / 2
+        Dim Add1 As Single = p.Height - (yScale * PoweringView.Items(0).SubItems(e).Text)
+        Dim Xpos As Single = p.Location.X + xScale * (FOC.Ship_Dimensions.Fn - PoweringView.Items(0).SubItems(2).Text)
+        Dim Ypos As Single = p.Location.Y + Add1 + yScale * (PoweringView.Items(0).SubItems(e).Text - TxtHull.Text)
         PictureBox1.Location = New Point(Xpos + (PictureBox1.Size.Width / 2), (Ypos - PictureBox1.Size.Height))
 
-        Dim IEF_arr(PoweringView.Items.Count) As Single
-        Dim YPos_arr(PoweringView.Items.Count) As Single
+        Dim xPixel(PoweringView.Items.Count) As Single
+        Dim yPixel(PoweringView.Items.Count) As Single
 
         For i = 0 To PoweringView.Items.Count - 1
-            IEF_arr(i) = SecondRes_1 * (PoweringView.Items(i).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text)
-            YPos_arr(i) = Add1 + SecondRes_2 * (PoweringView.Items(0).SubItems(e).Text - PoweringView.Items(i).SubItems(e).Text)
+            xPixel(i) = xScale * (PoweringView.Items(i).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text)
+            yPixel(i) = Add1 + yScale * (PoweringView.Items(0).SubItems(e).Text - PoweringView.Items(i).SubItems(e).Text)
         Next
 
         obj = New DrawLine
-        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, IEF_arr, YPos_arr)
+        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, xPixel, yPixel)
 
         Dim whitebrush As New SolidBrush(Color.White)
         Dim WhitePen As New Pen(whitebrush)
@@ -101,14 +100,13 @@ Partial Public Class Ship_Powering
             Dim SecondRes_3 As Single = p.Width * z / (PoweringView.Items.Count - 1)
             g.DrawLine(WhitePen, SecondRes_3, 0, SecondRes_3, p.Height)
 
-            Dim Vert_Label_Pos As Single = SecondRes_3
             Dim Hor_Label_Pos As Single = PoweringView.Items(0).SubItems(2).Text + VertVert_inc * z
 
-            PowerXBoxes(Vert_Label_Pos, 5, Hor_Label_Pos)
+            PowerXBoxes(SecondRes_3, 5, Hor_Label_Pos)
 
             Dim YPosition2 As Single = p.Height - (SecondRes_4 * z)
             g.DrawLine(WhitePen, 0, YPosition2, p.Width, YPosition2)
-            ' Must match the 2 used for SecondRes_2.
+            ' Must match the 2 used for yScale.
             Dim Hor_Label_Pos2 As Single = (2 / (PoweringView.Items.Count - 1)) * z
 
             PowerYBoxes(3, YPosition2, Hor_Label_Pos2, e)
