@@ -16,20 +16,20 @@ Partial Public Class Ship_Powering
         ' assumes the first and last speeds differ.
         Dim a As Single = p.Width / (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text)
         Dim d As Single = p.Height / (PoweringView.Items(PoweringView.Items.Count - 1).SubItems.Item(e).Text - PoweringView.Items(0).SubItems.Item(e).Text)
-        Dim f(), x() As Single
-        ReDim f(PoweringView.Items.Count)
-        ReDim x(PoweringView.Items.Count)
+        Dim xPixel(), yPixel() As Single
+        ReDim xPixel(PoweringView.Items.Count)
+        ReDim yPixel(PoweringView.Items.Count)
 
         For i As Integer = 0 To PoweringView.Items.Count - 1 Step +1
 
-            f(i) = a * (PoweringView.Items(i).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text)
+            xPixel(i) = a * (PoweringView.Items(i).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text)
             ' Screen y grows downward, so the first row sits on the bottom edge.
-            x(i) = p.Height - d * (PoweringView.Items(i).SubItems.Item(e).Text - PoweringView.Items(0).SubItems.Item(e).Text)
+            yPixel(i) = p.Height - d * (PoweringView.Items(i).SubItems.Item(e).Text - PoweringView.Items(0).SubItems.Item(e).Text)
 
         Next
 
         obj = New DrawLine()
-        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, f, x)
+        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, xPixel, yPixel)
 
         Dim Br As New SolidBrush(Color.White)
         Dim Pn As New Pen(Br)
@@ -71,21 +71,21 @@ Partial Public Class Ship_Powering
         ' form rather than in p.
         Dim c As Single = p.Location.Y + b + a1 * (PoweringView.Items(0).SubItems(e).Text - TxtEta_O.Text)
         PictureBox1.Location = New Point(bb + PictureBox1.Size.Width / 2, c - PictureBox1.Size.Height)
-        Dim f(), x() As Single
-        ReDim f(PoweringView.Items.Count)
-        ReDim x(PoweringView.Items.Count)
+        Dim xPixel(), yPixel() As Single
+        ReDim xPixel(PoweringView.Items.Count)
+        ReDim yPixel(PoweringView.Items.Count)
 
         For i As Integer = 0 To PoweringView.Items.Count - 1 Step +1
 
-            f(i) = a * (PoweringView.Items(i).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text)
+            xPixel(i) = a * (PoweringView.Items(i).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text)
             ' This reduces to Height - a1 * value. For example, a height of 300 and an efficiency
             ' of 0.6 give y = 120.
-            x(i) = b + a1 * (PoweringView.Items(0).SubItems.Item(e).Text - PoweringView.Items(i).SubItems.Item(e).Text)
+            yPixel(i) = b + a1 * (PoweringView.Items(0).SubItems.Item(e).Text - PoweringView.Items(i).SubItems.Item(e).Text)
 
         Next
 
         obj = New DrawLine()
-        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, f, x)
+        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, xPixel, yPixel)
 
         Dim Br As New SolidBrush(Color.White)
         Dim Pn As New Pen(Br)

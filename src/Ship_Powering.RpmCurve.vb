@@ -6,7 +6,7 @@ Partial Public Class Ship_Powering
     Friend WithEvents TxtRMCR As System.Windows.Forms.TextBox
 
     Sub rpm_Curve(ByVal e, ByVal g, ByVal p)
-        Dim ypoint_rpm!(), ydraw_rpm!()
+        Dim xdraw_rpm!(), ydraw_rpm!()
         Dim a_rpmtm! 'draw a  rpm line
         Dim c_rpmac! 'draw x coordinate rpm line 
         Dim d_rpmac!
@@ -17,7 +17,7 @@ Partial Public Class Ship_Powering
         PowerTitle.Text = "Engine Speed [rpm]"
 
         ' Arrays get Count+1 slots; only indexes 0 to Count-1 are filled below.
-        ReDim ypoint_rpm(PoweringView.Items.Count), ydraw_rpm(PoweringView.Items.Count)
+        ReDim xdraw_rpm(PoweringView.Items.Count), ydraw_rpm(PoweringView.Items.Count)
 
         ' Column 2 holds speed. The first and last rows set the axis range, so the rows must be in
         ' order and the two end values must differ.
@@ -33,7 +33,7 @@ Partial Public Class Ship_Powering
         PictureBox1.Location = New Point(c_rpmac + PictureBox1.Size.Width / 2, d_rpmac - PictureBox1.Size.Height)
 
         For i As Integer = 0 To PoweringView.Items.Count - 1
-            ypoint_rpm(i) = xaxis_factor_rpm * (CDbl(PoweringView.Items.Item(i).SubItems.Item(2).Text) - CDbl(PoweringView.Items.Item(0).SubItems.Item(2).Text))
+            xdraw_rpm(i) = xaxis_factor_rpm * (CDbl(PoweringView.Items.Item(i).SubItems.Item(2).Text) - CDbl(PoweringView.Items.Item(0).SubItems.Item(2).Text))
             ' Screen Y grows downward, so values are flipped from the bottom. For example, with
             ' height 200 and rpm from 80 to 120 the factor is 5, and 100 rpm lands at 200-5*20 =
             ' 100.
@@ -42,7 +42,7 @@ Partial Public Class Ship_Powering
 
 
         obj = New DrawLine()
-        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, ypoint_rpm, ydraw_rpm)
+        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, xdraw_rpm, ydraw_rpm)
 
         w_pen = New SolidBrush(Color.White)
         pen = New Pen(w_pen)
