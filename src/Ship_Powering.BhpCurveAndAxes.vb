@@ -9,8 +9,8 @@ Partial Public Class Ship_Powering
 
     Sub BHP_Curve(ByVal e, ByVal g, ByVal p)
         Me.PowerTitle.Text = "Break Horse Power [kW]"
-        Dim Ptr(), PowerPtr() As Single, counter As Integer
-        Dim Adg As Single
+        Dim yPixel(), xPixel() As Single, counter As Integer
+        Dim xStep As Single
         ' Pixels per unit of column 2 (the x axis). The first and last rows must differ in that
         ' column, or the scale is not finite. Rows are expected in ascending order.
         Dim Hsp As Single = (p.Width / (CDbl(PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text) - CDbl(PoweringView.Items(0).SubItems(2).Text)))
@@ -24,40 +24,40 @@ Partial Public Class Ship_Powering
         PictureBox1.Location = New Point((Ax + PictureBox1.Size.Width / 2), Ay - PictureBox1.Size.Height)
         ' Each array's upper bound is Count, one past the last row, so the last slot stays zero.
         ' DrawLine is given Count - 1 as its upper index.
-        ReDim PowerPtr(0 To PoweringView.Items.Count), Ptr(0 To PoweringView.Items.Count)
+        ReDim xPixel(0 To PoweringView.Items.Count), yPixel(0 To PoweringView.Items.Count)
         For counter = 0 To PoweringView.Items.Count - 1
-            PowerPtr(counter) = (Hsp * (CDbl(PoweringView.Items(counter).SubItems(2).Text) - CDbl(PoweringView.Items(0).SubItems(2).Text)))
+            xPixel(counter) = (Hsp * (CDbl(PoweringView.Items(counter).SubItems(2).Text) - CDbl(PoweringView.Items(0).SubItems(2).Text)))
             ' Screen y grows downward, so the first row maps to p.Height (bottom) and the last row
             ' maps to 0 (top).
-            Ptr(counter) = p.Height - Wsp * (PoweringView.Items(counter).SubItems(e).Text - PoweringView.Items(0).SubItems(e).Text)
+            yPixel(counter) = p.Height - Wsp * (PoweringView.Items(counter).SubItems(e).Text - PoweringView.Items(0).SubItems(e).Text)
         Next
         obj = New DrawLine
-        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, PowerPtr, Ptr)
-        Dim CR As New SolidBrush(Color.White)
-        Dim pp As Pen = New Pen(CR)
+        obj.DrawLine(g, p, Color.Gold, PoweringView.Items.Count - 1, xPixel, yPixel)
+        Dim brush As New SolidBrush(Color.White)
+        Dim pp As Pen = New Pen(brush)
         pp.Width = 0.1
         pp.DashCap = System.Drawing.Drawing2D.DashCap.Round
         pp.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDotDot
         ' Gap between x labels, one per row, so there are Count - 1 intervals. At least two rows
         ' are needed. Example: speeds 10 to 16 over 7 rows give a step of 1 and labels 10, 11, ...
         ' 16.
-        Adg = (CDbl(PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text) - CDbl(PoweringView.Items(0).SubItems(2).Text)) / (PoweringView.Items.Count - 1)
-        Dim Advance As Single = (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(e).Text - PoweringView.Items(0).SubItems(e).Text) / (PoweringView.Items.Count - 1)
+        xStep = (CDbl(PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text) - CDbl(PoweringView.Items(0).SubItems(2).Text)) / (PoweringView.Items.Count - 1)
+        Dim yStep As Single = (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(e).Text - PoweringView.Items(0).SubItems(e).Text) / (PoweringView.Items.Count - 1)
         ' Every call adds new label boxes. Remove_Power must run before a redraw, or the labels
         ' stack up.
         For counter = 0 To PoweringView.Items.Count - 1
             Dim Px As Single = (((p.Width) * (counter)) / ((PoweringView.Items.Count - 1)))
             g.DrawLine(pp, Px, 0, Px, p.Height)
-            Dim PC As Single = CDbl(PoweringView.Items(0).SubItems(2).Text) + Adg * (counter)
+            Dim PC As Single = CDbl(PoweringView.Items(0).SubItems(2).Text) + xStep * (counter)
             PowerXBoxes(Px, 5, PC)
             ' Counted from the bottom so that the line for counter k lines up with its label,
-            ' first + Advance * k.
+            ' first + yStep * k.
             Dim Py As Single = (p.Height) * (1 - (counter / (PoweringView.Items.Count - 1)))
             g.DrawLine(pp, 0, Py, p.Width, Py)
-            Dim Py2 As Single = (PoweringView.Items(0).SubItems(e).Text + Advance * (counter))
+            Dim Py2 As Single = (PoweringView.Items(0).SubItems(e).Text + yStep * (counter))
             PowerYBoxes(3, Py, Py2, e)
         Next
-        pp.Dispose() : CR.Dispose()
+        pp.Dispose() : brush.Dispose()
     End Sub
 
     ''' <summary>
@@ -69,31 +69,31 @@ Partial Public Class Ship_Powering
         Dim Fs As New Font(Fy, 9, FontStyle.Bold, GraphicsUnit.Point)
         Dim StrF As New StringFormat()
         Dim X = New PointF(10, 0)
-        Dim SolidBrush As New SolidBrush(Color.White)
+        Dim brush As New SolidBrush(Color.White)
         PowerYaxe.BackColor = Color.Black
         ' Draws the label rotated to run down the axis. Mono's libgdiplus draws no
         ' DirectionVertical text at a point, so the graphics are turned instead.
-        Dim ShipDetailGraphics = PowerYaxe.CreateGraphics()
-        ShipDetailGraphics.TranslateTransform(PowerYaxe.Width, 0)
-        ShipDetailGraphics.RotateTransform(90)
+        Dim g = PowerYaxe.CreateGraphics()
+        g.TranslateTransform(PowerYaxe.Width, 0)
+        g.RotateTransform(90)
         If e = 4 Then
-            ShipDetailGraphics.DrawString("Cf [e-3]", Fs, SolidBrush, X, StrF)
+            g.DrawString("Cf [e-3]", Fs, brush, X, StrF)
         ElseIf e = 5 Then
-            ShipDetailGraphics.DrawString("Cw [e-3]", Fs, SolidBrush, X, StrF)
+            g.DrawString("Cw [e-3]", Fs, brush, X, StrF)
         ElseIf e = 8 Then
-            ShipDetailGraphics.DrawString("EHP [kW]", Fs, SolidBrush, X, StrF)
+            g.DrawString("EHP [kW]", Fs, brush, X, StrF)
         ElseIf e = 19 Then
-            ShipDetailGraphics.DrawString("Op. Eff", Fs, SolidBrush, X, StrF)
+            g.DrawString("Op. Eff", Fs, brush, X, StrF)
         ElseIf e = 20 Then
-            ShipDetailGraphics.DrawString("Rot. Eff", Fs, SolidBrush, X, StrF)
+            g.DrawString("Rot. Eff", Fs, brush, X, StrF)
         ElseIf e = 21 Then
-            ShipDetailGraphics.DrawString("Hull. Eff", Fs, SolidBrush, X, StrF)
+            g.DrawString("Hull. Eff", Fs, brush, X, StrF)
         ElseIf e = 23 Then
-            ShipDetailGraphics.DrawString("Speed [rpm]", Fs, SolidBrush, X, StrF)
+            g.DrawString("Speed [rpm]", Fs, brush, X, StrF)
         ElseIf e = 24 Then
-            ShipDetailGraphics.DrawString("BHP [kW]", Fs, SolidBrush, X, StrF)
+            g.DrawString("BHP [kW]", Fs, brush, X, StrF)
         End If
-        ShipDetailGraphics.Dispose() : Fs.Dispose() : Fy.Dispose() : SolidBrush.Dispose() : StrF.Dispose()
+        g.Dispose() : Fs.Dispose() : Fy.Dispose() : brush.Dispose() : StrF.Dispose()
     End Sub
 
     Private Sub PowerXBoxes(ByVal LocationX, ByVal LocationY, ByVal [Text])
