@@ -108,7 +108,7 @@ Partial Public Class Ship_Powering
         TxtVMCR.Text = Format(Ship_Dimensions.Vs, "0.00")
         ' Froude number Fn = V / sqrt(g * LWL), with knots turned into m/s by 0.51444. It uses the
         ' two-decimal speed text, e.g. 15 knots and LWL 150 m give 7.7166 / 38.354 = 0.201.
-        Ship_Dimensions.Fn = Format(TxtVMCR.Text * 0.51444 / (Ship_Dimensions.LWL * 9.8067) ^ 0.5, "0.000")
+        Ship_Dimensions.Fn = Format(TxtVMCR.Text * MFact / (Ship_Dimensions.LWL * Gravitacy) ^ 0.5, "0.000")
 
         TextBox6.Text = Format(Ship_Dimensions.Dp, "0.00")
         TextBox12.Text = Format(Ship_Dimensions.Pd, "0.000")
@@ -124,9 +124,9 @@ Partial Public Class Ship_Powering
 
         ' R = C * 0.5 * rho * V^2 * S / 1000 in kN with rho = 1025 kg/m3. For example, Cf text
         ' 1.5000, 15 knots and S = 5000 m2 give 0.0015 * 512.5 * 59.546 * 5000 / 1000 = 229.
-        TxtRDelta.Text = Format(TxtDCf.Text / 1000 * 0.5 * 1025 * (TxtVMCR.Text * 0.51444) ^ 2 * Ship_Dimensions.WSurf / 1000, "0")
-        TxtRFriction.Text = Format(TxtCf.Text / 1000 * 0.5 * 1025 * (TxtVMCR.Text * 0.51444) ^ 2 * Ship_Dimensions.WSurf / 1000, "0")
-        TxtRwave.Text = Format(TxtCw.Text / 1000 * 0.5 * 1025 * (TxtVMCR.Text * 0.51444) ^ 2 * Ship_Dimensions.WSurf / 1000, "0")
+        TxtRDelta.Text = Format(TxtDCf.Text / 1000 * 0.5 * RhoSea * (TxtVMCR.Text * MFact) ^ 2 * Ship_Dimensions.WSurf / 1000, "0")
+        TxtRFriction.Text = Format(TxtCf.Text / 1000 * 0.5 * RhoSea * (TxtVMCR.Text * MFact) ^ 2 * Ship_Dimensions.WSurf / 1000, "0")
+        TxtRwave.Text = Format(TxtCw.Text / 1000 * 0.5 * RhoSea * (TxtVMCR.Text * MFact) ^ 2 * Ship_Dimensions.WSurf / 1000, "0")
 
         TxtRtStrut.Text = Format(Rt_Strut, "0.00")
         TxtRtbody.Text = Format(Rt_Body, "0.00")
