@@ -47,8 +47,8 @@ Partial Public Class Ship_Powering
         ' The column 8 value is doubled, so that span fills only half the height around the centre
         ' line. For example, 300 px and 15 mm give 10 px per mm.
         Dim Scaleboxy As Single = pic.Height / (2 * PropellerGeometry.Items(Profile_Position - 1).SubItems(8).Text)
-        Dim Xcentiy As Single = pic.Height / 2
-        Dim Ycentiy As Single = pic.Height / 2
+        Dim yoCentre As Single = pic.Height / 2
+        Dim yuCentre As Single = pic.Height / 2
         Dim kk As Integer
 
         ' Offsets are taken relative to point 0, so the section starts at the left edge on the
@@ -56,8 +56,8 @@ Partial Public Class Ship_Powering
         For kk = 0 To FOC.Prop.NC
             xoi(kk) = Scaleboxx * (FOC.Prop.Xo(Profile_Position, kk) - FOC.Prop.Xo(Profile_Position, 0))
             ' Screen y grows downward, so the scaled offset is subtracted from the centre.
-            yoi(kk) = Xcentiy - Scaleboxy * (FOC.Prop.Yo(Profile_Position, kk) - FOC.Prop.Yo(Profile_Position, 0))
-            yui(kk) = Ycentiy - Scaleboxy * (FOC.Prop.Yu(Profile_Position, kk) - FOC.Prop.Yu(Profile_Position, 0))
+            yoi(kk) = yoCentre - Scaleboxy * (FOC.Prop.Yo(Profile_Position, kk) - FOC.Prop.Yo(Profile_Position, 0))
+            yui(kk) = yuCentre - Scaleboxy * (FOC.Prop.Yu(Profile_Position, kk) - FOC.Prop.Yu(Profile_Position, 0))
         Next
 
         ' obj is typed Object, so DrawLine is bound at run time.

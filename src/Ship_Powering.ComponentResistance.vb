@@ -40,13 +40,11 @@ Partial Public Class Ship_Powering
 
     Private Sub PicturePod_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicturePod.Click
         Dim g As Graphics
-        Dim p As PictureBox
 
         ' Drawing through CreateGraphics is not kept by the control. The next repaint of the box
         ' erases it.
         g = PicturePod.CreateGraphics
-        p = PicturePod
-        Additional_Resistance(g, p)
+        Additional_Resistance(g, PicturePod)
         g.Dispose()
     End Sub
     Private Sub PicturePod_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicturePod.DoubleClick
