@@ -269,36 +269,36 @@ Partial Public Class Ship_Powering
 
         Next cThick
         Dim SBrush As New SolidBrush(Color.LimeGreen)  ''''suc lin
-        Dim p4 As New Pen(SBrush)
-        p4.Width = 2
+        Dim suctionPen As New Pen(SBrush)
+        suctionPen.Width = 2
         For cThick = 1 To x - 1
-            g.DrawLine(p4, XPosi(cThick), yj(cThick), XPosi(cThick + 1), yj(cThick + 1))
+            g.DrawLine(suctionPen, XPosi(cThick), yj(cThick), XPosi(cThick + 1), yj(cThick + 1))
         Next cThick
         Dim SBrush2 As New SolidBrush(Color.Brown)  'pressure side
-        Dim p5 As New Pen(SBrush2)
-        p5.Width = 2
+        Dim pressurePen As New Pen(SBrush2)
+        pressurePen.Width = 2
         For cThick = 1 To x - 1
-            g.DrawLine(p5, XPosi(cThick), yjm(cThick), XPosi(cThick + 1), yjm(cThick + 1))
+            g.DrawLine(pressurePen, XPosi(cThick), yjm(cThick), XPosi(cThick + 1), yjm(cThick + 1))
         Next cThick
 
 
         Dim SBrush3 As New SolidBrush(Color.White)
-        Dim p10 As New Pen(SBrush3)
-        p10.Width = 0.1
-        p10.DashCap = Drawing2D.DashCap.Round
-        p10.DashStyle = Drawing2D.DashStyle.DashDotDot
+        Dim gridPen As New Pen(SBrush3)
+        gridPen.Width = 0.1
+        gridPen.DashCap = Drawing2D.DashCap.Round
+        gridPen.DashStyle = Drawing2D.DashStyle.DashDotDot
 
         For i = 1 To j0              ' for line x
             Dim xPosition As Single = (objPictureBox.Width / (j0 - 1)) * (i - 1)
-            g.DrawLine(p10, xPosition, 0, xPosition, objPictureBox.Height)
+            g.DrawLine(gridPen, xPosition, 0, xPosition, objPictureBox.Height)
             ' The label reads xij(j0+1), so xij needs at least 11 elements.
             PropXaxis(xPosition, 5, xij(i + 1))
             Dim yPosition As Single = (objPictureBox.Height / (j0 - 1)) * (i - 1)
-            g.DrawLine(p10, 0, yPosition, objPictureBox.Width, yPosition)
+            g.DrawLine(gridPen, 0, yPosition, objPictureBox.Width, yPosition)
             Dim yLabel As Single = cpx - (2 * cpx / (j0 - 1)) * (i - 1)
             PropYAxis(3, yPosition, yLabel)
         Next
-        g.Dispose() : p4.Dispose() : p5.Dispose() : p10.Dispose() : SBrush.Dispose() : SBrush2.Dispose() : SBrush3.Dispose()
+        g.Dispose() : suctionPen.Dispose() : pressurePen.Dispose() : gridPen.Dispose() : SBrush.Dispose() : SBrush2.Dispose() : SBrush3.Dispose()
         Call Yaxes()
     End Sub
     Private Sub PropXaxis(ByVal LocationX, ByVal LocationY, ByVal Text)
