@@ -41,19 +41,19 @@ Partial Public Class Ship_Powering
         ' from the first value, so they match the rows only when the rows are evenly spaced.
         Dim e1 As Single = (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text) / (PoweringView.Items.Count - 1)
         Dim f1 As Single = (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(e).Text - PoweringView.Items(0).SubItems(e).Text) / (PoweringView.Items.Count - 1)
-        Dim g1, h1, i1 As Single
+        Dim xGrid, yGrid, i1 As Single
         For i As Integer = 0 To PoweringView.Items.Count - 1 Step +1
 
-            g1 = p.Width * i / (PoweringView.Items.Count - 1)
-            g.DrawLine(Pn, g1, 0, g1, p.Height)
+            xGrid = p.Width * i / (PoweringView.Items.Count - 1)
+            g.DrawLine(Pn, xGrid, 0, xGrid, p.Height)
             i1 = PoweringView.Items(0).SubItems(2).Text + e1 * i
-            Call PowerXBoxes(g1, 5, i1)
+            Call PowerXBoxes(xGrid, 5, i1)
 
-            h1 = p.Height * (1 - i / (PoweringView.Items.Count - 1))
-            g.DrawLine(Pn, 0, h1, p.Width, h1)
+            yGrid = p.Height * (1 - i / (PoweringView.Items.Count - 1))
+            g.DrawLine(Pn, 0, yGrid, p.Width, yGrid)
 
             i1 = PoweringView.Items(0).SubItems(e).Text + f1 * i
-            Call PowerYBoxes(3, h1, i1, e)
+            Call PowerYBoxes(3, yGrid, i1, e)
         Next
         Pn.Dispose() : Br.Dispose()
 
@@ -95,19 +95,19 @@ Partial Public Class Ship_Powering
 
         Dim e1 As Single = (PoweringView.Items(PoweringView.Items.Count - 1).SubItems(2).Text - PoweringView.Items(0).SubItems(2).Text) / (PoweringView.Items.Count - 1)
         Dim f1 As Single = p.Height / (PoweringView.Items.Count - 1)
-        Dim g1, h1, i1 As Single
+        Dim xGrid, yGrid, i1 As Single
         For i As Integer = 0 To PoweringView.Items.Count - 1 Step +1
 
-            g1 = p.Width * i / (PoweringView.Items.Count - 1)
-            g.DrawLine(Pn, g1, 0, g1, p.Height)
+            xGrid = p.Width * i / (PoweringView.Items.Count - 1)
+            g.DrawLine(Pn, xGrid, 0, xGrid, p.Height)
             i1 = PoweringView.Items(0).SubItems(2).Text + e1 * i
-            Call PowerXBoxes(g1, 5, i1)
+            Call PowerXBoxes(xGrid, 5, i1)
 
-            h1 = p.Height - f1 * i
-            g.DrawLine(Pn, 0, h1, p.Width, h1)
+            yGrid = p.Height - f1 * i
+            g.DrawLine(Pn, 0, yGrid, p.Width, yGrid)
 
             i1 = (1 / (PoweringView.Items.Count - 1)) * i
-            Call PowerYBoxes(3, h1, i1, e)
+            Call PowerYBoxes(3, yGrid, i1, e)
         Next
         Pn.Dispose() : Br.Dispose()
 
