@@ -99,10 +99,10 @@ Partial Public Class Ship_Powering
         g.Dispose()
     End Sub
     Private Sub Prop_Design_Y_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Prop_Design_Y.Resize
-        Prop_Design_Y.Height = GroupBox7.Height - 20
+        Prop_Design_Y.Height = GBox_Prop_Design.Height - 20
     End Sub
     Private Sub Prop_Design_X_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Prop_Design_X.Resize
-        Prop_Design_X.Width = GroupBox7.Width - 50
+        Prop_Design_X.Width = GBox_Prop_Design.Width - 50
     End Sub
     Sub Remove_Prop_Design()
         Dim ctr As Integer
@@ -209,21 +209,21 @@ Partial Public Class Ship_Powering
     End Sub
     Private Sub Blade_Simulation()
         Dim r0 As Single
-        Dim Splitblade As Integer
-        Dim Dr As Single
+        Dim nSteps As Integer
+        Dim dJ As Single
         If TxtAdj.Text = "" Then
-            Splitblade = CInt(TxtSteps.Text)
-            ' When TxtAdj is empty the sweep splits the range into Splitblade steps starting at
+            nSteps = CInt(TxtSteps.Text)
+            ' When TxtAdj is empty the sweep splits the range into nSteps steps starting at
             ' the minimum, so the maximum itself is never run. For example, min 0.2, max 1.0 and 4
-            ' steps give Dr = 0.2 and J = 0.2, 0.4, 0.6, 0.8.
-            Dr = (CDbl(TxtMaxAdj.Text) - CDbl(TxtMinAdj.Text)) / Splitblade
+            ' steps give dJ = 0.2 and J = 0.2, 0.4, 0.6, 0.8.
+            dJ = (CDbl(TxtMaxAdj.Text) - CDbl(TxtMinAdj.Text)) / nSteps
         Else
             ' A value in TxtAdj means one run at exactly that advance coefficient, so the sweep
             ' range boxes are ignored.
-            Splitblade = 1
-            Dr = 0
+            nSteps = 1
+            dJ = 0
         End If
-        ReDim JModel(Splitblade), KtModel(Splitblade), KqModel(Splitblade), JShip(Splitblade), KtShip(Splitblade), KqShip(Splitblade), EtaShip(Splitblade), xij(30), cppl(10, 10), cpmi(10, 10)
+        ReDim JModel(nSteps), KtModel(nSteps), KqModel(nSteps), JShip(nSteps), KtShip(nSteps), KqShip(nSteps), EtaShip(nSteps), xij(30), cppl(10, 10), cpmi(10, 10)
 
         Dim J As Single
         Dim i, j1, k1 As Integer
@@ -271,17 +271,17 @@ Partial Public Class Ship_Powering
 
             ' nBlades holds the number of blades, which KTKQPROP takes as k0 with each J.
             nBlades = FOC.Ship_Dimensions.Z
-            For j1 = 1 To Splitblade
+            For j1 = 1 To nSteps
                 If TxtAdj.Text = "" Then
-                    J = CDbl(TxtMinAdj.Text) + (j1 - 1) * Dr
+                    J = CDbl(TxtMinAdj.Text) + (j1 - 1) * dJ
                 Else
-                    J = CDbl(TxtAdj.Text) + (j1 - 1) * Dr
+                    J = CDbl(TxtAdj.Text) + (j1 - 1) * dJ
                 End If
 
                 KTKQPROP(nBlades, 10, 10, J, rij, cij, pdij, xij, rtetij, pij, noij, notet, nor, r0, tmn, lij, rmn, cmn, tgmn, hmn, xmn, rtmn, qmn, tmn2, nomn, rijk, cijk, pdijk, xijk, rtetijk, pijk, noijk, notetk, nork, tmnk, lijk, rmnk, cmnk, tgmnk, hmnk, xmnk, rtmnk, qmnk, tmn2k, nomnk, Kti, Kqi, Etai, cppl, cpmi)
 
-                ' The result arrays are filled from index 1 to Splitblade, so each one must
-                ' already hold index Splitblade. Index 1 of KTKQPROP's results is the full-size
+                ' The result arrays are filled from index 1 to nSteps, so each one must
+                ' already hold index nSteps. Index 1 of KTKQPROP's results is the full-size
                 ' propeller and index 2 the model.
                 JModel(j1) = J
                 KtModel(j1) = Kti(2)

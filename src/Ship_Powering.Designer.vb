@@ -71,7 +71,7 @@ Partial Class Ship_Powering
     Friend WithEvents Propeller_X As System.Windows.Forms.Panel
     Friend WithEvents Propeller_Y As System.Windows.Forms.Panel
     Friend WithEvents PropXaxe As System.Windows.Forms.Label
-    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents GBox_Prop_Design As System.Windows.Forms.GroupBox
     Friend WithEvents Prop_Design_X As System.Windows.Forms.Panel
     Friend WithEvents Prop_Design_Y As System.Windows.Forms.Panel
     Friend WithEvents PropellerDesign As System.Windows.Forms.PictureBox

@@ -76,9 +76,9 @@ Partial Class Ship_Powering
         Me.TxtAdj = New System.Windows.Forms.TextBox()
         Me.Label25 = New System.Windows.Forms.Label()
         Me.Label24 = New System.Windows.Forms.Label()
-        Me.TextBox6 = New System.Windows.Forms.TextBox()
-        Me.TextBox7 = New System.Windows.Forms.TextBox()
-        Me.TextBox12 = New System.Windows.Forms.TextBox()
+        Me.TxtDp = New System.Windows.Forms.TextBox()
+        Me.TxtAE = New System.Windows.Forms.TextBox()
+        Me.TxtPd = New System.Windows.Forms.TextBox()
         Me.GBoxMCR = New System.Windows.Forms.GroupBox()
         Me.Label14 = New System.Windows.Forms.Label()
         Me.Label10 = New System.Windows.Forms.Label()
@@ -132,7 +132,7 @@ Partial Class Ship_Powering
         Me.PowerYaxe = New System.Windows.Forms.PictureBox()
         Me.PicturePowering = New System.Windows.Forms.PictureBox()
         Me.Propeller_Dimension = New System.Windows.Forms.TabPage()
-        Me.GroupBox7 = New System.Windows.Forms.GroupBox()
+        Me.GBox_Prop_Design = New System.Windows.Forms.GroupBox()
         Me.Prop_Design_X = New System.Windows.Forms.Panel()
         Me.Prop_Design_Y = New System.Windows.Forms.Panel()
         Me.ProfileTitle = New System.Windows.Forms.Label()
@@ -189,7 +189,7 @@ Partial Class Ship_Powering
         CType(Me.PowerYaxe, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PicturePowering, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Propeller_Dimension.SuspendLayout()
-        Me.GroupBox7.SuspendLayout()
+        Me.GBox_Prop_Design.SuspendLayout()
         CType(Me.PropellerDesign, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Propeller_Blade_Analysis.SuspendLayout()
         Me.GBox_Pressure.SuspendLayout()
@@ -1020,9 +1020,9 @@ Partial Class Ship_Powering
         Me.GroupBox2.Controls.Add(Me.TxtAdj)
         Me.GroupBox2.Controls.Add(Me.Label25)
         Me.GroupBox2.Controls.Add(Me.Label24)
-        Me.GroupBox2.Controls.Add(Me.TextBox6)
-        Me.GroupBox2.Controls.Add(Me.TextBox7)
-        Me.GroupBox2.Controls.Add(Me.TextBox12)
+        Me.GroupBox2.Controls.Add(Me.TxtDp)
+        Me.GroupBox2.Controls.Add(Me.TxtAE)
+        Me.GroupBox2.Controls.Add(Me.TxtPd)
         Me.GroupBox2.Font = New System.Drawing.Font("Times New Roman", 10.2!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GroupBox2.ForeColor = System.Drawing.Color.White
         Me.GroupBox2.Location = New System.Drawing.Point(16, 262)
@@ -1108,41 +1108,41 @@ Partial Class Ship_Powering
         Me.Label24.Text = "Propeller Diameter"
         Me.Label24.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'TextBox6
+        'TxtDp
         '
-        Me.TextBox6.BackColor = System.Drawing.Color.Peru
-        Me.TextBox6.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox6.ForeColor = System.Drawing.Color.Black
-        Me.TextBox6.Location = New System.Drawing.Point(231, 23)
-        Me.TextBox6.Margin = New System.Windows.Forms.Padding(4)
-        Me.TextBox6.Name = "TextBox6"
-        Me.TextBox6.Size = New System.Drawing.Size(95, 26)
-        Me.TextBox6.TabIndex = 240
-        Me.TextBox6.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TxtDp.BackColor = System.Drawing.Color.Peru
+        Me.TxtDp.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TxtDp.ForeColor = System.Drawing.Color.Black
+        Me.TxtDp.Location = New System.Drawing.Point(231, 23)
+        Me.TxtDp.Margin = New System.Windows.Forms.Padding(4)
+        Me.TxtDp.Name = "TxtDp"
+        Me.TxtDp.Size = New System.Drawing.Size(95, 26)
+        Me.TxtDp.TabIndex = 240
+        Me.TxtDp.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'TextBox7
+        'TxtAE
         '
-        Me.TextBox7.BackColor = System.Drawing.Color.Peru
-        Me.TextBox7.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox7.ForeColor = System.Drawing.Color.Black
-        Me.TextBox7.Location = New System.Drawing.Point(231, 82)
-        Me.TextBox7.Margin = New System.Windows.Forms.Padding(4)
-        Me.TextBox7.Name = "TextBox7"
-        Me.TextBox7.Size = New System.Drawing.Size(95, 26)
-        Me.TextBox7.TabIndex = 86
-        Me.TextBox7.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TxtAE.BackColor = System.Drawing.Color.Peru
+        Me.TxtAE.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TxtAE.ForeColor = System.Drawing.Color.Black
+        Me.TxtAE.Location = New System.Drawing.Point(231, 82)
+        Me.TxtAE.Margin = New System.Windows.Forms.Padding(4)
+        Me.TxtAE.Name = "TxtAE"
+        Me.TxtAE.Size = New System.Drawing.Size(95, 26)
+        Me.TxtAE.TabIndex = 86
+        Me.TxtAE.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'TextBox12
+        'TxtPd
         '
-        Me.TextBox12.BackColor = System.Drawing.Color.Peru
-        Me.TextBox12.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TextBox12.ForeColor = System.Drawing.Color.Black
-        Me.TextBox12.Location = New System.Drawing.Point(231, 53)
-        Me.TextBox12.Margin = New System.Windows.Forms.Padding(4)
-        Me.TextBox12.Name = "TextBox12"
-        Me.TextBox12.Size = New System.Drawing.Size(95, 26)
-        Me.TextBox12.TabIndex = 10
-        Me.TextBox12.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.TxtPd.BackColor = System.Drawing.Color.Peru
+        Me.TxtPd.Font = New System.Drawing.Font("Times New Roman", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TxtPd.ForeColor = System.Drawing.Color.Black
+        Me.TxtPd.Location = New System.Drawing.Point(231, 53)
+        Me.TxtPd.Margin = New System.Windows.Forms.Padding(4)
+        Me.TxtPd.Name = "TxtPd"
+        Me.TxtPd.Size = New System.Drawing.Size(95, 26)
+        Me.TxtPd.TabIndex = 10
+        Me.TxtPd.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'GBoxMCR
         '
@@ -1910,7 +1910,7 @@ Partial Class Ship_Powering
         'Propeller_Dimension
         '
         Me.Propeller_Dimension.BackColor = System.Drawing.Color.Black
-        Me.Propeller_Dimension.Controls.Add(Me.GroupBox7)
+        Me.Propeller_Dimension.Controls.Add(Me.GBox_Prop_Design)
         Me.Propeller_Dimension.Controls.Add(Me.PropellerGeometry)
         Me.Propeller_Dimension.Location = New System.Drawing.Point(4, 26)
         Me.Propeller_Dimension.Margin = New System.Windows.Forms.Padding(4)
@@ -1919,24 +1919,24 @@ Partial Class Ship_Powering
         Me.Propeller_Dimension.TabIndex = 6
         Me.Propeller_Dimension.Text = "Propeller Dimension"
         '
-        'GroupBox7
+        'GBox_Prop_Design
         '
-        Me.GroupBox7.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.GBox_Prop_Design.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.GroupBox7.BackColor = System.Drawing.Color.Black
-        Me.GroupBox7.Controls.Add(Me.Prop_Design_X)
-        Me.GroupBox7.Controls.Add(Me.Prop_Design_Y)
-        Me.GroupBox7.Controls.Add(Me.ProfileTitle)
-        Me.GroupBox7.Controls.Add(Me.PropellerDesign)
-        Me.GroupBox7.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GroupBox7.Location = New System.Drawing.Point(11, 252)
-        Me.GroupBox7.Margin = New System.Windows.Forms.Padding(4)
-        Me.GroupBox7.Name = "GroupBox7"
-        Me.GroupBox7.Padding = New System.Windows.Forms.Padding(4)
-        Me.GroupBox7.Size = New System.Drawing.Size(1313, 437)
-        Me.GroupBox7.TabIndex = 245
-        Me.GroupBox7.TabStop = False
+        Me.GBox_Prop_Design.BackColor = System.Drawing.Color.Black
+        Me.GBox_Prop_Design.Controls.Add(Me.Prop_Design_X)
+        Me.GBox_Prop_Design.Controls.Add(Me.Prop_Design_Y)
+        Me.GBox_Prop_Design.Controls.Add(Me.ProfileTitle)
+        Me.GBox_Prop_Design.Controls.Add(Me.PropellerDesign)
+        Me.GBox_Prop_Design.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GBox_Prop_Design.Location = New System.Drawing.Point(11, 252)
+        Me.GBox_Prop_Design.Margin = New System.Windows.Forms.Padding(4)
+        Me.GBox_Prop_Design.Name = "GBox_Prop_Design"
+        Me.GBox_Prop_Design.Padding = New System.Windows.Forms.Padding(4)
+        Me.GBox_Prop_Design.Size = New System.Drawing.Size(1313, 437)
+        Me.GBox_Prop_Design.TabIndex = 245
+        Me.GBox_Prop_Design.TabStop = False
         '
         'Prop_Design_X
         '
@@ -2485,8 +2485,8 @@ Partial Class Ship_Powering
         CType(Me.PowerYaxe, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PicturePowering, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Propeller_Dimension.ResumeLayout(False)
-        Me.GroupBox7.ResumeLayout(False)
-        Me.GroupBox7.PerformLayout()
+        Me.GBox_Prop_Design.ResumeLayout(False)
+        Me.GBox_Prop_Design.PerformLayout()
         CType(Me.PropellerDesign, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Propeller_Blade_Analysis.ResumeLayout(False)
         Me.Propeller_Blade_Analysis.PerformLayout()

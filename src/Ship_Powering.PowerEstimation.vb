@@ -11,9 +11,9 @@ Partial Public Class Ship_Powering
     Friend WithEvents TxtEta_R As System.Windows.Forms.TextBox
     Friend WithEvents TxtEta_O As System.Windows.Forms.TextBox
     Friend WithEvents TxtVMCR As System.Windows.Forms.TextBox
-    Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
-    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
-    Friend WithEvents TextBox12 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtDp As System.Windows.Forms.TextBox
+    Friend WithEvents TxtAE As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPd As System.Windows.Forms.TextBox
     Friend WithEvents TxtAdj As System.Windows.Forms.TextBox
 
     '_______________________ Powering______________
@@ -110,9 +110,9 @@ Partial Public Class Ship_Powering
         ' two-decimal speed text, e.g. 15 knots and LWL 150 m give 7.7166 / 38.354 = 0.201.
         Ship_Dimensions.Fn = Format(TxtVMCR.Text * MFact / (Ship_Dimensions.LWL * Gravitacy) ^ 0.5, "0.000")
 
-        TextBox6.Text = Format(Ship_Dimensions.Dp, "0.00")
-        TextBox12.Text = Format(Ship_Dimensions.Pd, "0.000")
-        TextBox7.Text = Format(Ship_Dimensions.AE, "0.000")
+        TxtDp.Text = Format(Ship_Dimensions.Dp, "0.00")
+        TxtPd.Text = Format(Ship_Dimensions.Pd, "0.000")
+        TxtAE.Text = Format(Ship_Dimensions.AE, "0.000")
         TxtAdj.Text = Format(Ship_Dimensions.ADJ, "0.0000")
 
         ' Any Drive value other than exactly "Rudder" shows the pod resistance.

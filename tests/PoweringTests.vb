@@ -72,7 +72,7 @@ Public Class PoweringTests
     Public Sub ShipPowering_FillsTheResultsAndTheTables()
         Dim form = Powered("rudder_ship.txt")
         For Each box In New TextBox() {form.TxtCf, form.TxtCw, form.TxtWake, form.TxtThd, form.TxtEta_R, form.TxtEta_O, form.TxtHull,
-                                       form.TextBox6, form.TextBox12, form.TextBox7, form.TxtAdj, form.TxtRFriction, form.TxtRwave, form.TxtRAdd}
+                                       form.TxtDp, form.TxtPd, form.TxtAE, form.TxtAdj, form.TxtRFriction, form.TxtRwave, form.TxtRAdd}
             Assert.True(CDbl(box.Text) > 0 AndAlso CDbl(box.Text) < Double.PositiveInfinity, box.Name & " = " & box.Text)
         Next
         Dim vmcr = CDbl(form.TxtVMCR.Text)
