@@ -1,7 +1,8 @@
 Public Class MDIParent
 
     ''' <summary>
-    ''' MousePosition is in screen coordinates, so it is turned into the form's own. The label is
+    ''' MousePosition is in screen coordinates, so it is turned into the form's own. The label opens
+    ''' just below the pointer, so it never lies under it and the picture keeps the mouse. The label is
     ''' AutoSize, so the two-line text sets its size. The hand cursor here is reset in MouseLeave.
     ''' </summary>
     Private Sub PictureBox4_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picture_Earth.MouseHover
@@ -9,7 +10,7 @@ Public Class MDIParent
         Label6.Show()
         Dim cr, nx As Integer
         cr = PointToClient(Windows.Forms.Control.MousePosition).X
-        nx = PointToClient(Windows.Forms.Control.MousePosition).Y
+        nx = PointToClient(Windows.Forms.Control.MousePosition).Y + SystemInformation.CursorSize.Height
         Label6.Location = New Point(cr, nx)
         Label6.Text = "This software is applied to determine resistance and propulsion of a ship in open water." + Chr(13) + Chr(10) + "Northwind Marine Engineering Lab"
         Label6.BringToFront()

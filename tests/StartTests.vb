@@ -11,4 +11,15 @@ Public Class StartTests
         Assert.Equal(6, form.TabControlResult.TabPages.Count)
         Assert.NotNull(form.Picture_Earth.BackgroundImage)
     End Sub
+
+    <Fact>
+    Public Sub Hover_ShowsTheLabelBelowThePointerAndNotUnderIt()
+        Dim main = Ship_Performance_Pro.My.MyProject.Forms.MDIParent
+        main.Show()
+        Cursor.Position = main.Picture_Earth.PointToScreen(New Point(main.Picture_Earth.Width \ 2, main.Picture_Earth.Height \ 2))
+        main.GetType().GetMethod("PictureBox4_MouseHover", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(main, {main.Picture_Earth, EventArgs.Empty})
+        Assert.True(main.Label6.Visible)
+        Assert.False(main.Label6.Bounds.Contains(main.PointToClient(Control.MousePosition)))
+    End Sub
 End Class
