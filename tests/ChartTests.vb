@@ -4,7 +4,7 @@ Public Class ChartTests
     ''' Raises a mouse event on a control through its protected On... method, so the handler the
     ''' form joins to it runs.
     ''' </summary>
-    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+    Friend Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
         c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
     End Sub
 

@@ -17,8 +17,7 @@ Public Class StartTests
         Dim main = Ship_Performance_Pro.My.MyProject.Forms.MDIParent
         main.Show()
         Cursor.Position = main.Picture_Earth.PointToScreen(New Point(main.Picture_Earth.Width \ 2, main.Picture_Earth.Height \ 2))
-        main.GetType().GetMethod("PictureBox4_MouseHover", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(main, {main.Picture_Earth, EventArgs.Empty})
+        ChartTests.Raise(main.Picture_Earth, "OnMouseHover", EventArgs.Empty)
         Assert.True(main.Label6.Visible)
         Assert.False(main.Label6.Bounds.Contains(main.PointToClient(Control.MousePosition)))
     End Sub
